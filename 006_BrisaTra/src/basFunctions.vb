@@ -1,0 +1,119 @@
+Option Strict Off
+Option Explicit On
+
+Module basFunctions
+
+    Public Function Get_NumericDescription(TableName As String, SearchItem As String, SearchValue As Integer, ReturnItem As String, ReturnLength As Short) As String
+
+        Dim rs_Temp = New ADODB.Recordset
+        Dim tmpTagDescription As String
+
+        tmpTagDescription = ""
+        rs_Temp.Open("SELECT * FROM [" + TableName + "] WHERE [" + SearchItem + "] = " + CStr(SearchValue), cn, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockOptimistic)
+        If rs_Temp.EOF = False Then
+            tmpTagDescription = rs_Temp.Fields(ReturnItem).Value
+        End If
+        rs_Temp.Close()
+        ' LSet pads with spaces or cuts to ReturnLength, so the width is always fixed.
+        Get_NumericDescription = LSet(tmpTagDescription, ReturnLength)
+    End Function
+
+    Public Function Get_StringDescription(TableName As String, SearchItem As String, SearchValue As String, ReturnItem As String, ReturnLength As Short) As String
+
+        Dim rs_Temp = New ADODB.Recordset
+        Dim cmd_Temp As New ADODB.Command
+        Dim tmpTagDescription As String
+
+        tmpTagDescription = ""
+        cmd_Temp.ActiveConnection = cn
+        cmd_Temp.CommandText = "SELECT * FROM [" + TableName + "] WHERE [" + SearchItem + "] = ?"
+        ' The size is at least 1 so an empty value still gives a valid length; Nothing is sent as
+        ' an empty string.
+        cmd_Temp.Parameters.Append(cmd_Temp.CreateParameter("SearchValue", ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, Math.Max(1, Len(SearchValue)), If(SearchValue, "")))
+        rs_Temp.Open(cmd_Temp, , ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockOptimistic)
+        If rs_Temp.EOF = False Then
+            tmpTagDescription = rs_Temp.Fields(ReturnItem).Value
+        End If
+        rs_Temp.Close()
+        Get_StringDescription = LSet(tmpTagDescription, ReturnLength)
+    End Function
+
+    Public Function Get_NextTagNumber(Item As Short, Offset As Short) As String
+        Dim rs_Temp = New ADODB.Recordset
+        Dim tmpTagDescription As String
+        Dim tmpTagItem As String
+        Dim NewTagItem As Short
+
+        tmpTagDescription = ""
+        rs_Temp.Open("SELECT * FROM [Herd Numbers] WHERE [Code] = " + CStr(Item), cn, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockOptimistic)
+        If rs_Temp.EOF = False Then
+            ' Characters 3-8 of Desc form the first part and characters 10-14 the serial, which
+            ' Offset is added to.
+            tmpTagItem = Mid(rs_Temp.Fields("Desc").Value, 3, 6)
+            ' Val gives 0 for non-numeric text, and "00000" pads to five digits; serials above
+            ' 99999 come out longer.
+            tmpTagDescription = Format(Val(Mid(rs_Temp.Fields("Desc").Value, 10, 5)) + Offset, "00000")
+            'Check only if both are numeric
+            If IsNumeric(tmpTagItem) = True And IsNumeric(tmpTagDescription) = True Then
+                ' Check digit is the 11-digit number mod 7, plus 1, so always 1 to 7. Example:
+                ' "123456" and "00010" give 12345600010 mod 7 = 2, so the digit is 3.
+                NewTagItem = CDbl(tmpTagItem & tmpTagDescription) - (Int(CDbl(tmpTagItem & tmpTagDescription) / 7) * 7) + 1
+                tmpTagDescription = "UK" & tmpTagItem & NewTagItem & tmpTagDescription
+            End If
+        End If
+        rs_Temp.Close()
+        ' If the code is not found, the result is all spaces; if either part is non-numeric, only
+        ' the padded serial is returned.
+        Get_NextTagNumber = LSet(tmpTagDescription, 20)
+    End Function
+    Public Function Get_NextItemNumber(conn As ADODB.Connection, Item As String, Update_Flag As Boolean) As Integer
+        Dim rs_Next As New ADODB.Recordset
+        Dim iid As Integer
+
+        rs_Next.Open("SELECT * FROM [Business Parameters]", conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+        ' The column name is built from Item, so Item "Invoice" reads "Last Invoice Number". Only
+        ' the first row is used.
+        iid = rs_Next.Fields("Last " + Item + " Number").Value + 1
+        ' With Update_Flag False, the next number is only read and not stored.
+        If Update_Flag = True Then
+            rs_Next.Fields("Last " + Item + " Number").Value = iid
+            rs_Next.Update()
+        End If
+        rs_Next.Close()
+        Get_NextItemNumber = iid
+    End Function
+    Public Function Get_NextSequence(conn As ADODB.Connection, Table_Name As String, Animal_Number As Integer) As Short
+        Dim rs_NextSeq As New ADODB.Recordset
+        Dim ssql As String
+
+        Get_NextSequence = 1
+        ssql = "SELECT * FROM [" + Table_Name + "] WHERE [Animal Number] = " + CStr(Animal_Number)
+        ssql = ssql + " ORDER BY [Sequence] DESC"
+        rs_NextSeq.Open(ssql, conn, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockOptimistic)
+        If rs_NextSeq.EOF = False Then
+            ' Rows are sorted by Sequence descending, so the first row holds the highest; with no
+            ' rows the result stays 1.
+            Get_NextSequence = rs_NextSeq.Fields("Sequence").Value + 1
+        End If
+        rs_NextSeq.Close()
+    End Function
+
+    Public Function Get_NextPharmacySequence(Drug_Code As String) As Short
+        Dim rs_NextSeq As New ADODB.Recordset
+        Dim cmd_NextSeq As New ADODB.Command
+        Dim ssql As String
+
+        Get_NextPharmacySequence = 1
+        ssql = "SELECT * FROM [Pharmacy] WHERE [Drug Code] = ?"
+        ssql = ssql + " ORDER BY [Sequence] DESC"
+        cmd_NextSeq.ActiveConnection = cn
+        cmd_NextSeq.CommandText = ssql
+        cmd_NextSeq.Parameters.Append(cmd_NextSeq.CreateParameter("DrugCode", ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, Math.Max(1, Len(Drug_Code)), If(Drug_Code, "")))
+        rs_NextSeq.Open(cmd_NextSeq, , ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockOptimistic)
+        If rs_NextSeq.EOF = False Then
+            Get_NextPharmacySequence = rs_NextSeq.Fields("Sequence").Value + 1
+        End If
+        rs_NextSeq.Close()
+    End Function
+
+End Module

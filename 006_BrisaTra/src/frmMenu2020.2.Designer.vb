@@ -1,0 +1,54 @@
+Partial Class frmMenu2020
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Ribbon1 As System.Windows.Forms.Ribbon
+    Friend WithEvents RiTabHome As System.Windows.Forms.RibbonTab
+    Friend WithEvents RiPanAnimalRecs As System.Windows.Forms.RibbonPanel
+    Friend WithEvents RiButLive As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButCows As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButCalves As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButBulls As System.Windows.Forms.RibbonButton
+    Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox
+    Friend WithEvents RibbonSeparator1 As System.Windows.Forms.RibbonSeparator
+    Friend WithEvents RibbonPanel2 As System.Windows.Forms.RibbonPanel
+    Friend WithEvents RibbonDescriptionMenuItem1 As System.Windows.Forms.RibbonDescriptionMenuItem
+    Friend WithEvents RibbonDescriptionMenuItem2 As System.Windows.Forms.RibbonDescriptionMenuItem
+    Friend WithEvents RibbonDescriptionMenuItem3 As System.Windows.Forms.RibbonDescriptionMenuItem
+    Friend WithEvents RiTabMaint As System.Windows.Forms.RibbonTab
+    Friend WithEvents RiOrbNewBus As System.Windows.Forms.RibbonOrbMenuItem
+    Friend WithEvents RiOrbChBus As System.Windows.Forms.RibbonOrbMenuItem
+    Friend WithEvents RiOrbDelBus As System.Windows.Forms.RibbonOrbMenuItem
+    Friend WithEvents RibbonSeparator2 As System.Windows.Forms.RibbonSeparator
+    Friend WithEvents RiOrbSetup As System.Windows.Forms.RibbonOrbMenuItem
+    Friend WithEvents RibbonSeparator3 As System.Windows.Forms.RibbonSeparator
+    Friend WithEvents RiOrbCopyData As System.Windows.Forms.RibbonOrbMenuItem
+    Friend WithEvents RibbonSeparator4 As System.Windows.Forms.RibbonSeparator
+    Friend WithEvents RiOrbBackup As System.Windows.Forms.RibbonOrbMenuItem
+    Friend WithEvents RiOrbRestore As System.Windows.Forms.RibbonOrbMenuItem
+    Friend WithEvents RibbonSeparator5 As System.Windows.Forms.RibbonSeparator
+    Friend WithEvents RiOrbMexit As System.Windows.Forms.RibbonOrbMenuItem
+    Friend WithEvents RiButDataFolder As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButSamples As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiPanOccs As System.Windows.Forms.RibbonPanel
+    Friend WithEvents RiButDAnimals As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButDCows As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButDCalves As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButDBulls As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiQButExit As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiPanAlerts As System.Windows.Forms.RibbonPanel
+    Friend WithEvents RiButAlerts As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButO01Cows As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButO01Calves As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButO01Bulls As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiPanArchive As System.Windows.Forms.RibbonPanel
+    Friend WithEvents RiButArchive As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButO02Cows As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButO02Calves As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButO02Bulls As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiPanBusPar As System.Windows.Forms.RibbonPanel
+    Friend WithEvents RiButCalving As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButO03Cows As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButO03Calves As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiPanCast As System.Windows.Forms.RibbonPanel
+    Friend WithEvents RiButCast As System.Windows.Forms.RibbonButton
+End Class

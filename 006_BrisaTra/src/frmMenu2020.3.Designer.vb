@@ -1,0 +1,49 @@
+Partial Class frmMenu2020
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents RiPanCull As RibbonPanel
+    Friend WithEvents RiButCull As RibbonButton
+    Friend WithEvents RiButO05Cows As RibbonButton
+    Friend WithEvents RiButO05Calves As RibbonButton
+    Friend WithEvents RiButO05Bulls As RibbonButton
+    Friend WithEvents RiButDryOff As RibbonButton
+    Friend WithEvents RiButExtTfr As RibbonButton
+    Friend WithEvents RiButO07Cows As RibbonButton
+    Friend WithEvents RiButO07Calves As RibbonButton
+    Friend WithEvents RiButO07Bulls As RibbonButton
+    Friend WithEvents RiButFoster As RibbonButton
+    Friend WithEvents RiButGrpCh As RibbonButton
+    Friend WithEvents RiButO09Cows As RibbonButton
+    Friend WithEvents RiButO09Calves As RibbonButton
+    Friend WithEvents RiButO09Bulls As RibbonButton
+    Friend WithEvents RiButHealth As RibbonButton
+    Friend WithEvents RiButO10Cows As RibbonButton
+    Friend WithEvents RiButO10Calves As RibbonButton
+    Friend WithEvents RiButO10Bulls As RibbonButton
+    Friend WithEvents RiButIntTfr As RibbonButton
+    Friend WithEvents RiButO11Cows As RibbonButton
+    Friend WithEvents RiButO11Calves As RibbonButton
+    Friend WithEvents RiButO11Bulls As RibbonButton
+    Friend WithEvents RiButMovement As RibbonButton
+    Friend WithEvents RiButO12Cows As RibbonButton
+    Friend WithEvents RiButO12Calves As RibbonButton
+    Friend WithEvents RiButO12Bulls As RibbonButton
+    Friend WithEvents RiButPD As RibbonButton
+    Friend WithEvents RiButO13Cows As RibbonButton
+    Friend WithEvents RiButO13Calves As RibbonButton
+    Friend WithEvents RiButPurchases As RibbonButton
+    Friend WithEvents RiButO14Cows As RibbonButton
+    Friend WithEvents RiButO14Calves As RibbonButton
+    Friend WithEvents RiButO14Bulls As RibbonButton
+    Friend WithEvents RiButReTag As RibbonButton
+    Friend WithEvents RiButO15Cows As RibbonButton
+    Friend WithEvents RiButO15Calves As RibbonButton
+    Friend WithEvents RiButO15Bulls As RibbonButton
+    Friend WithEvents RiButSales As RibbonButton
+    Friend WithEvents RiButO16Cows As RibbonButton
+    Friend WithEvents RiButO16Calves As RibbonButton
+    Friend WithEvents RiButO16Bulls As RibbonButton
+    Friend WithEvents RiButSalesRet As RibbonButton
+    Friend WithEvents RiButO17Cows As RibbonButton
+    Friend WithEvents RiButO17Calves As RibbonButton
+End Class

@@ -1,0 +1,49 @@
+Partial Class frmMenu2020
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents RiButO17Bulls As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButSalesRetOth As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButO18Cows As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButO18Calves As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButO18Bulls As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButServices As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButO19Cows As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButO19Calves As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButWeaning As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButO20Cows As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButO20Calves As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButWeighings As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButO21Cows As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButO21Calves As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButO21Bulls As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiPanOccsRepro As System.Windows.Forms.RibbonPanel
+    Friend WithEvents RiPanOccsMov As System.Windows.Forms.RibbonPanel
+    Friend WithEvents RiButBusPar As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButStartup As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiPanCodeLists As System.Windows.Forms.RibbonPanel
+    Friend WithEvents RiButCoAlert As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButCoBreeds As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButCoCalving As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiPanHealthPar As System.Windows.Forms.RibbonPanel
+    Friend WithEvents RiButCoColours As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButCoCull As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButCoHauliers As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButCoLocn As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButCoUnits As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButCoEEs As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButHPCodes As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButHPPlans As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButHPDrugs As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButHPPharmacy As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiPanFeedPar As System.Windows.Forms.RibbonPanel
+    Friend WithEvents RiButFPGroups As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButFPFeeds As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButFPFeedplan As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiQButChBus As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiTabReports As System.Windows.Forms.RibbonTab
+    Friend WithEvents RiPanReports As System.Windows.Forms.RibbonPanel
+    Friend WithEvents RiButRepAnimals As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButRep0Cows As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButRep0Calves As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButRep0Bulls As System.Windows.Forms.RibbonButton
+End Class

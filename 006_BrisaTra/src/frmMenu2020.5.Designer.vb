@@ -1,0 +1,49 @@
+Partial Class frmMenu2020
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents RiButRepCodes As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButRepManReps As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButRepStat As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButRepFeed As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButRepSel As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButRepWeighing As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiTabStatRec As System.Windows.Forms.RibbonTab
+    Friend WithEvents RiPanBCMS As System.Windows.Forms.RibbonPanel
+    Friend WithEvents RiButBCMSPar As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButBCMSMov As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButBCMSDeaths As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButBCMSReg As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButBCMSAudit As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButOthPrem As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButBCMSSubs As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiPanOther As System.Windows.Forms.RibbonPanel
+    Friend WithEvents RiButOthBSReg As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiPanScotEID As System.Windows.Forms.RibbonPanel
+    Friend WithEvents RiButScoPar As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButScoBirths As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButScoDisp As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButScoWgh As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButScoAlloc As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButScoMov As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButScoAudit As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButScoSub As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiTabEID As System.Windows.Forms.RibbonTab
+    Friend WithEvents RiPanEID As System.Windows.Forms.RibbonPanel
+    Friend WithEvents RiButEIDPar As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButEIDtoReader As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButEIDdbUpload As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButEIDfromReader As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButEIDclear As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButEIDamend As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButEIDTagBuc As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButEIDAn2Tag As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButEIDTag2An As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButCoAddDed As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiTabUtilities As System.Windows.Forms.RibbonTab
+    Friend WithEvents RiPanUtil1 As System.Windows.Forms.RibbonPanel
+    Friend WithEvents RiButUtilImp As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiButUtilRun As System.Windows.Forms.RibbonButton
+    Friend WithEvents RiTabHelp As System.Windows.Forms.RibbonTab
+    Friend WithEvents RiPanHelp As System.Windows.Forms.RibbonPanel
+    Friend WithEvents RiButHContents As System.Windows.Forms.RibbonButton
+End Class

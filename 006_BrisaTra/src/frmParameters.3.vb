@@ -1,0 +1,333 @@
+Partial Public Class frmParameters
+    Inherits Form
+
+    Private Sub ButtonSave_Click(sender As System.Object, e As System.EventArgs) Handles ButtonSave.Click
+
+        Dim Code As Short
+        Dim Text As Short
+
+        'update parameters file
+        Dim SQLCommand As String
+        Dim Desc As String = ""
+
+        'Business Parameters 
+        BusName = LSet(TextBoxBusinessName.Text, 32)
+        SQLCommand = "UPDATE [Business Parameters] SET [Business Name] = '" & Replace(BusName, "'", "''") & "'"
+        SQLCommand = SQLCommand & ",[Address 1] = '" & Replace(LSet(TextBoxAddress1.Text, 32), "'", "''") & "'"
+        SQLCommand = SQLCommand & ",[Address 2] = '" & Replace(LSet(TextBoxAddress2.Text, 32), "'", "''") & "'"
+        SQLCommand = SQLCommand & ",[Address 3] = '" & Replace(LSet(TextBoxAddress3.Text, 32), "'", "''") & "'"
+        SQLCommand = SQLCommand & ",[Address 4] = '" & Replace(LSet(TextBoxAddress4.Text, 32), "'", "''") & "'"
+        SQLCommand = SQLCommand & ",[Post Code] = '" & Replace(LSet(TextBoxPostCode.Text, 20), "'", "''") & "'"
+        SQLCommand = SQLCommand & ",[Tel Number] = '" & Replace(LSet(TextBoxTelephone.Text, 20), "'", "''") & "'"
+        SQLCommand = SQLCommand & ",[Fax Number] = '" & Replace(LSet(TextBoxFax.Text, 20), "'", "''") & "'"
+        SQLCommand = SQLCommand & ",[Mobile Number] = '" & Replace(LSet(TextBoxMobile.Text, 20), "'", "''") & "'"
+        SQLCommand = SQLCommand & ",[Email Address] = '" & Replace(LSet(TextBoxEmail.Text, 50), "'", "''") & "'"
+        SQLCommand = SQLCommand & ",[VAT Reg Number] = '" & Replace(LSet(TextBoxVATRegNumber.Text, 20), "'", "''") & "'"
+        SQLCommand = SQLCommand & ",[Holding Number] = '" & Replace(LSet(TextBoxHoldingNumber.Text, 15), "'", "''") & "'"
+        SQLCommand = SQLCommand & ",[Password] = '" & Replace(LSet(TextBoxPassword.Text, 10), "'", "''") & "'"
+        cn.Execute(SQLCommand)
+
+        'Recording Parameters
+        SQLCommand = "UPDATE [Recording Parameters] SET [Milk Region] = " & Abs(RadioButtonNonScottishMilk.Checked)
+        SQLCommand = SQLCommand & ",[Milk Recording Method] = " & Abs(RadioButtonRandomRecording.Checked) - 2 * RadioButtonFullwoodRecording.Checked
+        SQLCommand = SQLCommand & ",[Last Recording Date] = #" & Format_Date(DateTimePickerLastRecording.Value) & "#"
+        SQLCommand = SQLCommand & ",[Previous Recording Date] = #" & Format_Date(DateTimePickerPreviousRecording.Value) & "#"
+        SQLCommand = SQLCommand & ",[Inter Recording Change Trigger] = " & Val(TextBoxInterRecordingTrigger.Text)
+        SQLCommand = SQLCommand & ",[Drop in Yield Trigger] = " & Val(TextBoxDropInYieldTrigger.Text)
+        SQLCommand = SQLCommand & ",[Last Action List Date] = #" & Format_Date(DateTimePickerLastActionList.Value) & "#"
+        SQLCommand = SQLCommand & ",[Period Covered by Action List] = " & Val(TextBoxActionListPeriod.Text)
+        SQLCommand = SQLCommand & ",[Service Year Start Date] = #" & Format_Date(DateTimePickerServiceYearStart.Value) & "#"
+        SQLCommand = SQLCommand & ",[Target days for 1st Service] = " & Val(TextBoxTargetDaysToFirstService.Text)
+        SQLCommand = SQLCommand & ",[Financial Year Start Date] = #" & Format_Date(DateTimePickerFinancialYearStart.Value) & "#"
+        SQLCommand = SQLCommand & ",[PD Period] = " & Val(TextBoxPDPeriod.Text)
+        SQLCommand = SQLCommand & ",[Dry Period] = " & Val(TextBoxDryPeriod.Text)
+        SQLCommand = SQLCommand & ",[Minimum Concentrates for Cows] = " & Val(TextBoxMinConcsForCows.Text)
+        SQLCommand = SQLCommand & ",[Maximum Concentrates for Cows] = " & Val(TextBoxMaxConcsForCows.Text)
+        SQLCommand = SQLCommand & ",[Minimum Concentrates for Heifers] = " & Val(TextBoxMinConcsForHeifers.Text)
+        SQLCommand = SQLCommand & ",[Maximum Concentrates for Heifers] = " & Val(TextBoxMaxConcsForHeifers.Text)
+        SQLCommand = SQLCommand & ",[In Parlour Concentrates Value] = " & Val(TextBoxInParlourConcsValue.Text)
+        SQLCommand = SQLCommand & ",[Parlour Feeder Graduation] = " & Val(TextBoxFeederGraduation.Text)
+        SQLCommand = SQLCommand & ",[Lead Feed Method] = " & Abs(RadioButtonPotentialYield.Checked)
+        SQLCommand = SQLCommand & ",[Lead Feed Period] = " & Val(TextBoxLeadFeedPeriod.Text)
+        SQLCommand = SQLCommand & ",[Feed Value for Cows] = " & Val(TextBoxCowsFeedValue.Text)
+        SQLCommand = SQLCommand & ",[Feed Value for Heifers] = " & Val(TextBoxHeifersFeedValue.Text)
+        SQLCommand = SQLCommand & ",[Feed Budgeting Required] = " & CheckBoxFeedBudgeting.CheckState
+        SQLCommand = SQLCommand & ",[Maintain Bull Records] = " & CheckBoxBullPerformance.CheckState
+        SQLCommand = SQLCommand & ",[Maintain Inseminator Records] = " & CheckBoxInseminatorsPerformance.CheckState
+        SQLCommand = SQLCommand & ",[Maintain Calf Records] = " & CheckBoxCalfRecords.CheckState
+        SQLCommand = SQLCommand & ",[Calf Business Number] = " & ComboBoxBusiness.SelectedIndex
+        SQLCommand = SQLCommand & ",[Calf Location] = '" & Replace(Calf_Location, "'", "''") & "'"
+        SQLCommand = SQLCommand & ",[Calf Sex] = " & ComboBoxDefaultSex.SelectedIndex
+        SQLCommand = SQLCommand & ",[Group for Calvings] = '" & Replace(Group_for_Calvings, "'", "''") & "'"
+        cn.Execute(SQLCommand)
+
+        'Forage Parameters
+        SQLCommand = "UPDATE [Forage Parameters] SET "
+        For Code = 1 To 12
+            Select Case Code
+                Case 1
+                    Desc = Val(TextBoxForageValue1.Text)
+                Case 2
+                    Desc = Val(TextBoxForageValue2.Text)
+                Case 3
+                    Desc = Val(TextBoxForageValue3.Text)
+                Case 4
+                    Desc = Val(TextBoxForageValue4.Text)
+                Case 5
+                    Desc = Val(TextBoxForageValue5.Text)
+                Case 6
+                    Desc = Val(TextBoxForageValue6.Text)
+                Case 7
+                    Desc = Val(TextBoxForageValue7.Text)
+                Case 8
+                    Desc = Val(TextBoxForageValue8.Text)
+                Case 9
+                    Desc = Val(TextBoxForageValue9.Text)
+                Case 10
+                    Desc = Val(TextBoxForageValue10.Text)
+                Case 11
+                    Desc = Val(TextBoxForageValue11.Text)
+                Case 12
+                    Desc = Val(TextBoxForageValue12.Text)
+            End Select
+            SQLCommand = SQLCommand & "[Month" & Str(Code) & "] = " & Desc
+            If Code < 12 Then
+                SQLCommand = SQLCommand & ","
+            End If
+        Next
+
+        cn.Execute(SQLCommand)
+
+        'Premium Parameters 
+        SQLCommand = "UPDATE [Premium Parameters] SET [Region] = " & Abs(RadioButtonNonScottishPremium.Checked)
+        SQLCommand = SQLCommand & ",[Enable Beef Calf Premium] = " & CheckBoxBeefCalfPremium.CheckState
+        SQLCommand = SQLCommand & ",[Beef Calf Limit] = " & Val(TextBoxBeefCalfLimit.Text)
+        SQLCommand = SQLCommand & ",[Beef Calf Claimed] = " & Val(TextBoxBeefCalfClaimed.Text)
+        SQLCommand = SQLCommand & ",[Beef Calf Value] = " & Val(TextBoxBeefCalfValue.Text)
+        SQLCommand = SQLCommand & ",[Convert Males to Bulls] = " & CheckBoxConvertMalesToBulls.CheckState
+        cn.Execute(SQLCommand)
+
+        'Variable Values
+        SQLCommand = "UPDATE [Misc Values] SET [Male Calf Weight] = " & Val(TextBoxMaleCalfWeight.Text)
+        SQLCommand = SQLCommand & ",[Male Calf Value] = " & Val(TextBoxMaleCalfValue.Text)
+        SQLCommand = SQLCommand & ",[Male DLWG] = " & Val(TextBoxMaleDLWG.Text)
+        SQLCommand = SQLCommand & ",[Male Kill Out] = " & Val(TextBoxMaleKillOut.Text)
+        SQLCommand = SQLCommand & ",[Female Calf Weight] = " & Val(TextBoxFemaleCalfWeight.Text)
+        SQLCommand = SQLCommand & ",[Female Calf Value] = " & Val(TextBoxFemaleCalfValue.Text)
+        SQLCommand = SQLCommand & ",[Female DLWG] = " & Val(TextBoxFemaleDLWG.Text)
+        SQLCommand = SQLCommand & ",[Female Kill Out] = " & Val(TextBoxFemaleKillOut.Text)
+        SQLCommand = SQLCommand & ",[Bull Calf Weight] = " & Val(TextBoxBullCalfWeight.Text)
+        SQLCommand = SQLCommand & ",[Bull Calf Value] = " & Val(TextBoxBullCalfValue.Text)
+        SQLCommand = SQLCommand & ",[Bull DLWG] = " & Val(TextBoxBullDLWG.Text)
+        SQLCommand = SQLCommand & ",[Bull Kill Out] = " & Val(TextBoxBullKillOut.Text)
+        SQLCommand = SQLCommand & ",[Pence Kg LWG] = " & Val(TextBoxPenceKgLWG.Text)
+        SQLCommand = SQLCommand & ",[Cow Value] = " & Val(TextBoxCowValue.Text)
+        SQLCommand = SQLCommand & ",[Bull Value] = " & Val(TextBoxBullValue.Text)
+        SQLCommand = SQLCommand & ",[Verify Official Tags] = " & CheckBoxVerifyOfficialTags.CheckState
+        SQLCommand = SQLCommand & ",[Show Official Tags on Reports] = " & CheckBoxShowOfficialTagsOnReports.CheckState
+        SQLCommand = SQLCommand & ",[Sort Animals By Official Tag] = " & CheckBoxSortAnimalsByOfficialTag.CheckState
+        SQLCommand = SQLCommand & ",[Double Spaced SRP] = " & CheckBoxDoubleSpacedSRP.CheckState
+        SQLCommand = SQLCommand & ",[Stock Control in Pharmacy] = " & CheckBoxStockControlinPharmacy.CheckState
+        SQLCommand = SQLCommand & ",[Go Direct to Animal Records] = " & CheckBoxGoDirectToAnimalRecords.CheckState
+        SQLCommand = SQLCommand & ",[Generate Official Tags in Calvings] = " & CheckBoxGenerateOfficialTags.CheckState
+        SQLCommand = SQLCommand & ",[Enable Management Groups] = " & CheckBoxEnableManagementGroups.CheckState
+        SQLCommand = SQLCommand & ",[Record Purchase and Sales Invoices] = " & CheckBoxRecordPurchaseandSalesInvoices.CheckState
+        SQLCommand = SQLCommand & ",[Use Traditional lists in Sales Returns] = " & CheckBoxTraditionalListsInSalesReturns.CheckState
+        cn.Execute(SQLCommand)
+
+        'Update Herd Numbers
+        cn.Execute("DELETE * FROM [Herd Numbers]")
+        For Code = 1 To 3
+            Select Case Code
+                Case 1
+                    Desc = TextBoxOfficialTag1.Text
+                Case 2
+                    Desc = TextBoxOfficialTag2.Text
+                Case 3
+                    Desc = TextBoxOfficialTag3.Text
+            End Select
+            If Trim(Desc) <> "" Then
+                SQLCommand = "INSERT INTO [Herd Numbers] ([Code],[Desc])"
+                SQLCommand = SQLCommand & " VALUES (" & Code & ",'" & Replace(LSet(Desc, 32), "'", "''") & "')"
+                cn.Execute(SQLCommand)
+            End If
+        Next
+
+        'Update IACS Parameters
+        SQLCommand = "UPDATE [IACS Parameters] SET [Density Limit] = " & Val(TextBoxDensityLimit.Text)
+        SQLCommand = SQLCommand & ",[LUs for Cows] = " & Val(TextBoxLUsForCows.Text)
+        SQLCommand = SQLCommand & ",[LUs for Males under 2] = " & Val(TextBoxLUsForMalesUnder2.Text)
+        SQLCommand = SQLCommand & ",[LUs for Males over 2] = " & Val(TextBoxLUsForMalesOver2.Text)
+        SQLCommand = SQLCommand & ",[LUs for Heifers under 2] = " & Val(TextBoxLUsForHeifersUnder2.Text)
+        SQLCommand = SQLCommand & ",[LUs for Heifers over 2] = " & Val(TextBoxLUsForHeifersOver2.Text)
+        SQLCommand = SQLCommand & ",[LUs for Sheep] = " & Val(TextBoxLUsForSheep.Text)
+        SQLCommand = SQLCommand & ",[Sheep Claimed] = " & Val(TextBoxSheepClaimed.Text)
+        SQLCommand = SQLCommand & ",[LUs for Dairy Cows] = " & Val(TextBoxLUsForDairyCows.Text)
+        SQLCommand = SQLCommand & ",[Dairy Cows Claimed] = " & Val(TextBoxDairyCowsClaimed.Text)
+        SQLCommand = SQLCommand & ",[Forage Area] = " & Val(TextBoxForageArea.Text)
+        cn.Execute(SQLCommand)
+
+        'Change Flags
+        Call Set_Flags(2, CheckBoxSortAnimalsByOfficialTag.CheckState)
+        Call Set_Flags(3, CheckBoxStockControlinPharmacy.CheckState)
+        Call Set_Flags(4, CheckBoxEnableManagementGroups.CheckState)
+        Call Set_Flags(5, Abs(RadioButtonNonScottishPremium.Checked))
+        Call Set_Flags(6, CheckBoxBeefCalfPremium.CheckState)
+        Call Set_Flags(7, CheckBoxFeedBudgeting.CheckState)
+        Call Set_Flags(9, CheckBoxRecordPurchaseandSalesInvoices.CheckState)
+        Call Set_Flags(10, CheckBoxTraditionalListsInSalesReturns.CheckState)
+
+        'update Names file
+        Text = FreeFile()
+        FileOpen(Text, NAMES_FILE, OpenMode.Random, , , 32)
+        FilePut(Text, BusName, BusNum, True)
+        FileClose(Text)
+
+        'update Menu Screen
+        frmMenu.Text = APP_STRING & " : " & BusName
+        If frmMenu.TreeView1.Nodes.Count > 0 Then
+            frmMenu.TreeView1.Nodes(0).Text = BusName
+        End If
+
+        'reset flag
+        Save_Flag = False
+
+        'shut down screen
+        Me.Close()
+
+    End Sub
+
+    Private Sub CheckBoxBeefCalfPremium_CheckStateChanged(sender As System.Object, e As System.EventArgs) Handles CheckBoxBeefCalfPremium.CheckStateChanged
+
+        TextBoxBeefCalfLimit.Enabled = CheckBoxBeefCalfPremium.Checked
+        TextBoxBeefCalfClaimed.Enabled = TextBoxBeefCalfLimit.Enabled
+        TextBoxBeefCalfValue.Enabled = TextBoxBeefCalfLimit.Enabled
+        Save_Flag = True
+
+    End Sub
+
+    Private Sub CheckBoxBullPerformance_CheckStateChanged(sender As System.Object, e As System.EventArgs) Handles CheckBoxBullPerformance.CheckStateChanged
+        Save_Flag = True
+    End Sub
+
+    Private Sub CheckBoxCalfRecords_CheckStateChanged(sender As System.Object, e As System.EventArgs) Handles CheckBoxCalfRecords.CheckStateChanged
+
+        ComboBoxBusiness.Enabled = CheckBoxCalfRecords.Checked
+        ComboBoxDefaultLocation.Enabled = ComboBoxBusiness.Enabled
+        Save_Flag = True
+
+    End Sub
+
+    Private Sub CheckBoxConvertMalesToBulls_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles CheckBoxConvertMalesToBulls.CheckStateChanged
+        Save_Flag = True
+    End Sub
+
+    Private Sub CheckBoxDoubleSpacedSRP_CheckStateChanged(sender As System.Object, e As System.EventArgs) Handles CheckBoxDoubleSpacedSRP.CheckStateChanged
+        Save_Flag = True
+    End Sub
+
+    Private Sub CheckBoxEnableManagementGroups_CheckStateChanged(sender As System.Object, e As System.EventArgs) Handles CheckBoxEnableManagementGroups.CheckStateChanged
+        Save_Flag = True
+    End Sub
+
+    Private Sub CheckBoxFeedBudgeting_CheckStateChanged(sender As System.Object, e As System.EventArgs) Handles CheckBoxFeedBudgeting.CheckStateChanged
+        Save_Flag = True
+    End Sub
+
+    Private Sub CheckBoxGenerateOfficialTags_CheckStateChanged(sender As System.Object, e As System.EventArgs) Handles CheckBoxGenerateOfficialTags.CheckStateChanged
+        TextBoxOfficialTag1.Enabled = CheckBoxGenerateOfficialTags.Checked
+        TextBoxOfficialTag2.Enabled = TextBoxOfficialTag1.Enabled
+        TextBoxOfficialTag3.Enabled = TextBoxOfficialTag1.Enabled
+        Save_Flag = True
+    End Sub
+
+    Private Sub CheckBoxGoDirectToAnimalRecords_CheckStateChanged(sender As System.Object, e As System.EventArgs) Handles CheckBoxGoDirectToAnimalRecords.CheckStateChanged
+        Save_Flag = True
+    End Sub
+
+    Private Sub CheckBoxInseminatorsPerformance_CheckStateChanged(sender As System.Object, e As System.EventArgs) Handles CheckBoxInseminatorsPerformance.CheckStateChanged
+        Save_Flag = True
+    End Sub
+
+    Private Sub CheckBoxRecordPurchaseandSalesInvoices_CheckStateChanged(sender As System.Object, e As System.EventArgs) Handles CheckBoxRecordPurchaseandSalesInvoices.CheckStateChanged
+        Save_Flag = True
+    End Sub
+
+    Private Sub CheckBoxShowOfficialTagsOnReports_CheckStateChanged(sender As System.Object, e As System.EventArgs) Handles CheckBoxShowOfficialTagsOnReports.CheckStateChanged
+        Save_Flag = True
+    End Sub
+
+    Private Sub CheckBoxSortAnimalsByOfficialTag_CheckStateChanged(sender As System.Object, e As System.EventArgs) Handles CheckBoxSortAnimalsByOfficialTag.CheckStateChanged
+        Save_Flag = True
+    End Sub
+
+    Private Sub CheckBoxStockControlinPharmacy_CheckStateChanged(sender As System.Object, e As System.EventArgs) Handles CheckBoxStockControlinPharmacy.CheckStateChanged
+        Save_Flag = True
+    End Sub
+
+    Private Sub CheckBoxTraditionalListsInSalesReturns_CheckStateChanged(sender As System.Object, e As System.EventArgs) Handles CheckBoxTraditionalListsInSalesReturns.CheckStateChanged
+        Save_Flag = True
+    End Sub
+
+    Private Sub CheckBoxVerifyOfficialTags_CheckStateChanged(sender As System.Object, e As System.EventArgs) Handles CheckBoxVerifyOfficialTags.CheckStateChanged
+        Save_Flag = True
+    End Sub
+
+    Private Sub ComboBoxBusiness_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles ComboBoxBusiness.SelectedIndexChanged
+
+        Call Get_LocationList()
+        Save_Flag = True
+
+    End Sub
+
+    Private Sub ComboBoxDefaultLocation_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles ComboBoxDefaultLocation.SelectedIndexChanged
+
+        Calf_Location = LSet(Mid(ComboBoxDefaultLocation.SelectedItem, 71, 6), 6)
+        Save_Flag = True
+
+    End Sub
+
+    Private Sub ComboBoxDefaultSex_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles ComboBoxDefaultSex.SelectedIndexChanged
+        Save_Flag = True
+    End Sub
+
+    Private Sub ComboBoxGroupForCalvings_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles ComboBoxGroupForCalvings.SelectedIndexChanged
+
+        Group_for_Calvings = LSet(Mid(ComboBoxGroupForCalvings.SelectedItem, 71, 6), 6)
+        Save_Flag = True
+
+    End Sub
+
+    Private Sub DateTimePickerLastActionList_TextChanged(sender As System.Object, e As System.EventArgs) Handles DateTimePickerLastActionList.TextChanged
+        Save_Flag = True
+    End Sub
+
+    Private Sub DateTimePickerFinancialYearStart_TextChanged(sender As System.Object, e As System.EventArgs) Handles DateTimePickerFinancialYearStart.TextChanged
+        Save_Flag = True
+    End Sub
+
+    Private Sub DateTimePickerLastRecording_TextChanged(sender As System.Object, e As System.EventArgs) Handles DateTimePickerLastRecording.TextChanged
+        Save_Flag = True
+    End Sub
+
+    Private Sub DateTimePickerPreviousRecording_TextChanged(sender As System.Object, e As System.EventArgs) Handles DateTimePickerPreviousRecording.TextChanged
+        Save_Flag = True
+    End Sub
+
+    Private Sub DateTimePickerServiceYearStart_TextChanged(sender As System.Object, e As System.EventArgs) Handles DateTimePickerServiceYearStart.TextChanged
+        Save_Flag = True
+    End Sub
+
+    Private Sub frmParameters_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+
+        'check if ok to save
+        e.Cancel = Save_It(Save_Flag)
+        If e.Cancel = False Then
+            If sqlActive = True Then
+                Call checkSQL()
+            End If
+        End If
+
+    End Sub
+
+End Class
