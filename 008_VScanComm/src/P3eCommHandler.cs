@@ -31,7 +31,7 @@ namespace VScanComm
         private String m_TmpComport;
         private GallatecObjects.SettingsObject.CommunicationType m_CommType;
         private SilabsUSBChipIdHandler m_SilabsHandler;
-        private SiLabSerUSBId m_SilabSerUSBId;
+        private SilabSerUSBId m_SilabSerUSBId;
         private String m_OneAndOnlyComport;
 
         private ConnectionStatus m_connectionStatus;
@@ -283,7 +283,7 @@ namespace VScanComm
         }
 
 
-        public SiLabSerUSBId SilabSerUSBId
+        public SilabSerUSBId SilabSerUSBId
         {
             get { return m_SilabsHandler.GetUSBChipInfo(); }
         }
@@ -311,7 +311,7 @@ namespace VScanComm
         {
             m_SilabsHandler.ResetDetection();
 
-            if (status.Equals(ConnStatus.connected) == true)
+            if (status.Equals(ConnStatus.Connected) == true)
             {
                 UpdateConnectionStatus(ConnectionStatus.INITIALISING);
             }

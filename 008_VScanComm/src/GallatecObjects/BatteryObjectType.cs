@@ -92,7 +92,7 @@ namespace VScanComm.GallatecObjects
     }
 
 		public enum ChargeState { NOT_CHARGING, FASTCHARGING, FASTCHARGING_PAUSED, TRICKLECHARGING, CHARGEREADY, 
-															CRITICAL, DEFECT, UNKNOWN, IDLE};
+															CRITICAL, DEFECT, UNKNOWN, IDLE, NOBATTERY};
 		/// <summary>
 		/// The flag values overlap (for example 1, 2, 3) and sit under the 0x0F mask, so the low
 		/// nibble reads as a code rather than separate bits.

@@ -1,5 +1,6 @@
 using System;
 using SilabUsbIdDllWrapper;
+using VScanComm.UtilityFunctions;
 using System.Threading;
 using Microsoft.Win32;
 

@@ -8,6 +8,11 @@ namespace VScanComm.Types
     public abstract class DBType
     {
         /// <summary>
+        /// how the value of a type is stored
+        /// </summary>
+        public enum DBTypeContent { BCD, BOOLEAN, BYTE, DATE, FLOAT, LONG, SHORT, STRING, TIME }
+
+        /// <summary>
         /// standard header of this type
         /// </summary>
         protected String m_StdHeader;
