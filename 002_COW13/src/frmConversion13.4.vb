@@ -10,12 +10,6 @@ Imports ADODB
 Partial Public Class frmConversion13
 	Inherits System.Windows.Forms.Form
 	
-	Private Function Quote_Text(ByVal Value As Object) As String
-		' Wraps the value in single quotes and doubles any quote inside it, so O'Brien becomes
-		' 'O''Brien'. The leading "" forces string concatenation.
-		Return "'" & Replace("" & Value, "'", "''") & "'"
-	End Function
-	
 	''' <summary>
 	''' Copies every row of the older table, with its 160 numbered values, into the new database.
 	''' </summary>

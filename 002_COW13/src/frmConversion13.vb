@@ -3,13 +3,13 @@ Partial Public Class frmConversion13
 
 
   'ADO objects used in this module to convert table
-  Private cn2 As ADODB.Connection
+  Private cn2 As New ADODB.Connection
 
   ''' <summary>
   ''' Shared by every Update_ routine, and each one opens it again, so each routine must close it
   ''' before the next one runs.
   ''' </summary>
-  Private Table1 As ADODB.Recordset
+  Private Table1 As New ADODB.Recordset
 
   Private TEMP_FILE As String
 
