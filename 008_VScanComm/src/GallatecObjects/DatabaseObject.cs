@@ -300,8 +300,12 @@ namespace VScanComm.GallatecObjects
 		/// </summary>
 		public VScanTemplate[] Templates
 		{
+			// Like AllRecords, the request only starts the transfer and returns null. The device
+			// answers with the template section the setter sends (header, actions, columns, end
+			// marker), and the template is handed out through OnGetTemplates.
 			get
 			{
+				GetRecords(PROP_TEMPLATES);
 				return null;
 			}
 			set
@@ -525,7 +529,7 @@ namespace VScanComm.GallatecObjects
 		/// </summary>
 		private VScanTable GetRecords(byte modeproperty)
 		{
-			if (modeproperty != PROP_ALLRECORDS && modeproperty != PROP_CHANGEDRECORDS)
+			if (modeproperty != PROP_ALLRECORDS && modeproperty != PROP_CHANGEDRECORDS && modeproperty != PROP_TEMPLATES)
 				return null;
 
 			m_ExpectingMessageNr = 0;
@@ -855,7 +859,7 @@ namespace VScanComm.GallatecObjects
 
 			// Only the low 6 bits select the property; the upper two bits are masked off.
 			byte msgtype = (byte)(msg[1] & 0x3F); 
-			if ( !(msgtype == PROP_ALLRECORDS || msgtype == PROP_CHANGEDRECORDS) )
+			if ( !(msgtype == PROP_ALLRECORDS || msgtype == PROP_CHANGEDRECORDS || msgtype == PROP_TEMPLATES) )
 				return;
 
 			ushort messagenr = (ushort)((msg[2] << 8) + msg[3]);
@@ -865,6 +869,14 @@ namespace VScanComm.GallatecObjects
 			case DataTransferSection.Templates:
 				if (messagenr == END_OF_TEMPLATE_DATA)
 				{
+					// A templates download ends with its template section.
+					if (msgtype == PROP_TEMPLATES)
+					{
+						if (OnGetTemplates != null)
+							OnGetTemplates(this, 1, 1, m_Table.Template);
+						EndMultiMessageListener();
+						return;
+					}
 					// set "state" indicating that we are ready to receive generic data
 					m_ReceivingDataSection = DataTransferSection.Records;
 					m_ExpectingMessageNr = 0;
