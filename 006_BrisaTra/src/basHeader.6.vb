@@ -148,7 +148,7 @@ Partial Module basHeader
         frmSetup.Dispose()
         SetupFlag = 0
     End Sub
-    Sub Show_Status(ByVal Caption As String, ByVal Title As String, ByVal TotalSize As Integer, ByVal CancelEnabled As Boolean)
+    Sub Show_Status(ByVal Caption As String, ByVal Title As String, ByVal TotalSize As Integer, Optional ByVal CancelEnabled As Boolean = False)
 
         frmMessage.Text = Title
         frmMessage.Label1.Text = Caption

@@ -18,10 +18,10 @@ Module basMessage
             Dim Mess As New MimeMessage
 
             Mess.From.Add(New MailboxAddress(Trim(BusName), Trim(rs.Fields("Source Address").Value)))
-            Mess.To.Add(New MailboxAddress(Trim(rs.Fields("Destination Address").Value)))
+            Mess.To.Add(New MailboxAddress("", Trim(rs.Fields("Destination Address").Value)))
             ' A copy is sent only when a carbon copy address is stored.
             If Trim(rs.Fields("Carbon Copy Address").Value) <> "" Then
-                Mess.Cc.Add(New MailboxAddress(Trim(rs.Fields("Carbon Copy Address").Value)))
+                Mess.Cc.Add(New MailboxAddress("", Trim(rs.Fields("Carbon Copy Address").Value)))
             End If
             ' The subject is always the same. Title appears only in the success message.
             Mess.Subject = "Live Data"

@@ -187,7 +187,7 @@ Module basMilkRecording
             End If
         End If
         '   Get milking figures for calculating yields, days in milk etc.
-        OLN = Min(2, Animals.Fields("Lactation Number").Value)
+        OLN = Math.Min(2, Animals.Fields("Lactation Number").Value)
         OCY = Animals.Fields("Lactation Number").Value
         If OCY > 1 Then
             ST1 = "SELECT * FROM [Calvings] WHERE [Animal Number] = " & Animals.Fields("Animal Number").Value
@@ -233,7 +233,7 @@ Module basMilkRecording
             If CDate(Animals.Fields("Last Calved").Value) > CDate(Recording.Fields("Previous Recording Date").Value) Then
                 '   For cows calved since last action list recorded
                 '   production is calculated to 3 days before last recording
-                Y = Max(DateDiff(DateInterval.Day, Animals.Fields("Last Calved").Value, LDAT) - 3, 0) * Milk
+                Y = Math.Max(DateDiff(DateInterval.Day, Animals.Fields("Last Calved").Value, LDAT) - 3, 0) * Milk
                 Animals.Fields("Total Yield").Value = Y
             Else
                 '   For cows calved before the last action list, previous yield
@@ -245,7 +245,7 @@ Module basMilkRecording
                 '   For all cows old total current lactation production is updated
                 '   using average milk
                 If Animals.Fields("Lactation Week").Value < 3 Then
-                    Y = Max(4 - DateDiff(DateInterval.Day, Animals.Fields("Last Calved").Value, Recording.Fields("Previous Recording Date").Value), 0)
+                    Y = Math.Max(4 - DateDiff(DateInterval.Day, Animals.Fields("Last Calved").Value, Recording.Fields("Previous Recording Date").Value), 0)
                 Else
                     Y = 0
                 End If
@@ -271,7 +271,7 @@ Module basMilkRecording
                 If FIL = True Then
                     ' With more than 10 days between recordings, the two weeks before the current
                     ' one are filled with the same Milk, never going below week 1.
-                    I = Max(1, Animals.Fields("Lactation Week").Value - 2)
+                    I = Math.Max(1, Animals.Fields("Lactation Week").Value - 2)
                 Else
                     I = Animals.Fields("Lactation Week").Value
                 End If
@@ -362,7 +362,7 @@ Module basMilkRecording
         If Animals.Fields("Lactation Number").Value > 1 Then Calvings.Close()
         If C > 0 Then
             ' Lactations beyond 6 share column 6.
-            OCY = Min(6, OCY)
+            OCY = Math.Min(6, OCY)
             YL(C, OCY) = YL(C, OCY) + Y
             NY(C, OCY) = NY(C, OCY) + 1
             ST(27 + OLN) = ST(27 + OLN) + 1
@@ -416,7 +416,7 @@ Module basMilkRecording
                 If Animals.Fields("Status").Value = 1 Or Animals.Fields("Status").Value = 7 Then
                     ' Status 1 and 7 animals go in rows 37 to 42 by number of services, capped at
                     ' six.
-                    E = Min(6, C)
+                    E = Math.Min(6, C)
                     E = E + 36
                     Fert(E, 1) = Fert(E, 1) + 1
                     If CDate(Animals.Fields("Last Served").Value) > PB2 Then Fert(E, 2) = Fert(E, 2) + 1
@@ -514,7 +514,7 @@ Module basMilkRecording
             If CDate(Snap.Fields("Date").Value) <= PB And CDate(Snap.Fields("Date").Value) >= SDAT Then
                 ' Services are tallied by their order number in rows 25 to 30, with the sixth and
                 ' later sharing row 30.
-                GI = Min(24 + J, 30)
+                GI = Math.Min(24 + J, 30)
                 Fert(GI, 1) = Fert(GI, 1) + 1
                 If CDate(Snap.Fields("Date").Value) > PB2 Then Fert(GI, 2) = Fert(GI, 2) + 1
             End If
@@ -546,7 +546,7 @@ Module basMilkRecording
             For I = 1 To 6
                 ' Max keeps months with no lactations at an average of 0 instead of dividing by
                 ' zero.
-                ST1 = ST1 & "," & YL(C, I) / Max(NY(C, I), 1)
+                ST1 = ST1 & "," & YL(C, I) / Math.Max(NY(C, I), 1)
                 ST1 = ST1 & "," & NY(C, I)
             Next
             ST1 = ST1 & "," & TS(C, 1) & "," & TS(C, 2) & "," & NF(C, 1) & "," & NF(C, 2) & ")"
@@ -687,7 +687,7 @@ Module basMilkRecording
                     CM = 1
                     C = C + 1
                 End If
-                Dim LastDay As Date = DateAdd(DateInterval.Day, -1, "01/" & Format(CM, "##") & "/" & Format(C, "####"))
+                Dim LastDay As Date = DateAdd(DateInterval.Day, -1, DateSerial(C, CM, 1))
                 If ET <> 0 Then
                     Multiplier = Round(DateDiff(DateInterval.Day, Recording.Fields("Last Recording Date").Value, LastDay) / ET)
                 Else

@@ -14,7 +14,7 @@ Module basNedap
         TS_FAILED
     End Enum
 
-    Public Delegate Sub UpdateProgressCallback(ByVal Status As VScanDll.VScanTransfer.TransferStatus, ByVal Progress As Integer)
+    Public Delegate Sub UpdateProgressCallback(ByVal Status As TransferStatus, ByVal Progress As Integer)
 
     ''' <summary>
     ''' Writes one tag line and at most one history line per data row after the header.

@@ -74,13 +74,13 @@ Partial Module basTPOImpExp
                 If rewrite AndAlso Animals.Fields("Lactation Number").Value = calvingRec.Rank - 1 Then
                     recArray = emptyCalvingRec()
                     With calvingRec
-                        recArray(calvingFld("Animal Number")) = anNo
-                        recArray(calvingFld("Date")) = dbDateFormat(.EventDate)
-                        recArray(calvingFld("Sequence")) = .Rank
-                        recArray(calvingFld("Bull Used")) = getAnimalNofromGUID(.RelatedAnimalId, resTyp)
-                        recArray(calvingFld("Comment")) = .Comment
-                        If Not IsNothing(.RemarkId) Then recArray(calvingFld("Score Code")) = extAcode(.RemarkId)
-                        If Not IsNothing(.Remark2Id) Then recArray(calvingFld("Cow Docility")) = extAcode(.Remark2Id)
+                        recArray(cp("Animal Number")) = anNo
+                        recArray(cp("Date")) = dbDateFormat(.EventDate)
+                        recArray(cp("Sequence")) = .Rank
+                        recArray(cp("Bull Used")) = getAnimalNofromGUID(.RelatedAnimalId, resTyp)
+                        recArray(cp("Comment")) = .Comment
+                        If Not IsNothing(.RemarkId) Then recArray(cp("Score Code")) = extAcode(.RemarkId)
+                        If Not IsNothing(.Remark2Id) Then recArray(cp("Cow Docility")) = extAcode(.Remark2Id)
                     End With
 
                     Dim cntQuery = From ar In cSyncdb.impAnimals
@@ -89,7 +89,7 @@ Partial Module basTPOImpExp
                                    Select ar, br
                     ' This is a provisional count; it is replaced after the loop with the number
                     ' of calves actually read.
-                    recArray(calvingFld("No of Calves")) = cntQuery.Count
+                    recArray(cp("No of Calves")) = cntQuery.Count
 
                     calfCount = 0
                     For i = 0 To 7
@@ -121,17 +121,17 @@ Partial Module basTPOImpExp
                                     bangs(7) += 1
                                 End If
                                 fld = "Calf " & calfCount & " "
-                                recArray(calvingFld(fld & "ID")) = .ar.WorkNumber
-                                recArray(calvingFld(fld & "Tag")) = .ar.NationalNumber
-                                recArray(calvingFld(fld & "Sex")) = sex
-                                If Not IsNothing(.br.RemarkId) Then recArray(calvingFld(fld & "Vigour")) = extAcode(.br.RemarkId)
-                                If Not IsNothing(.br.BirthRemarkId) Then recArray(calvingFld(fld & "Size")) = extAcode(.br.BirthRemarkId)
-                                recArray(calvingFld(fld & "Status")) = recType
+                                recArray(cp(fld & "ID")) = .ar.WorkNumber
+                                recArray(cp(fld & "Tag")) = .ar.NationalNumber
+                                recArray(cp(fld & "Sex")) = sex
+                                If Not IsNothing(.br.RemarkId) Then recArray(cp(fld & "Vigour")) = extAcode(.br.RemarkId)
+                                If Not IsNothing(.br.BirthRemarkId) Then recArray(cp(fld & "Size")) = extAcode(.br.BirthRemarkId)
+                                recArray(cp(fld & "Status")) = recType
                             End With
                         End If
                     Next
 
-                    recArray(calvingFld("No of Calves")) = calfCount
+                    recArray(cp("No of Calves")) = calfCount
 
                     ' Two calves of the same sex become one twin entry (males at 4, females at 5).
                     ' For example, males = 3 gives Male Twins 1 and Males 1.
@@ -152,7 +152,7 @@ Partial Module basTPOImpExp
                     End If
 
                     'clear displayed totals and last service 
-                    lb = cowFld("Status")
+                    lb = ap("Status")
                     ' Every field from Status to the end of the cow definition is reset except the
                     ' three listed. Dates become noDate, strings are padded to the width in column
                     ' 2, and everything else becomes 0.
@@ -237,7 +237,7 @@ Partial Module basTPOImpExp
             newCowRec = emptyCowRec()
             For i = 0 To UBound(calfRecDef)
                 fName = calfRecDef(i, 0)
-                cFld = cowFld(fName)
+                cFld = ap(fName)
                 ' Only fields present in both definitions are copied; types other than N, S and D
                 ' keep the empty default.
                 If cFld >= 0 Then

@@ -321,7 +321,7 @@ Partial Module basTPOImpExp
     ''' </summary>
     Private Sub create_RecfromArr(ByVal crec() As String, ByRef tblName As String, ByVal defArr(,) As String)
         Dim rlimit As Integer
-        Dim cRec As String
+        Dim cFld As String
         Dim tField As String
         Dim tString As String
         Dim numChar As Integer
@@ -332,27 +332,27 @@ Partial Module basTPOImpExp
         tString = ") VALUES ("
         For c1 = 0 To rlimit
             tField = tField & "[" & defArr(c1, 0) & "]"
-            cRec = crec(c1)
+            cFld = crec(c1)
             Select Case defArr(c1, 1)
                 Case "S"
                     numChar = defArr(c1, 2)
                     If numChar > 0 Then
                         ' LSet pads or truncates to exactly numChar characters.
-                        cRec = LSet(cRec, numChar)
+                        cFld = LSet(cFld, numChar)
                     End If
                     ' Apostrophes become spaces, and Nothing becomes "".
-                    cRec = Replace(If(cRec, ""), "'", " ")
+                    cFld = Replace(If(cFld, ""), "'", " ")
                     ' The declared size is kept at least 1 so an empty string still has a valid
                     ' parameter length.
-                    cmd.Parameters.Append(cmd.CreateParameter("", ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, Math.Max(Len(cRec), 1), cRec))
+                    cmd.Parameters.Append(cmd.CreateParameter("", ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, Math.Max(Len(cFld), 1), cFld))
                 Case "N"
                     ' Val takes the leading number only; non-numeric or empty text gives 0.
-                    cmd.Parameters.Append(cmd.CreateParameter("", ADODB.DataTypeEnum.adDouble, ADODB.ParameterDirectionEnum.adParamInput, 0, Val(If(cRec, ""))))
+                    cmd.Parameters.Append(cmd.CreateParameter("", ADODB.DataTypeEnum.adDouble, ADODB.ParameterDirectionEnum.adParamInput, 0, Val(If(cFld, ""))))
                 Case "D"
-                    cmd.Parameters.Append(cmd.CreateParameter("", ADODB.DataTypeEnum.adDate, ADODB.ParameterDirectionEnum.adParamInput, 0, parseDbDate(cRec)))
+                    cmd.Parameters.Append(cmd.CreateParameter("", ADODB.DataTypeEnum.adDate, ADODB.ParameterDirectionEnum.adParamInput, 0, parseDbDate(cFld)))
                 Case Else
-                    cRec = If(cRec, "")
-                    cmd.Parameters.Append(cmd.CreateParameter("", ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, Math.Max(Len(cRec), 1), cRec))
+                    cFld = If(cFld, "")
+                    cmd.Parameters.Append(cmd.CreateParameter("", ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, Math.Max(Len(cFld), 1), cFld))
             End Select
             tString = tString & "?"
             If c1 < rlimit Then

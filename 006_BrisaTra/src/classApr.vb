@@ -1041,9 +1041,9 @@ ErrorHandler:
                 CloseComPort()
                 m_PortOpen = False
                 Dim timerWait As Single
-                timerWait = Timer + 0.005
+                timerWait = DateAndTime.Timer + 0.005
                 Do
-                Loop While Timer < timerWait
+                Loop While DateAndTime.Timer < timerWait
             End If
         End Set
     End Property
@@ -1112,7 +1112,7 @@ ErrorHandler:
         Dim iStatus As Short
         Dim timerWait As Integer
 
-        timerWait = Timer + +Timeout
+        timerWait = DateAndTime.Timer + +Timeout
 
         iStatus = -1 'In progress
         ' The flag is cleared here, so a Cancel made before this wait started does not end it.
@@ -1134,9 +1134,9 @@ ErrorHandler:
             ' so a long transfer that keeps reporting progress does not time out.
             If Timeout Then
                 If m_bTaskStatusChanged Then
-                    timerWait = Timer + Timeout
+                    timerWait = DateAndTime.Timer + Timeout
                 Else
-                    If Timer > timerWait Then
+                    If DateAndTime.Timer > timerWait Then
                         Return deErrorConstants.deTimeout
                     End If
                 End If

@@ -356,12 +356,12 @@ Public Class classAprTaskMode
     Private Function SendCommand(MsgSent As String, MsgExpected As String) As Boolean
         'returns TRUE if the message from the reader = message expected
         Dim MsgReceived As Boolean = False, T As Integer
-        T = CInt(Timer + 20)
+        T = CInt(DateAndTime.Timer + 20)
         ' Cleared before writing so a reply left over from the previous command cannot be matched.
         ListBox1.Items.Clear()
         SerialPort1.Write(MsgSent)
         System.Threading.Thread.Sleep(200)
-        While (Timer < T) And (Not MsgReceived)
+        While (DateAndTime.Timer < T) And (Not MsgReceived)
             ' Keeps the form responsive while frames arrive on the port thread.
             Application.DoEvents()
             If (ListBox1.Items.Count > 0) And (MsgExpected <> "") Then

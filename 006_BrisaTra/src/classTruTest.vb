@@ -416,7 +416,7 @@ NextRecord:
     ' Stop1 is an Integer, so the deadline is Timer plus TimeOut rounded to a whole second. With
     ' TimeOut 0 the loop may not run at all, and the 200 ms sleep is the only wait for a reply.
     ' With no expected text, the loop always runs to the deadline.
-    Stop1 = Timer + TimeOut
+    Stop1 = DateAndTime.Timer + TimeOut
 
     ' After clearing, SelectedItem is Nothing until a reply arrives. Nothing compares equal to "",
     ' which the callers' <> "" checks treat as no reply.
@@ -424,7 +424,7 @@ NextRecord:
 
     SerialPort1.Write("{" & MsgSent & "}" & vbCr)
     System.Threading.Thread.Sleep(200)
-    Do While Timer < Stop1 And Not SendCommand
+    Do While DateAndTime.Timer < Stop1 And Not SendCommand
       Application.DoEvents()
       If MsgExpected <> "" Then SendCommand = (ListBox1.SelectedItem = MsgExpected)
     Loop

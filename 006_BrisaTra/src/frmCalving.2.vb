@@ -223,7 +223,7 @@ Partial Public Class frmCalving
         ' first save.
         If Table_Name = "" Then
 
-            Table_Name = TableName()
+            Table_Name = TableName
             ServiceYearStart = Set_ServiceYearStart()
             Call Initialise_Gestation()
             Call Initialise_Groups()

@@ -6,6 +6,7 @@ Partial Class frmMenu
     Friend WithEvents ToolStripMenuItemImportFromNMR As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuItemContactDetails As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuItemImportFromDovecote As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItemImportFromTaldeTix As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents TSM_UseLegacy As System.Windows.Forms.ToolStripMenuItem
 End Class

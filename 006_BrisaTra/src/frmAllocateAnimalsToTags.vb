@@ -1,0 +1,7 @@
+''' <summary>
+''' Allocate Animals To Tags.
+''' </summary>
+Public Class frmAllocateAnimalsToTags
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,7 @@
+''' <summary>
+''' Archive.
+''' </summary>
+Public Class frmArchive
+    Inherits System.Windows.Forms.Form
+
+End Class

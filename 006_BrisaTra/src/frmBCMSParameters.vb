@@ -1,0 +1,7 @@
+''' <summary>
+''' BCMS Parameters.
+''' </summary>
+Public Class frmBCMSParameters
+    Inherits System.Windows.Forms.Form
+
+End Class

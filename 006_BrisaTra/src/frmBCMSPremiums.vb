@@ -1,0 +1,7 @@
+''' <summary>
+''' BCMS Premiums.
+''' </summary>
+Public Class frmBCMSPremiums
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,7 @@
+''' <summary>
+''' Backup.
+''' </summary>
+Public Class frmBackup
+    Inherits System.Windows.Forms.Form
+
+End Class

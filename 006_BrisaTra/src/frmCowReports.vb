@@ -1,0 +1,7 @@
+''' <summary>
+''' Cow Reports.
+''' </summary>
+Public Class frmCowReports
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,7 @@
+''' <summary>
+''' Culling.
+''' </summary>
+Public Class frmCulling
+    Inherits System.Windows.Forms.Form
+
+End Class

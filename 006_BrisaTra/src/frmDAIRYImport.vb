@@ -1,0 +1,7 @@
+''' <summary>
+''' Import from DAIRYdata.
+''' </summary>
+Public Class frmDAIRYImport
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,7 @@
+''' <summary>
+''' Daily Milk.
+''' </summary>
+Public Class frmDailyMilk
+    Inherits System.Windows.Forms.Form
+
+End Class

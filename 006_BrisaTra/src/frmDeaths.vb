@@ -1,0 +1,7 @@
+''' <summary>
+''' Deaths.
+''' </summary>
+Public Class frmDeaths
+    Inherits System.Windows.Forms.Form
+
+End Class

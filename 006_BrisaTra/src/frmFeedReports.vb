@@ -1,0 +1,7 @@
+''' <summary>
+''' Feed Reports.
+''' </summary>
+Public Class frmFeedReports
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,7 @@
+''' <summary>
+''' Fostering.
+''' </summary>
+Public Class frmFostering
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,7 @@
+''' <summary>
+''' Graphics Animal Curves.
+''' </summary>
+Public Class frmGraphicsAnimalCurves
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,7 @@
+''' <summary>
+''' Graphics By Calving Date.
+''' </summary>
+Public Class frmGraphicsByCalvingDate
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,7 @@
+''' <summary>
+''' Graphics By Calving Month.
+''' </summary>
+Public Class frmGraphicsByCalvingMonth
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,7 @@
+''' <summary>
+''' Graphics Fertility Based.
+''' </summary>
+Public Class frmGraphicsFertilityBased
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,7 @@
+''' <summary>
+''' Graphics Milk Yields.
+''' </summary>
+Public Class frmGraphicsMilkYields
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,7 @@
+''' <summary>
+''' Import Tag Bucket.
+''' </summary>
+Public Class frmImportTagBucket
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,7 @@
+''' <summary>
+''' Internal Transfer.
+''' </summary>
+Public Class frmInternalTransfer
+    Inherits System.Windows.Forms.Form
+
+End Class

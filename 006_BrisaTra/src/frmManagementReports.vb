@@ -1,0 +1,7 @@
+''' <summary>
+''' Management Reports.
+''' </summary>
+Public Class frmManagementReports
+    Inherits System.Windows.Forms.Form
+
+End Class

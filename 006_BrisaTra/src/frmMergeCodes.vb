@@ -1,0 +1,7 @@
+''' <summary>
+''' Merge Codes.
+''' </summary>
+Public Class frmMergeCodes
+    Inherits System.Windows.Forms.Form
+
+End Class

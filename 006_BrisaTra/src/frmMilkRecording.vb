@@ -1,0 +1,7 @@
+''' <summary>
+''' Milk Recording.
+''' </summary>
+Public Class frmMilkRecording
+    Inherits System.Windows.Forms.Form
+
+End Class

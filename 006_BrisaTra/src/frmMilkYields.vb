@@ -1,0 +1,7 @@
+''' <summary>
+''' Milk Yields.
+''' </summary>
+Public Class frmMilkYields
+    Inherits System.Windows.Forms.Form
+
+End Class

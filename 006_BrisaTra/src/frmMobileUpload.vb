@@ -1,0 +1,7 @@
+''' <summary>
+''' Mobile Upload.
+''' </summary>
+Public Class frmMobileUpload
+    Inherits System.Windows.Forms.Form
+
+End Class

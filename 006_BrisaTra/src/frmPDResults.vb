@@ -1,0 +1,7 @@
+''' <summary>
+''' PD Results.
+''' </summary>
+Public Class frmPDResults
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,70 @@
+Partial Public Class frmParameters
+
+    ''' <summary>
+    ''' Offers to save unsaved changes (Check_Save). True keeps the form open: the user chose
+    ''' Cancel, or the save found an error and left Save_Flag set.
+    ''' </summary>
+    Private Function Save_It(ByRef Save_Flag As Boolean) As Boolean
+        Dim Response As Short
+
+        Response = Check_Save(Save_Flag)
+        If Response = MsgBoxResult.Yes Then
+            Call ButtonSave_Click(ButtonSave, New System.EventArgs())
+            If Save_Flag Then Response = MsgBoxResult.Cancel
+        End If
+        Save_It = (Response = MsgBoxResult.Cancel)
+
+    End Function
+
+    ''' <summary>
+    ''' Lists the businesses calf records can go to after "(Please Select)", one item per business
+    ''' number up to the highest in use (blank where a number is free), so that an item's index is
+    ''' its business number, the value saved as [Calf Business Number].
+    ''' </summary>
+    Private Sub Get_BusinessList()
+        Dim BusinessDB As String
+        Dim cnBus As New ADODB.Connection
+        Dim Business As New ADODB.Recordset
+
+        ComboBoxBusiness.Items.Clear()
+        ComboBoxBusiness.Items.Add("(Please Select)")
+        For BusCnt As Short = 1 To mxBusNo
+            BusinessDB = DATA_PATH & "BUS" & CStr(BusCnt) & "\" & PRODUCT & ".MDB"
+            If My.Computer.FileSystem.FileExists(BusinessDB) Then
+                Do While ComboBoxBusiness.Items.Count < BusCnt
+                    ComboBoxBusiness.Items.Add("")
+                Loop
+                cnBus.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & BusinessDB, "", "", -1)
+                Business.Open("SELECT * FROM [Business Parameters]", cnBus, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly, -1)
+                ComboBoxBusiness.Items.Add(Trim(Business.Fields("Business Name").Value))
+                Business.Close()
+                cnBus.Close()
+            End If
+        Next
+
+    End Sub
+
+    ''' <summary>
+    ''' Lists the location codes of the business chosen in ComboBoxBusiness, as Load_Codes lists
+    ''' them (description padded to 70, then the code), after "(Please Select)".
+    ''' </summary>
+    Private Sub Get_LocationList()
+        Dim BusinessDB As String = DATA_PATH & "BUS" & CStr(ComboBoxBusiness.SelectedIndex) & "\" & PRODUCT & ".MDB"
+        Dim cnBus As New ADODB.Connection
+        Dim Codes As New ADODB.Recordset
+
+        ComboBoxDefaultLocation.Items.Clear()
+        ComboBoxDefaultLocation.Items.Add("(Please Select)")
+        If ComboBoxBusiness.SelectedIndex < 1 OrElse Not My.Computer.FileSystem.FileExists(BusinessDB) Then Exit Sub
+        cnBus.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & BusinessDB, "", "", -1)
+        Codes.Open("SELECT * FROM [Location Codes] ORDER BY [Code] ASC", cnBus, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly, -1)
+        Do While Not Codes.EOF
+            If Codes.Fields("Omit from Occurrences").Value = 0 Then ComboBoxDefaultLocation.Items.Add(LSet(Codes.Fields("Desc").Value, 70) & Codes.Fields("Code").Value)
+            Codes.MoveNext()
+        Loop
+        Codes.Close()
+        cnBus.Close()
+
+    End Sub
+
+End Class

@@ -1,0 +1,7 @@
+''' <summary>
+''' Period End.
+''' </summary>
+Public Class frmPeriodEnd
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,7 @@
+''' <summary>
+''' Pharmacy.
+''' </summary>
+Public Class frmPharmacy
+    Inherits System.Windows.Forms.Form
+
+End Class

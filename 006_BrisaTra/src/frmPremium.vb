@@ -1,0 +1,7 @@
+''' <summary>
+''' Premium.
+''' </summary>
+Public Class frmPremium
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,7 @@
+''' <summary>
+''' Reader Setup.
+''' </summary>
+Public Class frmReaderSetup
+    Inherits System.Windows.Forms.Form
+
+End Class

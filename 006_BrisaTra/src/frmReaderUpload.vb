@@ -1,0 +1,7 @@
+''' <summary>
+''' Reader Upload.
+''' </summary>
+Public Class frmReaderUpload
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,7 @@
+''' <summary>
+''' Restore.
+''' </summary>
+Public Class frmRestore
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,7 @@
+''' <summary>
+''' Sales Returns.
+''' </summary>
+Public Class frmSalesReturns
+    Inherits System.Windows.Forms.Form
+
+End Class

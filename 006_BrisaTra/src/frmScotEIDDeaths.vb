@@ -1,0 +1,7 @@
+''' <summary>
+''' Scot EID Deaths.
+''' </summary>
+Public Class frmScotEIDDeaths
+    Inherits System.Windows.Forms.Form
+
+End Class

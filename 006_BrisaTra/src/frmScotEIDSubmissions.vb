@@ -1,0 +1,7 @@
+''' <summary>
+''' Scot EID Submissions.
+''' </summary>
+Public Class frmScotEIDSubmissions
+    Inherits System.Windows.Forms.Form
+
+End Class

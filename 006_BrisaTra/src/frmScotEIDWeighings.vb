@@ -1,0 +1,7 @@
+''' <summary>
+''' Scot EID Weighings.
+''' </summary>
+Public Class frmScotEIDWeighings
+    Inherits System.Windows.Forms.Form
+
+End Class

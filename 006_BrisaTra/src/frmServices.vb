@@ -1,0 +1,7 @@
+''' <summary>
+''' Services.
+''' </summary>
+Public Class frmServices
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,7 @@
+''' <summary>
+''' Startup Checks.
+''' </summary>
+Public Class frmStartupChecks
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,7 @@
+''' <summary>
+''' Undo.
+''' </summary>
+Public Class frmUndo
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,7 @@
+''' <summary>
+''' Verify Animals.
+''' </summary>
+Public Class frmVerifyAnimals
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,7 @@
+''' <summary>
+''' Weaning.
+''' </summary>
+Public Class frmWeaning
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,7 @@
+''' <summary>
+''' Weekly Reports.
+''' </summary>
+Public Class frmWeeklyReports
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,7 @@
+''' <summary>
+''' Weighings.
+''' </summary>
+Public Class frmWeighings
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,7 @@
+''' <summary>
+''' Yield Breakdowns.
+''' </summary>
+Public Class frmYieldBreakdowns
+    Inherits System.Windows.Forms.Form
+
+End Class
