@@ -1,5 +1,5 @@
 Imports System.Reflection
-Imports System.Data.OleDb
+Imports OleDb
 Imports Microsoft.Win32
 
 ''' <summary>

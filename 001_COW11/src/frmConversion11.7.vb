@@ -159,7 +159,7 @@ Partial Public Class frmConversion11
             StrSQL &= ",'" & Check_String(Table1.Fields("Sales Invoice Number").Value) & "'"
             StrSQL &= ",'" & Check_String(Table1.Fields("Grade").Value) & "'"
             StrSQL &= ",'" & Check_String(Table1.Fields("Replaced By").Value) & "'"
-            StrSQL &= ",#" & Table1.Fields("Date Replaced").Value & "#"
+            StrSQL &= ",#" & Format_Date(Table1.Fields("Date Replaced").Value) & "#"
             StrSQL &= "," & Table1.Fields("Slaughter Premium Claimed").Value
             StrSQL &= ",#" & Format_Date(CDate(Table1.Fields("Slaughter Premium Date").Value)) & "#"
             StrSQL &= "," & Table1.Fields("Slaughter Premium Value").Value
