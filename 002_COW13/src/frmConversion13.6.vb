@@ -209,7 +209,7 @@ Partial Public Class frmConversion13
             strSQL = strSQL & ",'" & Check_String(Table1.Fields("Grade").Value) & "'"
 
             strSQL = strSQL & ",'" & Check_String(Table1.Fields("Replaced By").Value) & "'"
-            strSQL = strSQL & ",#" & Table1.Fields("Date Replaced").Value & "#"
+            strSQL = strSQL & ",#" & Format_Date(Table1.Fields("Date Replaced").Value) & "#"
 
             strSQL = strSQL & "," & Table1.Fields("Slaughter Premium Claimed").Value
 
