@@ -198,6 +198,13 @@ namespace ADODB
             internal readonly List<object[]> Rows = new List<object[]>();
         }
 
+        /// <summary>Text Jet would have read as a date on writing it is read here: Mono's ISO-only parse gives way.</summary>
+        static object Raw(SqliteDataReader reader, int i)
+        {
+            try { return reader.GetValue(i); }
+            catch (FormatException) { return reader.GetString(i); }
+        }
+
         internal static Result Query(SqliteConnection conn, string jetSql, IList<object> parameters, string rowIdColumn)
         {
             var result = new Result();
@@ -217,7 +224,7 @@ namespace ADODB
                 {
                     var row = new object[reader.FieldCount];
                     for (int i = 0; i < row.Length; i++)
-                        row[i] = Typed(reader.IsDBNull(i) ? DBNull.Value : reader.GetValue(i), result.Types[i]);
+                        row[i] = Typed(reader.IsDBNull(i) ? DBNull.Value : Raw(reader, i), result.Types[i]);
                     result.Rows.Add(row);
                 }
             }
