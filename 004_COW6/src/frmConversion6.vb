@@ -1558,7 +1558,7 @@ Public Class frmConversion6
             X = X & ",'" & Check_String(Table1.Fields("Sales Invoice Number").Value) & "'"
             X = X & ",'" & Check_String(Table1.Fields("Grade").Value) & "'"
             X = X & ",'" & Check_String(Table1.Fields("Replaced By").Value) & "'"
-            X = X & ",#" & Table1.Fields("Date Replaced").Value & "#"
+            X = X & ",#" & Format_Date(Table1.Fields("Date Replaced").Value) & "#"
             X = X & "," & Table1.Fields("Prem 3 Claimed").Value
             X = X & ",#" & Format_Date(Table1.Fields("Prem 3 Date").Value) & "#"
             X = X & "," & Table1.Fields("Prem 3 Value").Value
