@@ -98,10 +98,11 @@ namespace VScanComm.Tests
         }
 
         [Fact]
-        public void WritesAnExcel2003XmlWorkbookWithNamesTypesAndRecords()
+        public void AnExcel2003XmlWorkbookHoldsNamesTypesAndRecordsAndLoadsBack()
         {
+            VScanTable table = Table();
             string file = Path.Combine(m_folder, "herd.xml");
-            Assert.True(new ExcelFile().WriteXml(file, Table()));
+            Assert.True(new ExcelFile().WriteXml(file, table));
 
             XmlDocument doc = new XmlDocument();
             doc.Load(file);
@@ -109,11 +110,23 @@ namespace VScanComm.Tests
             ns.AddNamespace("ss", "urn:schemas-microsoft-com:office:spreadsheet");
             XmlNodeList rows = doc.SelectNodes("/ss:Workbook/ss:Worksheet/ss:Table/ss:Row", ns);
             Assert.Equal(4, rows.Count);
-            Assert.Equal("Tag number", rows[0].SelectSingleNode("ss:Cell/ss:Data", ns).InnerText);
             Assert.Equal("vsid", rows[1].SelectSingleNode("ss:Cell/ss:Data", ns).InnerText);
-            XmlNode weight = rows[3].SelectNodes("ss:Cell/ss:Data", ns)[1];
-            Assert.Equal("618", weight.InnerText);
-            Assert.Equal("Number", weight.Attributes["ss:Type"].Value);
+            Assert.Equal("Number", rows[3].SelectNodes("ss:Cell/ss:Data", ns)[1].Attributes["ss:Type"].Value);
+
+            ExcelFile excel = new ExcelFile();
+            VScanTable back = null;
+            ManualResetEvent done = new ManualResetEvent(false);
+            excel.OnXlsToRecProgress += (status, msg, total, current, t) =>
+            {
+                if (status == ProgressStatus.FINISHED || status == ProgressStatus.ERROR) { back = t; done.Set(); }
+            };
+            excel.LoadRecordsFromXls(file);
+            Assert.True(done.WaitOne(20000));
+            Assert.Equal(new[] { "Tag number", "Weight", "Note" }, new[] { back.Template.GetColumnName(0), back.Template.GetColumnName(1), back.Template.GetColumnName(2) });
+            Assert.Equal(2, back.Count);
+            Assert.Equal(826000123456703L, back.GetField(1, 0));
+            Assert.Equal("618", back.GetFieldAsString(1, 1));
+            Assert.Equal("cow", back.GetFieldAsString(1, 2));
         }
     }
 }

@@ -391,8 +391,8 @@ namespace VScanComm.Database
                                 break;
                             }
                             m_newtable.Template.AddColumn();
-                            m_newtable.Template.SetColumnPropertyValue(VScanColumnProperties.Number.CP_NAME, 0, val1.ToString());
-                            m_newtable.Template.SetColumnPropertyValue(VScanColumnProperties.Number.CP_TYPE, 1, val2.ToString());
+                            m_newtable.Template.SetColumnPropertyValue(VScanColumnProperties.Number.CP_NAME, currentcolumn - 1, val1.ToString());
+                            m_newtable.Template.SetColumnPropertyValue(VScanColumnProperties.Number.CP_TYPE, currentcolumn - 1, val2.ToString());
                         }
                         /* Skip the header row and the table */
                         rowa = 3;

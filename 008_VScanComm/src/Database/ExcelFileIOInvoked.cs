@@ -1,6 +1,7 @@
 using System;
 using System.Collections.Generic;
 using System.IO;
+using System.Xml;
 
 using NPOI.HSSF.UserModel;
 using NPOI.SS.UserModel;
@@ -10,7 +11,7 @@ namespace VScanComm.Database
 {
     /// <summary>
     /// Reads and writes the workbook itself, without Excel (.xlsx as Office Open XML, any other name as
-    /// an Excel 97-2003 .xls). Keeps the index rules of ExcelFileIOInterop: the cell buffer is 1-based
+    /// an Excel 97-2003 .xls; it also reads the Excel 2003 XML that ExcelFile.WriteXml writes). Keeps the index rules of ExcelFileIOInterop: the cell buffer is 1-based
     /// after Open and 0-based after Create; the styling calls take 1-based rows and columns. Cell data
     /// reaches the sheet only in SaveData, and the file is written in Close.
     /// </summary>
@@ -21,11 +22,21 @@ namespace VScanComm.Database
         private ISheet m_worksheet;
         private object[,] myvalues;
         private bool m_isDataWritten;
+        private bool m_isOpen;
         private readonly Dictionary<string, ICellStyle> m_styles = new Dictionary<string, ICellStyle>();
 
         public void Open(string filename)
         {
             m_filename = filename;
+            m_isOpen = true;
+            char[] start = new char[256];
+            int length;
+            using (StreamReader head = new StreamReader(m_filename)) length = head.Read(start, 0, start.Length);
+            if (new string(start, 0, length).TrimStart().StartsWith("<"))
+            {
+                OpenSpreadsheetXml();
+                return;
+            }
             using (FileStream file = new FileStream(m_filename, FileMode.Open, FileAccess.Read))
             {
                 m_workbook = WorkbookFactory.Create(file);
@@ -53,6 +64,44 @@ namespace VScanComm.Database
             }
         }
 
+        /// <summary>The first worksheet of an Excel 2003 XML workbook, read into the buffer as Open does.</summary>
+        private void OpenSpreadsheetXml()
+        {
+            const string SS = "urn:schemas-microsoft-com:office:spreadsheet";
+            XmlDocument doc = new XmlDocument();
+            doc.XmlResolver = null;
+            doc.Load(m_filename);
+            XmlNamespaceManager ns = new XmlNamespaceManager(doc.NameTable);
+            ns.AddNamespace("ss", SS);
+            List<Dictionary<int, object>> rows = new List<Dictionary<int, object>>();
+            int cols = 0;
+            foreach (XmlElement row in doc.SelectNodes("/ss:Workbook/ss:Worksheet[1]/ss:Table/ss:Row", ns))
+            {
+                if (row.HasAttribute("Index", SS))
+                    while (rows.Count < int.Parse(row.GetAttribute("Index", SS)) - 1) rows.Add(new Dictionary<int, object>());
+                Dictionary<int, object> cells = new Dictionary<int, object>();
+                int col = 0;
+                foreach (XmlElement cell in row.SelectNodes("ss:Cell", ns))
+                {
+                    col = cell.HasAttribute("Index", SS) ? int.Parse(cell.GetAttribute("Index", SS)) : col + 1;
+                    XmlElement data = (XmlElement)cell.SelectSingleNode("ss:Data", ns);
+                    if (data == null) continue;
+                    double number;
+                    if (data.GetAttribute("Type", SS) == "Number" && double.TryParse(data.InnerText, System.Globalization.NumberStyles.Float, System.Globalization.CultureInfo.InvariantCulture, out number))
+                        cells[col] = number;
+                    else
+                        cells[col] = data.InnerText;
+                    cols = Math.Max(cols, col);
+                }
+                rows.Add(cells);
+            }
+
+            myvalues = (object[,])Array.CreateInstance(typeof(object), new int[] { rows.Count, cols }, new int[] { 1, 1 });
+            for (int r = 0; r < rows.Count; r++)
+                foreach (KeyValuePair<int, object> cell in rows[r])
+                    myvalues[r + 1, cell.Key] = cell.Value;
+        }
+
         private static object CellValue(ICell cell)
         {
             if (cell == null) return null;
@@ -78,6 +127,7 @@ namespace VScanComm.Database
             else
                 m_workbook = new HSSFWorkbook();
             m_worksheet = m_workbook.CreateSheet(Path.GetFileNameWithoutExtension(m_filename));
+            m_isOpen = true;
 
             myvalues = new object[rows, cols];
         }
@@ -101,7 +151,9 @@ namespace VScanComm.Database
 
         public void Close()
         {
-            if (m_workbook == null) { throw new Exception("Error occurred during closing file as Excel-format."); }
+            if (!m_isOpen) { throw new Exception("Error occurred during closing file as Excel-format."); }
+            m_isOpen = false;
+            if (m_workbook == null) return;
 
             if (m_isDataWritten)
             {
