@@ -117,7 +117,7 @@ Public Class ConversionTests
         Assert.Equal(2, Read("SELECT * FROM [Health]", ""))
         Dim Health1 = "SELECT * FROM [Health] WHERE [Animal Number] = 1"
         Assert.Equal(#12/25/2019#, Read(Health1, "Date"))
-        Assert.Equal(2.5F, Read(Health1, "Total Quantity"))
+        Assert.Equal(2.5F, Read(Health1, "Quantity"))
         Assert.Equal(#2/10/2021#, Read("SELECT * FROM [PDs]", "Calving Due"))
         ' The code tables new in version 13 are seeded from CATCODE.DAT.
         Assert.Equal(3, Read("SELECT * FROM [Disposal Reasons]", ""))
