@@ -366,7 +366,7 @@ Module basHeader10
 
         ' The tables below are read from CATCODE.DAT in exactly this order, each as a count
         ' followed by its records. Moving, adding or removing a call shifts every later table onto
-        ' the wrong data. The seven tables created above read nothing from the file and start
+        ' the wrong data. The six tables created above read nothing from the file and start
         ' empty.
         Set_Code(FNO, "Analysis Type", 1, 5)
         Set_Code(FNO, "Breed Codes", 0, 0)
