@@ -176,10 +176,10 @@ Partial Public Class frmParameters
 
 
     ''' <summary>
-    ''' Dim at class level is Private. The recordset is Nothing until assigned, so any member that
-    ''' uses it earlier fails with a NullReferenceException.
+    ''' Dim at class level is Private. The one recordset every parameter table is read and written
+    ''' through, opened and closed in turn.
     ''' </summary>
-    Dim Params As ADODB.Recordset
+    Dim Params As New ADODB.Recordset
     ''' <summary>
     ''' Starts False until set.
     ''' </summary>
