@@ -1,6 +1,3 @@
-Imports System.IO
-Imports Xunit
-
 ''' <summary>
 ''' One version-5 herd converted through the form: a bull and a cow with rows in several tables, a
 ''' drug with a batch, a ration, the old BCMS settings (registry and DAT files) and a selective

@@ -1,4 +1,3 @@
-Imports System.IO
 Imports System.Reflection
 Imports Microsoft.Win32
 
