@@ -674,6 +674,7 @@ Partial Public Class frmMenu
 
         If Not CancelFlag Then
             Start()
+            DisplayTreeView()
 
             ClassListView2.BringToFront()
             PictureBox1.BringToFront()

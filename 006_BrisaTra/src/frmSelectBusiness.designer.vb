@@ -59,6 +59,7 @@ Partial Class frmSelectBusiness
         Me.DGV_Herds.AutoGenerateColumns = False
         Me.DGV_Herds.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.DGV_Herds.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.Column1, Me.Column2, Me.Column3})
+        Me.BS_Herds.DataSource = GetType(BrisaTra.tpoHerdList)
         Me.DGV_Herds.DataSource = Me.BS_Herds
         Me.DGV_Herds.Location = New System.Drawing.Point(6, 19)
         Me.DGV_Herds.Name = "DGV_Herds"

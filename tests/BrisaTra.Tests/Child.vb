@@ -37,6 +37,7 @@ Module Child
             Case "choice"
                 SetUpBefore(DataDir)
                 Started(StartMenu(warning, New Answer("frmSelectBusiness", Sub(f As frmSelectBusiness)
+                                                                               Log.Add("listed=" & String.Join(",", f.DGV_Herds.Rows.Cast(Of DataGridViewRow).Select(Function(r) Trim(CStr(r.Cells(0).Value)) & " " & Trim(CStr(r.Cells(1).Value)))))
                                                                                f.BS_Herds.Position = 1
                                                                                f.ButtonOK.PerformClick()
                                                                            End Sub)))

@@ -91,7 +91,7 @@ Public Class StartTests
 
         Dim seen = Run("choice")
 
-        Assert.Contains("seen=frmSelectBusiness", seen)
+        Assert.Contains("listed=1 Home Farm,2 Hill Farm", seen)
         Assert.Contains("tree=Hill Farm", seen)
         Assert.Contains("business=2", seen)
     End Sub
