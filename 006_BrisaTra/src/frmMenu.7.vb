@@ -28,13 +28,13 @@ Partial Public Class frmMenu
     End Sub
 
     ''' <summary>
-    ''' Closing the main window ends the program: the business file is let go, the form size setting saved,
+    ''' Closing the main window ends the program: the business file is let go, the grid row height saved,
     ''' and the copies left in the temp folder removed.
     ''' </summary>
     Private Sub frmMenu_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         If cn.State <> 0 Then cn.Close()
         FileClose()
-        If Not cmdLine Then Set_Defaults()
+        Set_Defaults()
         CleanUp_Files()
     End Sub
 
