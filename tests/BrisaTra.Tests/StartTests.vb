@@ -31,7 +31,9 @@ Public Class StartTests
         start.EnvironmentVariables("BRISATRA_DATA") = DataDir
         start.EnvironmentVariables("BRISATRA_LOG") = log
         Using child = Process.Start(start)
-            Assert.True(child.WaitForExit(180000))
+            Dim ended = child.WaitForExit(180000)
+            If Not ended Then child.Kill()
+            Assert.True(ended)
         End Using
         Return File.ReadAllLines(log)
     End Function
