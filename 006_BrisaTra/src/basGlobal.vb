@@ -47,10 +47,3 @@ Public Module basGlobal
     End Enum
 
 End Module
-
-Namespace Global.CATTLE.APPLICATION.INTERFACES
-    ''' <summary>Stands in for the partner library's species list: the only value the code uses.</summary>
-    Public Enum SpeciesTypesEnum As Short
-        BOVINE = 1
-    End Enum
-End Namespace
