@@ -49,18 +49,32 @@ namespace VScanComm.Tests
             VScanTable result = null;
             DlRecordsError reported = DlRecordsError.NO_ERROR;
             ManualResetEvent done = new ManualResetEvent(false);
+            Thread listener = null;
             VScanDatabase database = new VScanDatabase(Link);
             database.OnDlRecordsProgress += (status, err, total, current, table) =>
             {
                 if (status != ProgressStatus.FINISHED && status != ProgressStatus.ERROR) return;
                 result = table;
                 reported = err;
+                listener = Thread.CurrentThread;
                 done.Set();
             };
             database.DownloadRecords(changedOnly);
-            done.WaitOne(10000);
+            if (!done.WaitOne(10000)) throw new TimeoutException("the download did not finish");
+            EndOfListener(listener);
             error = reported;
             return result;
+        }
+
+        /// <summary>
+        /// A transfer's end is reported from the database object's listener thread, which only afterwards
+        /// disables the driver's receive queue and ends itself; a request sent before then loses its answer.
+        /// A program handles the event on its own thread and lets the handler return, so this waits for the
+        /// listener to end before the next request.
+        /// </summary>
+        public static void EndOfListener(Thread eventThread)
+        {
+            if (eventThread != Thread.CurrentThread && !eventThread.Join(5000)) throw new TimeoutException("the listener did not end");
         }
 
         public override void Dispose()

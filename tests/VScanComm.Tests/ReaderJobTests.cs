@@ -163,13 +163,15 @@ namespace VScanComm.Tests
                 Assert.Equal(ProgressStatus.FINISHED, uploaded);
 
                 VScanTemplate downloaded = null;
+                Thread listener = null;
                 ManualResetEvent done = new ManualResetEvent(false);
                 database.OnDlTemplatesProgress += (status, err, total, current, t) =>
                 {
-                    if (status == ProgressStatus.FINISHED || status == ProgressStatus.ERROR) { downloaded = t; done.Set(); }
+                    if (status == ProgressStatus.FINISHED || status == ProgressStatus.ERROR) { downloaded = t; listener = Thread.CurrentThread; done.Set(); }
                 };
                 database.DownloadTemplates();
                 Assert.True(done.WaitOne(10000));
+                Reader.EndOfListener(listener);
                 Assert.Equal("CALVES    ", downloaded.Name);
                 Assert.Equal(3, downloaded.Count);
                 Assert.Equal("Birth weight", downloaded.GetColumnName(1));
