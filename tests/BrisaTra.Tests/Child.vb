@@ -57,6 +57,16 @@ Module Child
             Case "start"
                 SetUpBefore(DataDir)
                 Started(StartMenu(warning))
+            Case "convert"
+                SetUpBefore(DataDir)
+                StartMenu(warning, New Answer("MessageBoxForm", "Yes"),
+                          New Answer("frmConversion", Sub(f As frmConversion)
+                                                          f.ButtonStart.PerformClick()
+                                                          ' Written now: the program ends once the conversion closes.
+                                                          Log.AddRange(Answers.Current.Seen.Select(Function(s) "seen=" & s))
+                                                          Write()
+                                                      End Sub),
+                          New Answer("MessageBoxForm", "OK"))
             Case "expired"
                 SetUpBefore(DataDir, Today.AddMonths(-1))
                 Started(StartMenu(New Answer("MessageBoxForm", "OK"),
