@@ -1,7 +1,7 @@
 ''' <summary>
 ''' Converts the open business's database, older than version 14, to the current layout
 ''' (Run_Conversion shows it modally and restarts the program when it returns OK). Its copy
-''' routines are in frmConversion.vb, frmConversion.2.vb and frmConversion.4.vb to .7.vb.
+''' routines are in frmConversion.vb, frmConversion.2.vb and frmConversion.4.vb to .8.vb.
 ''' </summary>
 Partial Public Class frmConversion
     Inherits System.Windows.Forms.Form
@@ -61,6 +61,7 @@ Partial Public Class frmConversion
         Update_Records("Calf Records")
 
         Update_ActionList()
+        Update_AgeBands()
         Update_AnilogHistory()
         Update_AnilogNewTags()
         Update_AnilogTagBucket()
@@ -71,11 +72,15 @@ Partial Public Class frmConversion
         Update_Calvings()
         Update_Codes()
         Update_DailyMilk()
+        Update_DisposalReasons()
         Update_EmailParameters()
         Update_FeedAnalysis()
         Update_FeedBudgets()
         Update_FeedParameters()
         Update_FeedPlan()
+        Update_FeedPlanDetails()
+        Update_FeedPlanGroups()
+        Update_FeedPrices()
         Update_Feeds()
         Update_FeedStatistics()
         Update_FeedUsage()

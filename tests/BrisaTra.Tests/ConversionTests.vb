@@ -42,6 +42,7 @@ Partial Public Class StartTests
         AddRow(db, "Calvings", "[Animal Number]=2", "[Date]=#02/01/2020#", "[Bull Used]=1", "[Calf 1 Tag]='UK3'")
         AddRow(db, "Services", "[Animal Number]=2", "[Date]=#04/25/2020#", "[Bull Used]=1")
         AddRow(db, "Health", "[Animal Number]=2", "[Date]=#12/25/2019#", "[Health Code]='MAST'", "[Comment]='Left fore'")
+        AddRow(db, "Feed Prices", "[Feed Code]='HAY'", "[Date]=#06/01/2020#", "[Price]=120.5")
 
         Dim seen = Run("convert")
 
@@ -60,6 +61,24 @@ Partial Public Class StartTests
         Assert.Equal({"2", "1", "25/04/2020"}, {CStr(service("Animal Number")), CStr(service("Bull Used")), Format(service("Date"), "dd/MM/yyyy")})
         Dim health = Query(db, "SELECT * FROM [Health]").Rows(0)
         Assert.Equal({"2", "MAST", "Left fore", "25/12/2019"}, {CStr(health("Animal Number")), Trim(health("Health Code")), Trim(health("Comment")), Format(health("Date"), "dd/MM/yyyy")})
+        Dim price = Query(db, "SELECT * FROM [Feed Prices]").Rows(0)
+        Assert.Equal({"HAY", "01/06/2020", "120.5"}, {Trim(price("Feed Code")), Format(price("Date"), "dd/MM/yyyy"), CStr(price("Price"))})
+    End Sub
+
+    ''' <summary>Before version 12 pregnancy diagnoses sit on the Services rows: they become PDs rows and the cow's Last PD.</summary>
+    <Fact>
+    Public Sub Version11File_PDsComeFromTheServices()
+        Dim db = MakeVersion13()
+        Execute(db, "UPDATE [Business Parameters] SET [Version Number] = 11", "DROP TABLE [PDs]", "DROP TABLE [Notifications]")
+        AddRow(db, "Cow Records", "[Animal Number]=2", "[Times Served]=1", "[Last Served]=#04/25/2020#")
+        AddRow(db, "Services", "[Animal Number]=2", "[Date]=#04/25/2020#", "[PD Date]=#06/09/2020#", "[PD Result]=1")
+
+        Assert.Contains("seen=Conversion Complete.", Run("convert"))
+
+        Dim pd = Query(db, "SELECT * FROM [PDs]").Rows(0)
+        Assert.Equal({"2", "1", "45", "283", "02/02/2021"}, {CStr(pd("Animal Number")), CStr(pd("PD Result")), CStr(pd("Age of Foetus")), CStr(pd("Gestation")), Format(pd("Calving Due"), "dd/MM/yyyy")})
+        Dim cow = Query(db, "SELECT * FROM [Cow Records]").Rows(0)
+        Assert.Equal({"09/06/2020", "02/02/2021"}, {Format(cow("Last PD"), "dd/MM/yyyy"), Format(cow("Calving Due"), "dd/MM/yyyy")})
     End Sub
 
 End Class
