@@ -217,7 +217,7 @@ Partial Public Class frmConversion
             ' and the default date are written.
             If MilkFlag Or Version_Number > 7 Then
                 SQL1 &= ",'" & Check_String(Table1.Fields("Replaced By").Value) & "'"
-                SQL1 &= ",#" & Table1.Fields("Date Replaced").Value & "#"
+                SQL1 &= ",#" & Format_Date(Table1.Fields("Date Replaced").Value) & "#"
             Else
                 SQL1 &= ",'" & Space(20) & "',#01/01/1980#"
             End If

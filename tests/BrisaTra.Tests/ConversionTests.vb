@@ -38,7 +38,7 @@ Partial Public Class StartTests
                 "UPDATE [BES Parameters] SET [ScotEID Username] = 'scot1'",
                 "INSERT INTO [Breed Codes] ([Code],[Desc],[Omit from Occurrences]) VALUES ('XX    ','Cross',0)")
         AddRow(db, "Bull Records", "[Animal Number]=1", "[Ear Number]='B1'")
-        AddRow(db, "Cow Records", "[Animal Number]=2", "[Ear Number]='C2'", "[Name]='Daisy'", "[Date of Birth]=#03/04/2015#")
+        AddRow(db, "Cow Records", "[Animal Number]=2", "[Ear Number]='C2'", "[Name]='Daisy'", "[Date of Birth]=#03/04/2015#", "[Date Replaced]=#03/05/2018#")
         AddRow(db, "Calvings", "[Animal Number]=2", "[Date]=#02/01/2020#", "[Bull Used]=1", "[Calf 1 Tag]='UK3'")
         AddRow(db, "Services", "[Animal Number]=2", "[Date]=#04/25/2020#", "[Bull Used]=1")
         AddRow(db, "Health", "[Animal Number]=2", "[Date]=#12/25/2019#", "[Health Code]='MAST'", "[Comment]='Left fore'")
@@ -54,7 +54,7 @@ Partial Public Class StartTests
         Assert.Equal("Cross", Trim(Query(db, "SELECT * FROM [Breed Codes] WHERE [Code] = 'XX    '").Rows(0)("Desc")))
         Assert.Equal("B1", Trim(Query(db, "SELECT * FROM [Bull Records]").Rows(0)("Ear Number")))
         Dim cow = Query(db, "SELECT * FROM [Cow Records]").Rows(0)
-        Assert.Equal({"2", "Daisy", "04/03/2015"}, {CStr(cow("Animal Number")), Trim(cow("Name")), Format(cow("Date of Birth"), "dd/MM/yyyy")})
+        Assert.Equal({"2", "Daisy", "04/03/2015", "05/03/2018"}, {CStr(cow("Animal Number")), Trim(cow("Name")), Format(cow("Date of Birth"), "dd/MM/yyyy"), Format(cow("Date Replaced"), "dd/MM/yyyy")})
         Dim calving = Query(db, "SELECT * FROM [Calvings]").Rows(0)
         Assert.Equal({"2", "1", "UK3", "01/02/2020"}, {CStr(calving("Animal Number")), CStr(calving("Bull Used")), Trim(calving("Calf 1 Tag")), Format(calving("Date"), "dd/MM/yyyy")})
         Dim service = Query(db, "SELECT * FROM [Services]").Rows(0)
