@@ -86,12 +86,13 @@ namespace Microsoft.SqlServer.Management.Smo
             using (var command = connection.CreateCommand()) { command.CommandText = sql; command.ExecuteNonQuery(); }
         }
 
-        internal static List<object[]> Query(SqliteConnection connection, string sql)
+        internal static List<object[]> Query(SqliteConnection connection, string sql, params object[] values)
         {
             var rows = new List<object[]>();
             using (var command = connection.CreateCommand())
             {
                 command.CommandText = sql;
+                foreach (object value in values) command.Parameters.Add(new SqliteParameter { Value = value });
                 using (var reader = command.ExecuteReader())
                     while (reader.Read())
                     {
@@ -151,7 +152,7 @@ namespace Microsoft.SqlServer.Management.Smo
             var table = new Table(database, name);
             database.Run(c =>
             {
-                string sql = (string)Database.Query(c, "SELECT sql FROM sqlite_master WHERE type = 'table' AND name = '" + name.Replace("'", "''") + "'")[0][0];
+                string sql = (string)Database.Query(c, "SELECT sql FROM sqlite_master WHERE type = 'table' AND name = ?", name)[0][0];
                 Match key = Regex.Match(sql, @"CONSTRAINT\s+\[([^\]]+)\]\s+PRIMARY\s+KEY", RegexOptions.IgnoreCase);
                 var primaryKey = new Index(table, key.Success ? key.Groups[1].Value : "PK_" + name) { IndexKeyType = IndexKeyType.DriPrimaryKey };
                 // table_info rows: cid, name, type, notnull, dflt_value, pk (place in the key, 0 if none)
