@@ -156,13 +156,11 @@ namespace System.IO.Ports
         public void Write(byte[] buffer, int offset, int count)
         {
             if (!IsOpen) throw new InvalidOperationException("The port is closed.");
-            byte[] data = new byte[count];
-            Array.Copy(buffer, offset, data, 0, count);
             int done = 0;
             while (done < count)
             {
                 byte[] rest = new byte[count - done];
-                Array.Copy(data, done, rest, 0, rest.Length);
+                Array.Copy(buffer, offset + done, rest, 0, rest.Length);
                 int n = (int)write(m_fd, rest, (IntPtr)rest.Length);
                 if (n <= 0) throw new IOException("Write to " + PortName + " failed (errno " + Marshal.GetLastWin32Error() + ")");
                 done += n;
