@@ -154,7 +154,7 @@ namespace ADODB
 
             var single = SingleTable.Match(sql);
             table = single.Success && LockType != LockTypeEnum.adLockReadOnly && LockType != LockTypeEnum.adLockUnspecified ? single.Groups[1].Value.Trim('[', ']') : null;
-            if (table != null) sql = sql.Substring(0, single.Index) + System.Text.RegularExpressions.Regex.Replace(single.Value, @"^\s*SELECT\s+\*", "SELECT _rowid_ AS " + RowId + ", *", System.Text.RegularExpressions.RegexOptions.IgnoreCase) + sql.Substring(single.Index + single.Length);
+            if (table != null) sql = System.Text.RegularExpressions.Regex.Replace(sql, @"^\s*SELECT\s+\*", "SELECT _rowid_ AS " + RowId + ", *", System.Text.RegularExpressions.RegexOptions.IgnoreCase);
             Data = Jet.Query(conn.Open_(), sql, parameters, RowId);
             rowIdIndex = table != null ? 0 : -1;
             pos = 0;
