@@ -48,7 +48,7 @@ Public Class Converted
         Db.Close()
         Business2 = File.ReadAllBytes(Data & "BUS2/DAIRY.MDB")
 
-        Messages = Run(New COW6.frmConversion6, Data, GetType(COW6.frmConversion6).Assembly.GetType("COW6.basHeader10"))
+        Messages = Run(New COW6.frmConversion6, Data, GetType(COW6.basHeader10))
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -180,7 +180,7 @@ Public Class MissingFilesTests
         SetKey("Software\\VB and VBA Program Settings\\Solrevo\\DAIRYdata", "Calf Premium 1", Nothing)
         Directory.CreateDirectory(Data & "BUS1")
         Version5.Create(Data & "BUS1/DAIRY.MDB")
-        Assert.Equal({"Conversion Complete."}, Run(New COW6.frmConversion6, Data, GetType(COW6.frmConversion6).Assembly.GetType("COW6.basHeader10")))
+        Assert.Equal({"Conversion Complete."}, Run(New COW6.frmConversion6, Data, GetType(COW6.basHeader10)))
         Dim B = Rows(Data & "BUS1/DAIRY.MDB", "SELECT * FROM [BCMS Parameters]").Single()
         Assert.Equal({0S, 0S, 1S}, {B("Last Movement Number"), B("Method Used"), B("Automatically Send Valid Files")})
         Assert.Equal(Today, B("Last Premium Claimed"))
@@ -192,7 +192,7 @@ Public Class MissingFilesTests
         Dim Data As String = NewData("nodriver")
         Directory.CreateDirectory(Data & "BUS1")
         Version5.Create(Data & "BUS1/DAIRY.MDB")
-        Assert.Throws(Of FileNotFoundException)(Sub() Run(New COW6.frmConversion6, Data, GetType(COW6.frmConversion6).Assembly.GetType("COW6.basHeader10")))
+        Assert.Throws(Of FileNotFoundException)(Sub() Run(New COW6.frmConversion6, Data, GetType(COW6.basHeader10)))
         Assert.Equal(5S, Rows(Data & "BUS1/DAIRY.MDB", "SELECT * FROM [Business Parameters]").Single()("Version Number"))
     End Sub
 
