@@ -227,8 +227,7 @@ Partial Public Class frmConversion13
             S = S & ",'" & Check_String(Table1.Fields("Electronic Tag").Value & "") & "'"
             S = S & "," & Table1.Fields("Sequence").Value
             S = S & ",'" & Check_String(Table1.Fields("Sub Type").Value & "") & "'"
-            ' Group is always written as 0 and is not read from the old table.
-            S = S & ",0"
+            S = S & "," & Table1.Fields("Group").Value
             For I = 1 To 4
                 S = S & ",'" & Check_String(Table1.Fields("Data" & Str(I)).Value & "") & "'"
             Next I
@@ -255,8 +254,9 @@ Partial Public Class frmConversion13
             S = S & " VALUES ('" & Check_String(Table1.Fields("Electronic Tag").Value & "") & "'"
             S = S & ",'" & Check_String(Table1.Fields("Official Tag").Value & "") & "'"
             S = S & ",'" & Check_String(Table1.Fields("Ear Number").Value & "") & "'"
-            ' Date of Birth, Sex, Breed and Group are filled with fixed defaults.
-            S = S & ",#01/01/1980#,' ','" & Space(6) & "',0"
+            S = S & ",#" & Format_Date(Table1.Fields("Date of Birth").Value) & "#"
+            S = S & ",'" & Check_String(Table1.Fields("Sex").Value & "") & "'"
+            S = S & ",'" & Check_String(Table1.Fields("Breed").Value & "") & "'," & Table1.Fields("Group").Value
             S = S & ",'" & Check_String(Table1.Fields("Comment").Value & "") & "')"
             cn.Execute(S)
             Call Update_ProgressBar()

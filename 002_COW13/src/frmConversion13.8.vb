@@ -111,7 +111,7 @@ Partial Public Class frmConversion13
             Sql &= ",#" & Format_Date(Table1.Fields("Date").Value) & "#"
             Sql &= "," & Table1.Fields("Sequence").Value
             Sql &= ",'" & Table1.Fields("Moved From").Value & "','" & Table1.Fields("Moved To").Value & "'"
-            Sql &= ",'" & Space(6) & "','" & Space(15) & "'"
+            Sql &= ",'" & Table1.Fields("Haulier").Value & "','" & Check_String(Table1.Fields("Vehicle Number").Value) & "'"
             Sql &= "," & Table1.Fields("Registered").Value & ",'" & Check_String(Table1.Fields("Comment").Value) & "')"
             cn.Execute(Sql)
             Update_ProgressBar()
@@ -166,8 +166,8 @@ Partial Public Class frmConversion13
             Sql &= ",#" & Format_Date(Table1.Fields("Date").Value) & "#"
             Sql &= "," & Table1.Fields("Sequence").Value
             Sql &= ",'" & Table1.Fields("Health Code").Value & "'"
-            Sql &= ",'" & Table1.Fields("Drug Code").Value & "'," & Table1.Fields("Quantity").Value & ",1"
-            Sql &= "," & Table1.Fields("Quantity").Value
+            Sql &= ",'" & Table1.Fields("Drug Code").Value & "'," & Table1.Fields("Quantity").Value
+            Sql &= "," & Table1.Fields("Duration").Value & "," & Table1.Fields("Total Quantity").Value
             Sql &= "," & Table1.Fields("Cost").Value
             Sql &= "," & Table1.Fields("Batch ID").Value
             Sql &= ",'" & Check_String(Table1.Fields("Batch Number").Value) & "'"

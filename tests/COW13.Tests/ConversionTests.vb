@@ -98,9 +98,13 @@ Public Class ConversionTests
                "[Times Served]=1", "[Last Served]=#05/01/2020#", "[Date Replaced]=#03/05/2018#")
         AddRow("Cow Records", "[Animal Number]=2", "[Ear Number]='UK2'")
         AddRow("Calvings", "[Animal Number]=1", "[Calf 2 ID]=NULL", "[Calf 1 Tag]='UK3'")
-        AddRow("Health", "[Animal Number]=1", "[Date]=#12/25/2019#", "[Quantity]=2.5")
+        AddRow("Health", "[Animal Number]=1", "[Date]=#12/25/2019#", "[Quantity]=2.5", "[Duration]=3", "[Total Quantity]=7.5")
         AddRow("Health", "[Animal Number]=2", "[Sequence]=1")
         AddRow("PDs", "[Animal Number]=1", "[Calving Due]=#02/10/2021#")
+        ' Columns a version-12 file already holds (from version 11) are copied, not reset.
+        AddRow("Groups", "[Animal Number]=1", "[Haulier]='HAUL'", "[Vehicle Number]='AB12 CDE'")
+        AddRow("Anilog History", "[Group]=2")
+        AddRow("Anilog New Tags", "[Date of Birth]=#04/03/2015#", "[Sex]='F'", "[Breed]='HF'", "[Group]=4")
 
         Convert()
 
@@ -117,7 +121,11 @@ Public Class ConversionTests
         Assert.Equal(2, Read("SELECT * FROM [Health]", ""))
         Dim Health1 = "SELECT * FROM [Health] WHERE [Animal Number] = 1"
         Assert.Equal(#12/25/2019#, Read(Health1, "Date"))
-        Assert.Equal(2.5F, Read(Health1, "Quantity"))
+        Assert.Equal({2.5F, 3S, 7.5F}, {Read(Health1, "Quantity"), Read(Health1, "Duration"), Read(Health1, "Total Quantity")})
+        Assert.Equal({"HAUL", "AB12 CDE"}, {Read("SELECT * FROM [Groups]", "Haulier"), Read("SELECT * FROM [Groups]", "Vehicle Number")})
+        Assert.Equal(2S, Read("SELECT * FROM [Anilog History]", "Group"))
+        Dim Tag = "SELECT * FROM [Anilog New Tags]"
+        Assert.Equal({#4/3/2015#, "F", "HF", 4S}, {Read(Tag, "Date of Birth"), Read(Tag, "Sex"), Read(Tag, "Breed"), Read(Tag, "Group")})
         Assert.Equal(#2/10/2021#, Read("SELECT * FROM [PDs]", "Calving Due"))
         ' The code tables new in version 13 are seeded from CATCODE.DAT.
         Assert.Equal(3, Read("SELECT * FROM [Disposal Reasons]", ""))
