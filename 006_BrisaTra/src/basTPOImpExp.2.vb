@@ -5,7 +5,7 @@ Imports System.Data.Linq
 Partial Module basTPOImpExp
 
 
-    Private Sub prepareDefinitions()
+    Friend Sub prepareDefinitions()
 
         Dim calfDef(,) As String = {{"Ear Number", "S", 10}, {"Live Flag", "S", 1}, {"Date of Birth", "D", 0}, _
                         {"Genetic Sire", "S", 10}, {"Genetic Sire Tag", "S", 20}, {"Genetic Dam", "S", 10}, _

@@ -40,13 +40,13 @@ Partial Module basTPOImpExp
     Private useOffTags As Boolean = False
 
     Private genTagNo As Boolean = False
-    Private calfRecDef(,) As String
+    Friend calfRecDef(,) As String
     Private cowRecDef(,) As String
     ''' <summary>
     ''' Each row is field name, type code and length. Only "S" entries carry a nonzero length; "N"
     ''' and "D" entries use 0.
     ''' </summary>
-    Private calvingRecDef(,) As String = {{"Animal Number", "N", 0}, {"Date", "D", 0}, {"Sequence", "N", 0}, {"No of Calves", "N", 0},
+    Friend calvingRecDef(,) As String = {{"Animal Number", "N", 0}, {"Date", "D", 0}, {"Sequence", "N", 0}, {"No of Calves", "N", 0},
                             {"Score Code", "S", 6}, {"Bull Used", "N", 0}, {"Cow Docility", "N", 0}, {"Caesarean", "N", 0},
                             {"Malpresentation", "N", 0}, {"Calf 1 ID", "S", 10},
                             {"Calf 1 Tag", "S", 20}, {"Calf 1 Sex", "N", 0}, {"Calf 1 Colour", "S", 6}, {"Calf 1 Vigour", "N", 0},

@@ -147,6 +147,9 @@ Partial Public Class frmCalving
         Dim Calf As Dictionary(Of String, Object)
         Dim Lactation As Short = 1
 
+        ' The rows are written with the reader import's column lists (basTPOImpExp calvingRecDef
+        ' and calfRecDef, the latter built by prepareDefinitions).
+        Call prepareDefinitions()
         Animal_Number = Animals.Fields("Animal Number").Value
         Calf_Breed = Animals.Fields("Breed").Value & ""
         If ComboBoxBull.SelectedIndex > 0 Then
@@ -179,7 +182,7 @@ Partial Public Class frmCalving
                 Values("Calf " & I + 1 & " Status") = If(Is_Checked(I, 11), 6, If(Is_Checked(I, 10), 5, 1))
             End With
         Next I
-        Insert_Record("Calvings", CalvingFields, Values)
+        Insert_Record("Calvings", calvingRecDef, Values)
 
         '=== Calf records ===
         If Params.Fields("Maintain Calf Records").Value <> 0 Then
@@ -214,7 +217,7 @@ Partial Public Class frmCalving
                         Calf("Date Grouped") = Calving_Date
                         Calf("Sex") = Val(.Cells(1).Value & "")
                     End With
-                    Insert_Record("Calf Records", CalfFields, Calf)
+                    Insert_Record("Calf Records", calfRecDef, Calf)
                 End If
             Next I
         End If
@@ -427,50 +430,13 @@ Partial Public Class frmCalving
     Private Function Shared_Columns() As String
         Dim I As Short
         Dim Names As String = ""
-        For I = 0 To UBound(CalfFields)
-            If CalfFields(I, 0) <> "Sex" And CalfFields(I, 0) <> "Date Castrated" Then
+        For I = 0 To UBound(calfRecDef)
+            If calfRecDef(I, 0) <> "Sex" And calfRecDef(I, 0) <> "Date Castrated" Then
                 If Names <> "" Then Names &= ","
-                Names &= "[" & CalfFields(I, 0) & "]"
+                Names &= "[" & calfRecDef(I, 0) & "]"
             End If
         Next I
         Return Names
     End Function
-
-    ''' <summary>
-    ''' The Calvings columns (basHeader.2 Create_Calvings).
-    ''' </summary>
-    Private CalvingFields(,) As String = {{"Animal Number", "N", 0}, {"Date", "D", 0}, {"Sequence", "N", 0}, {"No of Calves", "N", 0},
-                            {"Score Code", "S", 6}, {"Bull Used", "N", 0}, {"Cow Docility", "N", 0}, {"Caesarean", "N", 0},
-                            {"Malpresentation", "N", 0}, {"Calf 1 ID", "S", 10},
-                            {"Calf 1 Tag", "S", 20}, {"Calf 1 Sex", "N", 0}, {"Calf 1 Colour", "S", 6}, {"Calf 1 Vigour", "N", 0},
-                            {"Calf 1 Size", "N", 0}, {"Calf 1 Status", "N", 0}, {"Calf 2 ID", "S", 10}, {"Calf 2 Tag", "S", 20},
-                            {"Calf 2 Sex", "N", 0}, {"Calf 2 Colour", "S", 6}, {"Calf 2 Vigour", "N", 0}, {"Calf 2 Size", "N", 0},
-                            {"Calf 2 Status", "N", 0}, {"Calf 3 ID", "S", 10}, {"Calf 3 Tag", "S", 20}, {"Calf 3 Sex", "N", 0},
-                            {"Calf 3 Colour", "S", 6}, {"Calf 3 Vigour", "N", 0}, {"Calf 3 Size", "N", 0}, {"Calf 3 Status", "N", 0},
-                            {"Peak Yield", "N", 0}, {"Total Yield", "N", 0}, {"305 Day Yield", "N", 0}, {"Butterfat", "N", 0},
-                            {"Protein", "N", 0}, {"Lactose", "N", 0}, {"Cell Count", "N", 0}, {"Times Milked", "N", 0},
-                            {"Production Index", "N", 0}, {"Dried Off", "D", 0}, {"Comment", "S", 30}}
-
-    ''' <summary>
-    ''' The Calf Records columns (basHeader.4 Create_Records, animal type 1).
-    ''' </summary>
-    Private CalfFields(,) As String = {{"Ear Number", "S", 10}, {"Live Flag", "S", 1}, {"Date of Birth", "D", 0},
-                            {"Genetic Sire", "S", 10}, {"Genetic Sire Tag", "S", 20}, {"Genetic Dam", "S", 10}, {"Genetic Dam Tag", "S", 20},
-                            {"Surrogate Dam", "S", 10}, {"Surrogate Dam Tag", "S", 20}, {"Breed", "S", 6}, {"Colour", "S", 6},
-                            {"Animal Number", "N", 0}, {"Official Tag", "S", 20}, {"Electronic Tag", "S", 20}, {"Name", "S", 30},
-                            {"Comment", "S", 30}, {"Current Location", "S", 6}, {"Date Moved", "D", 0}, {"Current Group", "S", 6},
-                            {"Date Grouped", "D", 0}, {"Last Claimed", "D", 0}, {"Last Health", "D", 0}, {"Last PD", "D", 0},
-                            {"Last ReTagged", "D", 0}, {"Last Weighed", "D", 0}, {"Date Bought", "D", 0}, {"Bought From", "S", 6},
-                            {"Purchase Price", "N", 0}, {"Purchase Invoice Number", "S", 10}, {"Passport Type", "N", 0},
-                            {"Method Used", "N", 0}, {"Premium Status", "N", 0}, {"CCD Number", "S", 25}, {"Date Registered", "D", 0},
-                            {"First Premium Date", "D", 0}, {"First Premium Value", "N", 0}, {"Second Premium Date", "D", 0},
-                            {"Second Premium Value", "N", 0}, {"Herd Book No", "S", 20}, {"Horn", "N", 0}, {"Date Sold", "D", 0},
-                            {"Sale Type", "S", 1}, {"Cull Code", "S", 6}, {"Sold To", "S", 6}, {"Dead Weight", "N", 0},
-                            {"Sale Price", "N", 0}, {"Sales Invoice Number", "S", 10}, {"Grade", "S", 10}, {"Replaced By", "S", 20},
-                            {"Date Replaced", "D", 0}, {"Slaughter Premium Claimed", "N", 0}, {"Slaughter Premium Date", "D", 0},
-                            {"Slaughter Premium Value", "N", 0}, {"Status", "N", 0}, {"Sub Status", "N", 0}, {"Dried Off", "D", 0},
-                            {"Sex", "N", 0}, {"Date Castrated", "D", 0}, {"Times Served", "N", 0}, {"First Oestrus", "D", 0},
-                            {"Last Oestrus", "D", 0}, {"First Served", "D", 0}, {"Last Served", "D", 0}, {"Bull Used", "N", 0},
-                            {"Inseminator Used", "S", 6}, {"Calving Due", "D", 0}, {"Claimed", "N", 0}}
 
 End Class
