@@ -380,13 +380,7 @@ Partial Public Class frmCalving
         Cmd.ActiveConnection = cn
         Cmd.CommandText = SQL
         For Each V As Object In Values
-            If TypeOf V Is String Then
-                Cmd.Parameters.Append(Cmd.CreateParameter("", ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, Math.Max(1, Len(V)), V))
-            ElseIf TypeOf V Is Date Then
-                Cmd.Parameters.Append(Cmd.CreateParameter("", ADODB.DataTypeEnum.adDate, ADODB.ParameterDirectionEnum.adParamInput, 0, V))
-            Else
-                Cmd.Parameters.Append(Cmd.CreateParameter("", ADODB.DataTypeEnum.adDouble, ADODB.ParameterDirectionEnum.adParamInput, 0, V))
-            End If
+            Add_Parameter(Cmd, V)
         Next
         Return Cmd
     End Function

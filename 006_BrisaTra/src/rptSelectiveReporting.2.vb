@@ -200,7 +200,11 @@ Partial Module rptSelectiveReporting
 
   End Function
 
-  Private Sub Add_Parameter(ByVal Cmd As ADODB.Command, ByVal Value As Object)
+  ''' <summary>
+  ''' Appends Value to Cmd as a parameter of its own type: text, date, or any number as a double.
+  ''' The calving screen and the startup checks build their commands with it too.
+  ''' </summary>
+  Friend Sub Add_Parameter(ByVal Cmd As ADODB.Command, ByVal Value As Object)
     If TypeOf Value Is String Then
       Cmd.Parameters.Append(Cmd.CreateParameter("", ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, Math.Max(1, Len(Value)), Value))
     ElseIf TypeOf Value Is Date Then

@@ -81,9 +81,9 @@ Module rptStartUpChecks
                     Cmd = New ADODB.Command
                     Cmd.ActiveConnection = cn
                     Cmd.CommandText = "SELECT * FROM [" & T(I) & "] WHERE [Live Flag] = ? AND [Date of Birth] > ? AND [Date of Birth] <= ? ORDER BY [Ear Number] ASC"
-                    Cmd.Parameters.Append(Cmd.CreateParameter("", ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, 1, "L"))
-                    Cmd.Parameters.Append(Cmd.CreateParameter("", ADODB.DataTypeEnum.adDate, ADODB.ParameterDirectionEnum.adParamInput, 0, DateAdd(DateInterval.Month, -(Limit + Period), Today)))
-                    Cmd.Parameters.Append(Cmd.CreateParameter("", ADODB.DataTypeEnum.adDate, ADODB.ParameterDirectionEnum.adParamInput, 0, DateAdd(DateInterval.Month, -Limit, Today)))
+                    Add_Parameter(Cmd, "L")
+                    Add_Parameter(Cmd, DateAdd(DateInterval.Month, -(Limit + Period), Today))
+                    Add_Parameter(Cmd, DateAdd(DateInterval.Month, -Limit, Today))
                     Animals.Open(Cmd, , ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
                     Do While Not Animals.EOF
                         Select Case I
