@@ -79,7 +79,10 @@ Partial Module rptSelectiveReporting
     Dim Content As String
     Dim Double_Spaced As Boolean = False
     Dim Titles() As String = Split(SortKey, ",")
+    Dim Names(UBound(Titles)) As String
     Dim Widths(UBound(Titles)) As Short
+    Dim Row() As String
+    Dim Rows As New List(Of String())
     Dim Lines As New List(Of String)
     Dim SQL As String = "SELECT * FROM [Sort Table] ORDER BY " & SortKey
 
@@ -89,31 +92,35 @@ Partial Module rptSelectiveReporting
 
     Temp.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & DB_FILE)
 
-    ' A column is as wide as its title or its widest value.
+    ' A column is as wide as its title or its widest value. The values are read and formatted
+    ' once, then laid out at those widths.
     For I = 0 To UBound(Titles)
-      Widths(I) = Len(Mid(Titles(I), 2, Len(Titles(I)) - 2))
+      Names(I) = Mid(Titles(I), 2, Len(Titles(I)) - 2)
+      Widths(I) = Len(Names(I))
     Next I
     Snap.Open(SQL, Temp, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockReadOnly)
     Show_Status("Processing", "Selective Reporting", Snap.RecordCount, False)
     Do While Not Snap.EOF
+      ReDim Row(UBound(Titles))
       For I = 0 To UBound(Titles)
-        If Len(Format_Value(Titles(I), Snap.Fields(Mid(Titles(I), 2, Len(Titles(I)) - 2)).Value)) > Widths(I) Then Widths(I) = Len(Format_Value(Titles(I), Snap.Fields(Mid(Titles(I), 2, Len(Titles(I)) - 2)).Value))
+        Row(I) = Format_Value(Titles(I), Snap.Fields(Names(I)).Value)
+        If Len(Row(I)) > Widths(I) Then Widths(I) = Len(Row(I))
       Next I
+      Rows.Add(Row)
       Snap.MoveNext()
     Loop
     Snap.Close()
 
     For I = 0 To UBound(Titles)
-      Heading &= LSet(Mid(Titles(I), 2, Len(Titles(I)) - 2), Widths(I)) & " "
+      Heading &= LSet(Names(I), Widths(I)) & " "
     Next I
     Heading = RTrim(Heading)
     TotalCols = Len(Heading)
 
-    Snap2.Open(SQL, Temp, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
-    Do While Not Snap2.EOF
+    For Each Row In Rows
       Content = ""
       For I = 0 To UBound(Titles)
-        Content &= LSet(Format_Value(Titles(I), Snap2.Fields(Mid(Titles(I), 2, Len(Titles(I)) - 2)).Value), Widths(I)) & " "
+        Content &= LSet(Row(I), Widths(I)) & " "
       Next I
       Content = RTrim(Content)
       If Len(Content) > TotalCols Then TotalCols = Len(Content)
@@ -121,9 +128,7 @@ Partial Module rptSelectiveReporting
       If Double_Spaced Then Lines.Add("")
       Animal_Count += 1
       Update_Status(Animal_Count)
-      Snap2.MoveNext()
-    Loop
-    Snap2.Close()
+    Next
 
     For Each Content In Lines
       Line_Number += 1
