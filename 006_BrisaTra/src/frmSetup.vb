@@ -33,7 +33,6 @@ Public Class frmSetup
         LabelKey.Text = "Activation Key:"
         TextBoxKey.SetBounds(136, 66, 220, 23)
         TextBoxKey.MaxLength = 15
-        TextBoxKey.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
         LabelFolder.SetBounds(12, 102, 120, 23)
         LabelFolder.Text = "Data Files Folder:"
         TextBoxFolder.SetBounds(136, 100, 220, 23)
