@@ -55,7 +55,7 @@ Partial Public Class frmMenu
 
                 If Not Check_Serial(App_Actkey) Then End
 
-                If Not Check_Expiry(App_Actkey, "") Then End
+                If Not Check_Expiry(App_Actkey, App_ExpDate) Then End
             End While
 
             set_Optflags(App_Actkey)

@@ -57,6 +57,15 @@ Module Child
             Case "start"
                 SetUpBefore(DataDir)
                 Started(StartMenu(warning))
+            Case "about"
+                SetUpBefore(DataDir)
+                StartMenu(warning)
+                Using New Answers({New Answer("frmAbout", Sub(f As frmAbout)
+                                                              Log.Add("about=" & f.Label5.Text)
+                                                              f.Close()
+                                                          End Sub)})
+                    Menu().ToolStripMenuItemAbout.PerformClick()
+                End Using
             Case "convert"
                 SetUpBefore(DataDir)
                 StartMenu(warning, New Answer("MessageBoxForm", "Yes"),
