@@ -92,6 +92,7 @@ namespace P3EDriver
         private Queue sendMsgQueue;
         private byte[] sendMsg = new byte[0];
         private byte[] sendMsgConfirmed = new byte[0];
+        private bool sendMsgAcked = false;
         static int RECEIVE_MSG_QUEUE_SIZE = 10;
         static int SEND_MSG_QUEUE_SIZE = 3;
         /// <summary>
@@ -335,6 +336,7 @@ namespace P3EDriver
                     {
                         sendMsgConfirmed = new byte[msg.Length];
                         Array.Copy(msg, sendMsgConfirmed, msg.Length);
+                        sendMsgAcked = false;
                         break;
                     }
                 }
@@ -348,14 +350,15 @@ namespace P3EDriver
                 Log(LogMsgType.Normal, "sendMsgConfirmed previous message wait timeout " + ByteArrayToHexString(msg));
             }
             times = 400;
-            // Waits up to 2 s for the ACK handler to clear the slot.
+            // Waits up to 2 s for the slot to clear: confirmed when the ACK handler cleared it, not
+            // when a reconnect released it.
             while (times > 0)
             {
                 lock (this)
                 {
                     if (sendMsgConfirmed.Length == 0)
                     {
-                        return (true);
+                        return (sendMsgAcked);
                     }
                 }
                 Thread.Sleep(5);
@@ -1014,6 +1017,7 @@ namespace P3EDriver
                                     if (sendMsgConfirmed.Length > 0)
                                     {
                                         sendMsgConfirmed = new byte[0]; 
+                                        sendMsgAcked = true;
                                     }
                                 }
                                 

@@ -65,7 +65,7 @@ namespace VScanComm.UtilityFunctions
 {
     using VScanComm.Database;
 
-    public enum DlRecordsError { NO_ERROR, GALLATEC_OBJECT_NOT_FOUND }
+    public enum DlRecordsError { NO_ERROR, GALLATEC_OBJECT_NOT_FOUND, COMMUNICATION_ERROR }
     public enum UlRecordsError { NO_ERROR, GALLATEC_OBJECT_NOT_FOUND, COMMUNICATION_ERROR }
     public enum DlTemplatesError { NO_ERROR, GALLATEC_OBJECT_NOT_FOUND }
     public enum UlTemplatesError { NO_ERROR, GALLATEC_OBJECT_NOT_FOUND, COMMUNICATION_ERROR }

@@ -1,3 +1,7 @@
+using System;
+using System.Diagnostics;
+using System.IO;
+using System.Threading;
 using VScanComm.Database;
 using VScanComm.GallatecObjects;
 using VScanComm.UtilityFunctions;
@@ -49,6 +53,48 @@ namespace VScanComm.Tests
                 reader.Command("talk");
                 Assert.True(reader.WaitFor(Status.CONNECTED, 10000));
                 Assert.Equal("BMv105", reader.Get<BattManagerObject>().Version);
+            }
+        }
+
+        [Fact]
+        public void TransfersWithAReaderThatFallsSilentEndInAnError()
+        {
+            using (Reader reader = new Reader().Connected())
+            {
+                DlRecordsError error;
+                VScanTable table = reader.Download(false, out error);
+                reader.Command("silent");
+
+                Assert.Null(reader.Download(false, out error));
+                Assert.Equal(DlRecordsError.COMMUNICATION_ERROR, error);
+
+                ProgressStatus ended = ProgressStatus.FINISHED;
+                ManualResetEvent done = new ManualResetEvent(false);
+                VScanDatabase database = new VScanDatabase(reader.Link);
+                database.OnUlRecordsProgress += (status, err, total, current) =>
+                {
+                    if (status == ProgressStatus.FINISHED || status == ProgressStatus.ERROR) { ended = status; done.Set(); }
+                };
+                database.UploadRecords(table);
+                Assert.True(done.WaitOne(20000));
+                Assert.Equal(ProgressStatus.ERROR, ended);
+            }
+        }
+
+        [Fact]
+        public void AfterAFailedConnectTheProgramEnds()
+        {
+            using (StandInReader reader = new StandInReader())
+            {
+                reader.Command("nack 100000");
+                string example = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "VScanExample.exe");
+                using (Process program = Process.Start(new ProcessStartInfo("mono", "\"" + example + "\" \"" + reader.Port + "\"") { UseShellExecute = false }))
+                {
+                    bool ended = program.WaitForExit(60000);
+                    if (!ended) program.Kill();
+                    Assert.True(ended);
+                    Assert.Equal(1, program.ExitCode);
+                }
             }
         }
     }

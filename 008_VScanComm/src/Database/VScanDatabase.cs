@@ -46,6 +46,11 @@ namespace VScanComm.Database
                 {
                     VScanTable table = dbObject.ChangedRecords;
                 }
+
+                if (dbObject.IsErrorSet)
+                {
+                    FireOnDlRecordsError(DlRecordsError.COMMUNICATION_ERROR);
+                }
             }
             catch (NullReferenceException)
             {

@@ -150,40 +150,45 @@ namespace VScanComm.GallatecObjects
             // is not lost.
             this.StartReceivingMessage();
 
-            // send get property cmd
-            if (m_commHandler.SendConfirmed(request))
+            try
             {
-                // Poll budget of 2000 one-millisecond sleeps, so a get waits roughly two seconds
-                // at most, and less if the node disappears.
-                int i = 2000;
-
-                while (i > 0 && m_commHandler.IsNodePresent())
+                // send get property cmd
+                if (m_commHandler.SendConfirmed(request))
                 {
-                    i--;
-                    if (m_requestedBytes != null)
+                    // Poll budget of 2000 one-millisecond sleeps, so a get waits roughly two seconds
+                    // at most, and less if the node disappears.
+                    int i = 2000;
+
+                    while (i > 0 && m_commHandler.IsNodePresent())
                     {
-                        // yep got it
-                        break;
+                        i--;
+                        if (m_requestedBytes != null)
+                        {
+                            // yep got it
+                            break;
+                        }
+                        System.Threading.Thread.Sleep(1);
                     }
-                    System.Threading.Thread.Sleep(1);
+                }
+                else
+                {
+                    // no confirmation received
+                    P3eFskComm_ErrorReceived();
                 }
             }
-            else
+            finally
             {
-                // no confirmation received
-                P3eFskComm_ErrorReceived();
+                // Also on an aborted read. With multimessage the receiver thread keeps running
+                // after an answer; the caller must end it with EndMultiMessageListener. A read
+                // that got no answer has nothing more to receive, so its thread stops here.
+                if (!multimessage || m_requestedBytes == null)
+                {
+                    this.StopReceivingmessage();
+                }
+
+                // Cleared on every path, so a timed-out request does not block the next one.
+                m_requestedProperty = NO_PROPERTY;
             }
-
-            // With multimessage the receiver thread keeps running after return; the caller must
-            // end it with EndMultiMessageListener.
-            if (!multimessage)			// not waiting for more messages
-            {
-                this.StopReceivingmessage();
-            }
-
-            // Cleared on every path, so a timed-out request does not block the next one.
-            m_requestedProperty = NO_PROPERTY;
-
 
             // Null when the send was not confirmed, the wait ran out or the node vanished;
             // otherwise the whole message including the two header bytes.
