@@ -330,4 +330,124 @@ Partial Public Class frmParameters
 
     End Sub
 
+    Private Sub RadioButton_CheckedChanged(sender As System.Object, e As System.EventArgs) _
+        Handles RadioButtonFullwoodRecording.CheckedChanged, RadioButtonRandomRecording.CheckedChanged, RadioButtonStandardRecording.CheckedChanged, _
+        RadioButtonNonScottishMilk.CheckedChanged, RadioButtonScottishMilk.CheckedChanged, RadioButtonPotentialYield.CheckedChanged, _
+        RadioButtonPeakYield.CheckedChanged, RadioButtonNonScottishPremium.CheckedChanged, RadioButtonScottishPremium.CheckedChanged
+        Save_Flag = True
+    End Sub
+
+    Private Sub TextBox_Enter(sender As System.Object, e As System.EventArgs) _
+        Handles TextBoxActionListPeriod.Enter, TextBoxBeefCalfClaimed.Enter, TextBoxBeefCalfLimit.Enter, TextBoxBeefCalfValue.Enter, _
+        TextBoxBullCalfValue.Enter, TextBoxBullCalfWeight.Enter, TextBoxBullDLWG.Enter, TextBoxBullKillOut.Enter, _
+        TextBoxBullValue.Enter, TextBoxCowValue.Enter, TextBoxCowsFeedValue.Enter, TextBoxDairyCowsClaimed.Enter, _
+        TextBoxDensityLimit.Enter, TextBoxDropInYieldTrigger.Enter, TextBoxDryPeriod.Enter, TextBoxFeederGraduation.Enter, _
+        TextBoxFemaleCalfValue.Enter, TextBoxFemaleCalfWeight.Enter, TextBoxFemaleDLWG.Enter, TextBoxFemaleKillOut.Enter, _
+        TextBoxForageArea.Enter, TextBoxForageValue1.Enter, TextBoxForageValue2.Enter, TextBoxForageValue3.Enter, _
+        TextBoxForageValue4.Enter, TextBoxForageValue5.Enter, TextBoxForageValue6.Enter, TextBoxForageValue7.Enter, _
+        TextBoxForageValue8.Enter, TextBoxForageValue9.Enter, TextBoxForageValue10.Enter, TextBoxForageValue11.Enter, _
+        TextBoxForageValue12.Enter, TextBoxHeifersFeedValue.Enter, TextBoxInParlourConcsValue.Enter, TextBoxInterRecordingTrigger.Enter, _
+        TextBoxLUsForCows.Enter, TextBoxLUsForDairyCows.Enter, TextBoxLUsForHeifersOver2.Enter, TextBoxLUsForHeifersUnder2.Enter, _
+        TextBoxLUsForMalesOver2.Enter, TextBoxLUsForMalesUnder2.Enter, TextBoxLUsForSheep.Enter, TextBoxLeadFeedPeriod.Enter, _
+        TextBoxMaleCalfValue.Enter, TextBoxMaleCalfWeight.Enter, TextBoxMaleDLWG.Enter, TextBoxMaleKillOut.Enter, _
+        TextBoxMaxConcsForCows.Enter, TextBoxMaxConcsForHeifers.Enter, TextBoxMinConcsForCows.Enter, TextBoxMinConcsForHeifers.Enter, _
+        TextBoxPDPeriod.Enter, TextBoxPenceKgLWG.Enter, TextBoxSheepClaimed.Enter, TextBoxTargetDaysToFirstService.Enter, _
+        TextBoxMobile.Enter, TextBoxVATRegNumber.Enter, TextBoxOfficialTag1.Enter, TextBoxOfficialTag2.Enter, _
+        TextBoxOfficialTag3.Enter
+        CType(sender, TextBox).SelectAll()
+    End Sub
+
+    ''' <summary>
+    ''' Return moves on to the next box as Tab does. A box whose Tag is a number format takes
+    ''' digits and the decimal point only.
+    ''' </summary>
+    Private Sub TextBox_KeyPress(sender As System.Object, e As System.Windows.Forms.KeyPressEventArgs) _
+        Handles TextBoxActionListPeriod.KeyPress, TextBoxBeefCalfClaimed.KeyPress, TextBoxBeefCalfLimit.KeyPress, TextBoxBeefCalfValue.KeyPress, _
+        TextBoxBullCalfValue.KeyPress, TextBoxBullCalfWeight.KeyPress, TextBoxBullDLWG.KeyPress, TextBoxBullKillOut.KeyPress, _
+        TextBoxBullValue.KeyPress, TextBoxCowValue.KeyPress, TextBoxCowsFeedValue.KeyPress, TextBoxDairyCowsClaimed.KeyPress, _
+        TextBoxDensityLimit.KeyPress, TextBoxDropInYieldTrigger.KeyPress, TextBoxDryPeriod.KeyPress, TextBoxFeederGraduation.KeyPress, _
+        TextBoxFemaleCalfValue.KeyPress, TextBoxFemaleCalfWeight.KeyPress, TextBoxFemaleDLWG.KeyPress, TextBoxFemaleKillOut.KeyPress, _
+        TextBoxForageArea.KeyPress, TextBoxForageValue1.KeyPress, TextBoxForageValue2.KeyPress, TextBoxForageValue3.KeyPress, _
+        TextBoxForageValue4.KeyPress, TextBoxForageValue5.KeyPress, TextBoxForageValue6.KeyPress, TextBoxForageValue7.KeyPress, _
+        TextBoxForageValue8.KeyPress, TextBoxForageValue9.KeyPress, TextBoxForageValue10.KeyPress, TextBoxForageValue11.KeyPress, _
+        TextBoxForageValue12.KeyPress, TextBoxHeifersFeedValue.KeyPress, TextBoxInParlourConcsValue.KeyPress, TextBoxInterRecordingTrigger.KeyPress, _
+        TextBoxLUsForCows.KeyPress, TextBoxLUsForDairyCows.KeyPress, TextBoxLUsForHeifersOver2.KeyPress, TextBoxLUsForHeifersUnder2.KeyPress, _
+        TextBoxLUsForMalesOver2.KeyPress, TextBoxLUsForMalesUnder2.KeyPress, TextBoxLUsForSheep.KeyPress, TextBoxLeadFeedPeriod.KeyPress, _
+        TextBoxMaleCalfValue.KeyPress, TextBoxMaleCalfWeight.KeyPress, TextBoxMaleDLWG.KeyPress, TextBoxMaleKillOut.KeyPress, _
+        TextBoxMaxConcsForCows.KeyPress, TextBoxMaxConcsForHeifers.KeyPress, TextBoxMinConcsForCows.KeyPress, TextBoxMinConcsForHeifers.KeyPress, _
+        TextBoxPDPeriod.KeyPress, TextBoxPenceKgLWG.KeyPress, TextBoxSheepClaimed.KeyPress, TextBoxTargetDaysToFirstService.KeyPress, _
+        TextBoxMobile.KeyPress, TextBoxVATRegNumber.KeyPress, TextBoxOfficialTag1.KeyPress, TextBoxOfficialTag2.KeyPress, _
+        TextBoxOfficialTag3.KeyPress
+        Dim Box As TextBox = sender
+
+        If e.KeyChar = vbCr Then
+            e.Handled = True
+            SelectNextControl(Box, True, True, True, True)
+        ElseIf Microsoft.VisualBasic.Left(Box.Tag, 1) = "#" And Not (Char.IsDigit(e.KeyChar) Or e.KeyChar = "." Or Char.IsControl(e.KeyChar)) Then
+            e.Handled = True
+        End If
+
+    End Sub
+
+    ''' <summary>
+    ''' The number typed is shown in the format its Tag holds, as Load shows the stored value.
+    ''' </summary>
+    Private Sub TextBox_Leave(sender As System.Object, e As System.EventArgs) _
+        Handles TextBoxActionListPeriod.Leave, TextBoxBeefCalfClaimed.Leave, TextBoxBeefCalfLimit.Leave, TextBoxBeefCalfValue.Leave, _
+        TextBoxBullCalfValue.Leave, TextBoxBullCalfWeight.Leave, TextBoxBullDLWG.Leave, TextBoxBullKillOut.Leave, _
+        TextBoxBullValue.Leave, TextBoxCowValue.Leave, TextBoxCowsFeedValue.Leave, TextBoxDairyCowsClaimed.Leave, _
+        TextBoxDensityLimit.Leave, TextBoxDropInYieldTrigger.Leave, TextBoxDryPeriod.Leave, TextBoxFeederGraduation.Leave, _
+        TextBoxFemaleCalfValue.Leave, TextBoxFemaleCalfWeight.Leave, TextBoxFemaleDLWG.Leave, TextBoxFemaleKillOut.Leave, _
+        TextBoxForageArea.Leave, TextBoxForageValue1.Leave, TextBoxForageValue2.Leave, TextBoxForageValue3.Leave, _
+        TextBoxForageValue4.Leave, TextBoxForageValue5.Leave, TextBoxForageValue6.Leave, TextBoxForageValue7.Leave, _
+        TextBoxForageValue8.Leave, TextBoxForageValue9.Leave, TextBoxForageValue10.Leave, TextBoxForageValue11.Leave, _
+        TextBoxForageValue12.Leave, TextBoxHeifersFeedValue.Leave, TextBoxInParlourConcsValue.Leave, TextBoxInterRecordingTrigger.Leave, _
+        TextBoxLUsForCows.Leave, TextBoxLUsForDairyCows.Leave, TextBoxLUsForHeifersOver2.Leave, TextBoxLUsForHeifersUnder2.Leave, _
+        TextBoxLUsForMalesOver2.Leave, TextBoxLUsForMalesUnder2.Leave, TextBoxLUsForSheep.Leave, TextBoxLeadFeedPeriod.Leave, _
+        TextBoxMaleCalfValue.Leave, TextBoxMaleCalfWeight.Leave, TextBoxMaleDLWG.Leave, TextBoxMaleKillOut.Leave, _
+        TextBoxMaxConcsForCows.Leave, TextBoxMaxConcsForHeifers.Leave, TextBoxMinConcsForCows.Leave, TextBoxMinConcsForHeifers.Leave, _
+        TextBoxPDPeriod.Leave, TextBoxPenceKgLWG.Leave, TextBoxSheepClaimed.Leave, TextBoxTargetDaysToFirstService.Leave
+        Dim Box As TextBox = sender
+
+        Box.Text = Format(Val(Box.Text), Box.Tag)
+
+    End Sub
+
+    Private Sub TextBox_TextChanged(sender As System.Object, e As System.EventArgs) _
+        Handles TextBoxActionListPeriod.TextChanged, TextBoxBeefCalfClaimed.TextChanged, TextBoxBeefCalfLimit.TextChanged, TextBoxBeefCalfValue.TextChanged, _
+        TextBoxBullCalfValue.TextChanged, TextBoxBullCalfWeight.TextChanged, TextBoxBullDLWG.TextChanged, TextBoxBullKillOut.TextChanged, _
+        TextBoxBullValue.TextChanged, TextBoxCowValue.TextChanged, TextBoxCowsFeedValue.TextChanged, TextBoxDairyCowsClaimed.TextChanged, _
+        TextBoxDensityLimit.TextChanged, TextBoxDropInYieldTrigger.TextChanged, TextBoxDryPeriod.TextChanged, TextBoxFeederGraduation.TextChanged, _
+        TextBoxFemaleCalfValue.TextChanged, TextBoxFemaleCalfWeight.TextChanged, TextBoxFemaleDLWG.TextChanged, TextBoxFemaleKillOut.TextChanged, _
+        TextBoxForageArea.TextChanged, TextBoxForageValue1.TextChanged, TextBoxForageValue2.TextChanged, TextBoxForageValue3.TextChanged, _
+        TextBoxForageValue4.TextChanged, TextBoxForageValue5.TextChanged, TextBoxForageValue6.TextChanged, TextBoxForageValue7.TextChanged, _
+        TextBoxForageValue8.TextChanged, TextBoxForageValue9.TextChanged, TextBoxForageValue10.TextChanged, TextBoxForageValue11.TextChanged, _
+        TextBoxForageValue12.TextChanged, TextBoxHeifersFeedValue.TextChanged, TextBoxInParlourConcsValue.TextChanged, TextBoxInterRecordingTrigger.TextChanged, _
+        TextBoxLUsForCows.TextChanged, TextBoxLUsForDairyCows.TextChanged, TextBoxLUsForHeifersOver2.TextChanged, TextBoxLUsForHeifersUnder2.TextChanged, _
+        TextBoxLUsForMalesOver2.TextChanged, TextBoxLUsForMalesUnder2.TextChanged, TextBoxLUsForSheep.TextChanged, TextBoxLeadFeedPeriod.TextChanged, _
+        TextBoxMaleCalfValue.TextChanged, TextBoxMaleCalfWeight.TextChanged, TextBoxMaleDLWG.TextChanged, TextBoxMaleKillOut.TextChanged, _
+        TextBoxMaxConcsForCows.TextChanged, TextBoxMaxConcsForHeifers.TextChanged, TextBoxMinConcsForCows.TextChanged, TextBoxMinConcsForHeifers.TextChanged, _
+        TextBoxPDPeriod.TextChanged, TextBoxPenceKgLWG.TextChanged, TextBoxSheepClaimed.TextChanged, TextBoxTargetDaysToFirstService.TextChanged, _
+        TextBoxMobile.TextChanged, TextBoxVATRegNumber.TextChanged, TextBoxOfficialTag1.TextChanged, TextBoxOfficialTag2.TextChanged, _
+        TextBoxOfficialTag3.TextChanged
+        Save_Flag = True
+    End Sub
+
+    ''' <summary>
+    ''' A tag that fits none of the formats in DAT\CATTAGS.DAT, or fails the UK check digit, is
+    ''' marked until it is corrected. A blank box is not saved, so it is not checked.
+    ''' </summary>
+    Private Sub TextBoxOfficialTag_Validated(sender As System.Object, e As System.EventArgs) _
+        Handles TextBoxOfficialTag1.Validated, TextBoxOfficialTag2.Validated, TextBoxOfficialTag3.Validated
+        Dim Box As TextBox = sender
+
+        If Trim(Box.Text) <> "" AndAlso IsInvalidTag(Box.Text, 1, 99) Then
+            ErrorProvider1.SetError(Box, "Invalid " & Box.Tag)
+        Else
+            ErrorProvider1.SetError(Box, "")
+        End If
+
+    End Sub
+
+
 End Class
