@@ -57,6 +57,32 @@ Module Child
             Case "start"
                 SetUpBefore(DataDir)
                 Started(StartMenu(warning))
+            Case "parameters"
+                SetUpBefore(DataDir)
+                Started(StartMenu(warning))
+                ' Business Parameters opened twice from the tree: a number typed, then closed without saving;
+                ' then a number and two official tags typed, and saved.
+                Dim node = Menu().TreeView1.Nodes(0).Nodes("Maintenance Routines").Nodes("Business Parameters")
+                Dim params As New Answers({New Answer("frmParameters", Sub(f As frmParameters)
+                                                                           Typed(f.TextBoxCowValue, "1234.4")
+                                                                           Log.Add("typed=" & f.TextBoxCowValue.Text)
+                                                                           f.ButtonExit.PerformClick()
+                                                                       End Sub),
+                                           New Answer("MessageBoxForm", "No"),
+                                           New Answer("frmParameters", Sub(f As frmParameters)
+                                                                           Log.Add("reopened=" & f.TextBoxCowValue.Text)
+                                                                           f.CheckBoxGenerateOfficialTags.CheckState = CheckState.Checked
+                                                                           Typed(f.TextBoxMaleCalfWeight, "42.6")
+                                                                           Typed(f.TextBoxOfficialTag1, "UK123456100001")
+                                                                           Typed(f.TextBoxOfficialTag2, "UK123456200001")
+                                                                           Log.Add("errors=" & f.ErrorProvider1.GetError(f.TextBoxOfficialTag1) & "|" & f.ErrorProvider1.GetError(f.TextBoxOfficialTag2))
+                                                                           f.ButtonSave.PerformClick()
+                                                                       End Sub)})
+                Menu().TreeView1.SelectedNode = node
+                Menu().TreeView1.SelectedNode = node.Parent
+                Menu().TreeView1.SelectedNode = node
+                params.Dispose()
+                Log.AddRange(params.Seen.Select(Function(s) "seen=" & s))
             Case "convert"
                 SetUpBefore(DataDir)
                 StartMenu(warning, New Answer("MessageBoxForm", "Yes"),
@@ -86,6 +112,14 @@ Module Child
         Menu().Close()
         Log.Add("closed, connection state=" & cn.State)
         Write()
+    End Sub
+
+    ''' <summary>Types into a box as a user does: the box's tab shown, the box entered, the text, then on to the next box.</summary>
+    Private Sub Typed(box As TextBox, text As String)
+        CType(box.Parent.Parent, TabControl).SelectedTab = box.Parent
+        box.Focus()
+        box.Text = text
+        box.FindForm().SelectNextControl(box, True, True, True, True)
     End Sub
 
     ''' <summary>Notes what the windows said and the main window the start left.</summary>
