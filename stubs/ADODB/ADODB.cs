@@ -17,7 +17,7 @@ namespace ADODB
     public enum ObjectStateEnum { adStateClosed = 0, adStateOpen = 1 }
     public enum AffectEnum { adAffectCurrent = 1, adAffectGroup = 2, adAffectAll = 3 }
     public enum ParameterDirectionEnum { adParamUnknown = 0, adParamInput = 1, adParamOutput = 2, adParamInputOutput = 3 }
-    public enum DataTypeEnum { adEmpty = 0, adSmallInt = 2, adInteger = 3, adSingle = 4, adDouble = 5, adDate = 7, adBoolean = 11, adVarWChar = 202 }
+    public enum DataTypeEnum { adEmpty = 0, adSmallInt = 2, adInteger = 3, adSingle = 4, adDouble = 5, adCurrency = 6, adDate = 7, adBoolean = 11, adUnsignedTinyInt = 17, adVarWChar = 202 }
 
     public class Connection
     {
@@ -99,6 +99,34 @@ namespace ADODB
         internal Field(Recordset rs, int index) { this.rs = rs; this.index = index; }
 
         public string Name { get { return rs.FieldName(index); } }
+
+        /// <summary>The type Jet gives the column as declared (text, and an expression, as adVarWChar).</summary>
+        public DataTypeEnum Type
+        {
+            get
+            {
+                var type = rs.Data.Types[index + rs.Offset];
+                if (type == typeof(short)) return DataTypeEnum.adSmallInt;
+                if (type == typeof(int) || type == typeof(long)) return DataTypeEnum.adInteger;
+                if (type == typeof(byte)) return DataTypeEnum.adUnsignedTinyInt;
+                if (type == typeof(float)) return DataTypeEnum.adSingle;
+                if (type == typeof(double)) return DataTypeEnum.adDouble;
+                if (type == typeof(decimal)) return DataTypeEnum.adCurrency;
+                if (type == typeof(DateTime)) return DataTypeEnum.adDate;
+                if (type == typeof(bool)) return DataTypeEnum.adBoolean;
+                return DataTypeEnum.adVarWChar;
+            }
+        }
+
+        /// <summary>A text column's width as declared ("TEXT (6)" gives 6; Jet's TEXT alone is 255).</summary>
+        public int DefinedSize
+        {
+            get
+            {
+                var size = System.Text.RegularExpressions.Regex.Match(rs.Data.Declared[index + rs.Offset], @"\(\s*(\d+)");
+                return size.Success ? int.Parse(size.Groups[1].Value) : 255;
+            }
+        }
 
         public object Value
         {

@@ -195,6 +195,7 @@ namespace ADODB
             internal readonly List<string> Names = new List<string>();
             internal readonly List<string> Tables = new List<string>();
             internal readonly List<Type> Types = new List<Type>();
+            internal readonly List<string> Declared = new List<string>();
             internal readonly List<object[]> Rows = new List<object[]>();
         }
 
@@ -217,6 +218,7 @@ namespace ADODB
                 {
                     result.Names.Add(reader.GetName(i));
                     result.Types.Add(reader.GetName(i) == rowIdColumn ? typeof(long) : DeclaredType(reader.GetDataTypeName(i)));
+                    result.Declared.Add(reader.GetDataTypeName(i) ?? "");
                     result.Tables.Add(schema != null && i < schema.Rows.Count && schema.Columns.Contains("BaseTableName")
                         ? Convert.ToString(schema.Rows[i]["BaseTableName"]) : "");
                 }
