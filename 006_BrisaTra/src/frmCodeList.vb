@@ -192,6 +192,7 @@ Public Class frmCodeList
 
     Private Sub ListBox1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListBox1.DoubleClick
         CancelFlag = False
+        Me.DialogResult = Windows.Forms.DialogResult.OK
         Me.Hide()
     End Sub
 End Class
