@@ -72,6 +72,7 @@ Public Class frmCodeTable
             ButtonDelete.Visible = False
             Me.AcceptButton = ButtonAdd
         End If
+        Me.ActiveControl = TextBoxCode
         List_Codes()
     End Sub
 
