@@ -82,6 +82,54 @@ Module Child
                                                              Write()
                                                              f.ButtonCancel.PerformClick()
                                                          End Sub)))
+            Case "breed codes"
+                SetUpBefore(DataDir)
+                Started(StartMenu(warning))
+                Answered(Sub() Menu().TreeView1.SelectedNode = Menu().TreeView1.Nodes(0).Nodes("Maintenance Routines").Nodes("Breed Codes"),
+                         New Answer("frmBreedCodes", Sub(f As frmBreedCodes)
+                                                         For Each code In {"LIM Limousin", "SIM Simmental", "lim Again"}
+                                                             f.TextBoxCode.Text = Split(code)(0)
+                                                             f.TextBoxDescription.Text = Mid(code, 5)
+                                                             f.ButtonAdd.PerformClick()
+                                                         Next
+                                                         f.ListViewCodes.FindItemWithText("SIM").Selected = True
+                                                         f.ButtonDelete.PerformClick()
+                                                         f.ButtonExit.PerformClick()
+                                                     End Sub),
+                         New Answer("MessageBoxForm", "OK"), New Answer("MessageBoxForm", "Yes"))
+            Case "picker"
+                SetUpBefore(DataDir)
+                Started(StartMenu(warning))
+                Answered(Sub() Log.Add("chosen=" & Get_StringCodeList("Colour Codes", "", 6)),
+                         New Answer("frmCodeList", Sub(f As frmCodeList)
+                                                       f.ButtonNew.PerformClick()
+                                                       Log.Add("selected=" & Trim(CStr(f.ListBox1.SelectedItem)))
+                                                       Raise(f.ListBox1, "OnDoubleClick")
+                                                   End Sub),
+                         New Answer("frmColourCodes", Sub(f As frmColourCodes)
+                                                          f.TextBoxCode.Text = "PNK"
+                                                          f.TextBoxDescription.Text = "Pink"
+                                                          f.ButtonAdd.PerformClick()
+                                                      End Sub))
+            Case "add bull"
+                SetUpBefore(DataDir)
+                Started(StartMenu(warning))
+                Dim root = Menu().TreeView1.Nodes(0)
+                Menu().TreeView1.SelectedNode = root.Nodes("Animal Occurrences").Nodes("Cow Occurrences")
+                Menu().ClassListView1.FindItemWithText("Calving").Selected = True
+                Answered(Sub() Raise(Menu().ClassListView1, "OnClick"),
+                         New Answer("frmCalving", Sub(f As frmCalving)
+                                                      f.ButtonAddBull.PerformClick()
+                                                      Log.Add("bull=" & CStr(f.ComboBoxBull.SelectedItem))
+                                                      f.Close()
+                                                  End Sub),
+                         New Answer("frmAddBull", Sub(f As frmAddBull)
+                                                      f.TextBoxEarNumber.Text = "B7"
+                                                      f.TextBoxOfficialTag.Text = "UK700001"
+                                                      f.ButtonOK.PerformClick()
+                                                  End Sub))
+                Menu().TreeView1.SelectedNode = root.Nodes("Animal Records").Nodes("Bulls in Herd")
+                Log.Add("bulls=" & String.Join(",", Menu().ClassListView1.Items.Cast(Of ListViewItem).Select(Function(i) Trim(i.Text) & " " & Trim(i.SubItems(3).Text))))
         End Select
         Menu().Close()
         Log.Add("closed, connection state=" & cn.State)
@@ -93,6 +141,19 @@ Module Child
         Log.AddRange(seen.Select(Function(s) "seen=" & s))
         Log.Add("title=" & Menu().Text)
         Log.Add("tree=" & Trim(Menu().TreeView1.Nodes(0).Text))
+    End Sub
+
+    ''' <summary>Does what opens a window on the started program, answering the windows it opens; notes what they said.</summary>
+    Private Sub Answered(action As Action, ParamArray answers() As Answer)
+        Using driver As New Answers(answers)
+            action()
+            Log.AddRange(driver.Seen.Select(Function(s) "seen=" & s))
+        End Using
+    End Sub
+
+    ''' <summary>Raises a control's event as the user's mouse does, through its On... method (OnClick, OnDoubleClick).</summary>
+    Private Sub Raise(c As Control, method As String)
+        GetType(Control).GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
     End Sub
 
     Private Sub Write()
