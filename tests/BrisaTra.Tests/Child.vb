@@ -92,6 +92,17 @@ Module Child
                 Menu().TreeView1.SelectedNode = node
                 params.Dispose()
                 Log.AddRange(params.Seen.Select(Function(s) "seen=" & s))
+            Case "find"
+                SetUpBefore(DataDir)
+                StartMenu(warning)
+                Using WindowManager()
+                    Answered(Sub() Menu().ToolStripButtonFind.PerformClick(),
+                             New Answer("frmInput", Sub(f As frmInput)
+                                                        f.TextBoxInput.Text = "UK"
+                                                        f.ButtonOK.PerformClick()
+                                                    End Sub))
+                End Using
+                Log.AddRange(Menu().ClassListView1.Items.Cast(Of ListViewItem).Select(Function(i) "found=" & Trim(i.Text) & "|" & Trim(i.SubItems(2).Text)))
             Case "convert"
                 SetUpBefore(DataDir)
                 StartMenu(warning, New Answer("MessageBoxForm", "Yes"),
@@ -198,6 +209,35 @@ Module Child
     Private Sub Raise(c As Control, method As String)
         GetType(Control).GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
     End Sub
+
+    ''' <summary>
+    ''' A window manager on the display (twm, as the README's start runs) with the main window active, until disposed:
+    ''' prompts such as Find Animal's are placed over the active window, which Mono learns from a window manager.
+    ''' </summary>
+    Private Function WindowManager() As IDisposable
+        Dim twm = Process.Start(New ProcessStartInfo("twm") With {.UseShellExecute = False})
+        Dim waited = Stopwatch.StartNew()
+        Do While Form.ActiveForm Is Nothing And waited.ElapsedMilliseconds < 10000
+            Menu().Activate()
+            Application.DoEvents()
+            Threading.Thread.Sleep(100)
+        Loop
+        Return New Ended(Sub()
+                             twm.Kill()
+                             twm.WaitForExit()
+                         End Sub)
+    End Function
+
+    Private Class Ended
+        Implements IDisposable
+        Private ReadOnly Action As Action
+        Friend Sub New(action As Action)
+            Me.Action = action
+        End Sub
+        Public Sub Dispose() Implements IDisposable.Dispose
+            Action()
+        End Sub
+    End Class
 
     Private Sub Write()
         File.WriteAllLines(Environment.GetEnvironmentVariable("BRISATRA_LOG"), Log)
