@@ -2,7 +2,7 @@ Partial Module rptSelectiveReporting
 
   ''' <summary>
   ''' Fills [Sort Table] with a row per animal of the included tables (Include(0..2) as the other
-  ''' reports take them): the fixed tag columns and Type, and each chosen column the record holds
+  ''' reports take them) that passes the limits: the fixed tag columns and Type, and each chosen column the record holds
   ''' under that name (Sex, Expected Calving and the bull counters are read from the record's own
   ''' columns for them). Columns the record cannot give are left empty.
   ''' </summary>
@@ -27,28 +27,30 @@ Partial Module rptSelectiveReporting
 
         Do While Not Animals.EOF
 
-          Cmd = New ADODB.Command
-          Cmd.ActiveConnection = Temp
-          Names = "[Ear Number],[Animal Number],[Official Tag],[Type]"
-          Marks = "?,?,?,?"
-          Add_Parameter(Cmd, Animals.Fields("Ear Number").Value)
-          Add_Parameter(Cmd, Animals.Fields("Animal Number").Value)
-          Add_Parameter(Cmd, Animals.Fields("Official Tag").Value)
-          Add_Parameter(Cmd, I)
+          If Within_Limits(I) Then
+            Cmd = New ADODB.Command
+            Cmd.ActiveConnection = Temp
+            Names = "[Ear Number],[Animal Number],[Official Tag],[Type]"
+            Marks = "?,?,?,?"
+            Add_Parameter(Cmd, Animals.Fields("Ear Number").Value)
+            Add_Parameter(Cmd, Animals.Fields("Animal Number").Value)
+            Add_Parameter(Cmd, Animals.Fields("Official Tag").Value)
+            Add_Parameter(Cmd, I)
 
-          For Each Title As String In Titles
-            If Title <> "[Ear Number]" And Title <> "[Official Tag]" Then
-              Value = Get_Value(I, Title)
-              If Value IsNot Nothing Then
-                Names &= "," & Title
-                Marks &= ",?"
-                Add_Parameter(Cmd, Value)
+            For Each Title As String In Titles
+              If Title <> "[Ear Number]" And Title <> "[Official Tag]" Then
+                Value = Get_Value(I, Title)
+                If Value IsNot Nothing Then
+                  Names &= "," & Title
+                  Marks &= ",?"
+                  Add_Parameter(Cmd, Value)
+                End If
               End If
-            End If
-          Next
+            Next
 
-          Cmd.CommandText = "INSERT INTO [Sort Table] (" & Names & ") VALUES (" & Marks & ")"
-          Cmd.Execute()
+            Cmd.CommandText = "INSERT INTO [Sort Table] (" & Names & ") VALUES (" & Marks & ")"
+            Cmd.Execute()
+          End If
 
           Update_Status(Count)
           Count += 1
@@ -188,10 +190,32 @@ Partial Module rptSelectiveReporting
   End Function
 
   ''' <summary>
+  ''' True when the animal on the current Animals row of table I passes the limits: for each limited column, its
+  ''' value lies within one of that column's ranges, compared as numbers when both ends are numbers, else as text
+  ''' (a code picked in frmSelectiveCodes is the range from the code to itself).
+  ''' </summary>
+  Private Function Within_Limits(ByVal I As Short) As Boolean
+
+    Dim Value As String
+
+    For Each Code As String In Limits.Select(Function(L) L(0)).Distinct()
+      Value = Trim(CStr(If(Get_Value(I, Column_Title(Code, "")), "")))
+      If Not Limits.Any(Function(L) L(0) = Code AndAlso In_Range(Value, Trim(L(1)), Trim(L(2)))) Then Return False
+    Next
+    Return True
+
+  End Function
+
+  Private Function In_Range(ByVal Value As String, ByVal From As String, ByVal Upto As String) As Boolean
+    If IsNumeric(From) And IsNumeric(Upto) Then Return Val(Value) >= Val(From) And Val(Value) <= Val(Upto)
+    Return StrComp(Value, From, CompareMethod.Text) >= 0 And StrComp(Value, Upto, CompareMethod.Text) <= 0
+  End Function
+
+  ''' <summary>
   ''' A value as the report shows it: dates dd/MM/yyyy (blank for 01/01/1980), Sex by name,
   ''' numbers and text as they are.
   ''' </summary>
-  Private Function Format_Value(ByVal Title As String, ByVal Value As Object) As String
+  Friend Function Format_Value(ByVal Title As String, ByVal Value As Object) As String
 
     If Value Is Nothing OrElse IsDBNull(Value) Then Return ""
     If Title = "[Sex]" Then

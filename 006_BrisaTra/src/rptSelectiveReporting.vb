@@ -13,6 +13,11 @@ Module rptSelectiveReporting
   ''' </summary>
   Private Index(150) As String
   Private Sex() As String = {"", "Male", "Female", "Bull"}
+  ''' <summary>
+  ''' The limits of the layout file's second line, read by Create: column code, from, to. Merge reports only the
+  ''' animals whose value of each limited column lies within one of that column's ranges.
+  ''' </summary>
+  Private Limits As New List(Of String())
 
   'Data Access Objects
   Private Temp As New ADODB.Connection
@@ -68,7 +73,9 @@ Module rptSelectiveReporting
     ' field order below must match how it was written.
     FileOpen(F, SourceFile, OpenMode.Input)
 
-    '=== Skip over first two lines ===
+    Limits.Clear()
+
+    '=== The first line (the sort: the columns in their order) is skipped, the second holds the limits ===
 
     For Available = 1 To 2
 
@@ -78,6 +85,7 @@ Module rptSelectiveReporting
 
         Input(F, Header(0))
         If Available = 2 Then Input(F, Header(1)) : Input(F, Header(2))
+        If Available = 2 Then Limits.Add(New String() {Header(0), Header(1), Header(2)})
 
       Next i
 
@@ -88,7 +96,6 @@ Module rptSelectiveReporting
     Input(F, Available)
     For i = 1 To Available
 
-      Title = ""
       Data_Type = ""
       Comma = ""
       ' The comma is added only once the sort key already holds a title, so it never starts with a
@@ -96,9 +103,59 @@ Module rptSelectiveReporting
       If Trim(SortKey) <> "" Then Comma = ","
       Input(F, Header(0))
 
-      ' Header(0) is text read from the file and converts to a number for each Case. Codes with no
-      ' Case, such as 20 or 21, leave Title empty and add neither a column nor a sort field.
-      Select Case Header(0)
+      Title = Column_Title(Header(0), Data_Type)
+
+      Index(Header(0)) = Title
+
+      ' The sort key follows the order the columns were chosen, so the index sorts by the first
+      ' selected column first.
+      If Trim(Title) <> "" Then SortKey = SortKey & Comma & Title
+
+      If Trim(Data_Type) <> "" Then Col_Names = Col_Names & "," & Title & " " & Data_Type
+
+    Next i
+    FileClose(F)
+
+    Col_Names = Col_Names & ")"
+    Temp.Execute(Col_Names)
+
+    ' An index needs at least one field, so with no titled columns the sort falls back to the two
+    ' fixed tag columns.
+    If SortKey = "" Then SortKey = "[Ear Number],[Official Tag]"
+
+    Col_Names = "CREATE INDEX [Sort Index] ON [Sort Table] (" _
+                    & SortKey & ")"
+    Temp.Execute(Col_Names)
+
+    Col_Names = "CREATE TABLE [Report Table] ([Line Number] INTEGER, [Content] TEXT (255)"
+    ' Line Number is the primary key, so each report line number can be stored only once.
+    Col_Names = Col_Names & ",CONSTRAINT [Main Index] PRIMARY KEY ([Line Number]))"
+    Temp.Execute(Col_Names)
+
+    Col_Names = "CREATE TABLE [Report Titles] ([Heading 1] TEXT (255),[Heading 2] TEXT (255))"
+    Temp.Execute(Col_Names)
+
+    Col_Names = "CREATE TABLE [Report Footers] ([Footer 1] TEXT (255),[Footer 2] TEXT (255)"
+    Col_Names = Col_Names & ",[Footer 3] TEXT (255),[Footer 4] TEXT (255))"
+    Temp.Execute(Col_Names)
+
+    ' The database is closed here so the later steps can open it again.
+    Temp.Close()
+
+  End Sub
+
+  ''' <summary>
+  ''' The column title ([Name]) of a column code of the layout file, and its data type in [Sort Table] (none for the
+  ''' tag columns, which are always there); "" for a code that names no column. frmSelectiveReports lists the columns
+  ''' by these titles.
+  ''' </summary>
+  Function Column_Title(ByVal Code As Short, ByRef Data_Type As String) As String
+
+    Dim Title As String = ""
+
+      ' Codes with no Case, such as 20 or 21, leave Title empty and add neither a column nor a sort
+      ' field.
+      Select Case Code
 
         Case 1
           Title = "[Ear Number]"
@@ -642,44 +699,9 @@ Module rptSelectiveReporting
 
       End Select
 
-      Index(Header(0)) = Title
+    Return Title
 
-      ' The sort key follows the order the columns were chosen, so the index sorts by the first
-      ' selected column first.
-      If Trim(Title) <> "" Then SortKey = SortKey & Comma & Title
-
-      If Trim(Data_Type) <> "" Then Col_Names = Col_Names & "," & Title & " " & Data_Type
-
-    Next i
-    FileClose(F)
-
-    Col_Names = Col_Names & ")"
-    Temp.Execute(Col_Names)
-
-    ' An index needs at least one field, so with no titled columns the sort falls back to the two
-    ' fixed tag columns.
-    If SortKey = "" Then SortKey = "[Ear Number],[Official Tag]"
-
-    Col_Names = "CREATE INDEX [Sort Index] ON [Sort Table] (" _
-                    & SortKey & ")"
-    Temp.Execute(Col_Names)
-
-    Col_Names = "CREATE TABLE [Report Table] ([Line Number] INTEGER, [Content] TEXT (255)"
-    ' Line Number is the primary key, so each report line number can be stored only once.
-    Col_Names = Col_Names & ",CONSTRAINT [Main Index] PRIMARY KEY ([Line Number]))"
-    Temp.Execute(Col_Names)
-
-    Col_Names = "CREATE TABLE [Report Titles] ([Heading 1] TEXT (255),[Heading 2] TEXT (255))"
-    Temp.Execute(Col_Names)
-
-    Col_Names = "CREATE TABLE [Report Footers] ([Footer 1] TEXT (255),[Footer 2] TEXT (255)"
-    Col_Names = Col_Names & ",[Footer 3] TEXT (255),[Footer 4] TEXT (255))"
-    Temp.Execute(Col_Names)
-
-    ' The database is closed here so the later steps can open it again.
-    Temp.Close()
-
-  End Sub
+  End Function
 
   Sub Do_SelectiveReport(ByVal Heading1 As String, ByVal Heading2 As String, _
                          ByVal Destination As Short, ByVal Copies As Short, _
