@@ -82,6 +82,53 @@ Module Child
                                                              Write()
                                                              f.ButtonCancel.PerformClick()
                                                          End Sub)))
+            Case "code lists"
+                SetUpBefore(DataDir)
+                Started(StartMenu(warning))
+                Dim export = Path.Combine(DataDir, "codes.txt")
+                Open(Log, "Code Lists", New Answer("frmCodeListReports", Sub(f As frmCodeListReports) f.ButtonDisplay.PerformClick()),
+                     Viewer(Log, export), SaveAs(export),
+                     New Answer("frmCodeListReports", Sub(f As frmCodeListReports)
+                                                          f.RadioButtonGroupCodes.Checked = True
+                                                          f.ButtonDisplay.PerformClick()
+                                                      End Sub),
+                     Viewer(Log), New Answer("frmCodeListReports", Sub(f As frmCodeListReports) f.ButtonExit.PerformClick()))
+                Log.Add("export=" & String.Join("|", File.ReadAllLines(export)))
+            Case "census and register"
+                SetUpBefore(DataDir)
+                Started(StartMenu(warning))
+                For Each report In {"Management Reports", "Statutory Reports"}
+                    Dim export = Path.Combine(DataDir, report & ".txt")
+                    Open(Log, report, New Answer("frm" & report.Replace(" ", ""), Sub(f As frmReportWindow) f.ButtonExport.PerformClick()),
+                         SaveAs(export), New Answer("frm" & report.Replace(" ", ""), Sub(f As frmReportWindow) f.ButtonExit.PerformClick()))
+                    Log.Add(report & "=" & String.Join("|", File.ReadAllLines(export)))
+                Next
+            Case "selective"
+                SetUpBefore(DataDir)
+                Started(StartMenu(warning))
+                Open(Log, "Selective Reporting", New Answer("frmSelectiveReports", Sub(f As frmSelectiveReports)
+                                                                                  For Each column In {"Ear Number", "Breed"}
+                                                                                      f.ListBoxAvailable.SelectedIndex = f.ListBoxAvailable.FindString(column & " ")
+                                                                                      f.ButtonAdd.PerformClick()
+                                                                                  Next
+                                                                                  f.ButtonDisplay.PerformClick()
+                                                                              End Sub),
+                     Viewer(Log), New Answer("frmSelectiveReports", Sub(f As frmSelectiveReports)
+                                                                        f.ListBoxChosen.SelectedIndex = 1
+                                                                        f.ButtonLimits.PerformClick()
+                                                                    End Sub),
+                     New Answer("frmSelectiveCodes", Sub(f As frmSelectiveCodes)
+                                                         f.ListBox1.SetSelected(f.ListBox1.FindString("Holstein"), True)
+                                                         f.ButtonOK.PerformClick()
+                                                     End Sub),
+                     New Answer("frmSelectiveReports", Sub(f As frmSelectiveReports) f.ButtonDisplay.PerformClick()), Viewer(Log), New Answer("frmSelectiveReports", Sub(f As frmSelectiveReports) f.ButtonExit.PerformClick()))
+            Case "startup report"
+                SetUpBefore(DataDir)
+                Started(StartMenu(warning))
+                ' Shown, not as a dialog, while the start went on.
+                For Each shown In Application.OpenForms.OfType(Of frmViewer).ToList()
+                    Viewer(Log).Act(shown)
+                Next
         End Select
         Menu().Close()
         Log.Add("closed, connection state=" & cn.State)
