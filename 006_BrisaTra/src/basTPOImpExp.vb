@@ -41,7 +41,7 @@ Partial Module basTPOImpExp
 
     Private genTagNo As Boolean = False
     Friend calfRecDef(,) As String
-    Private cowRecDef(,) As String
+    Friend cowRecDef(,) As String
     ''' <summary>
     ''' Each row is field name, type code and length. Only "S" entries carry a nonzero length; "N"
     ''' and "D" entries use 0.
@@ -66,10 +66,10 @@ Partial Module basTPOImpExp
                             {"Comment", "S", 30}}
     Private alertRecDef(,) As String = {{"Animal Number", "N", 0}, {"Type", "N", 0}, {"Sequence", "N", 0}, {"Status", "N", 0},
                             {"Date Submitted", "D", 0}, {"Ref No", "N", 0}, {"Comment", "S", 30}}
-    Private movementRecDef(,) As String = {{"Animal Number", "N", 0}, {"Date", "D", 0}, {"Sequence", "N", 0},
+    Friend movementRecDef(,) As String = {{"Animal Number", "N", 0}, {"Date", "D", 0}, {"Sequence", "N", 0},
                             {"Moved From", "S", 6}, {"Moved To", "S", 6}, {"Haulier", "S", 6}, {"Vehicle Number", "S", 15},
                             {"Registered", "N", 0}, {"Comment", "S", 30}}
-    Private weighingRecDef(,) As String = {{"Animal Number", "N", 0}, {"Date", "D", 0}, {"Sequence", "N", 0},
+    Friend weighingRecDef(,) As String = {{"Animal Number", "N", 0}, {"Date", "D", 0}, {"Sequence", "N", 0},
                             {"Weight Type", "N", 0}, {"Weight", "N", 0}, {"Creep Fed", "N", 0}, {"Comment", "S", 30}}
     Private retagRecDef(,) As String = {{"Animal Number", "N", 0}, {"Date", "D", 0}, {"Sequence", "N", 0}, {"Tags Lost", "N", 0},
                             {"Date Replaced", "D", 0}, {"Previous Tag", "S", 20}, {"Comment", "S", 30}}

@@ -375,7 +375,7 @@ Partial Public Class frmCalving
         Return Is_Checked(Row, 10) Or Is_Checked(Row, 11)
     End Function
 
-    Private Function Animal_Command(ByVal SQL As String, ByVal ParamArray Values() As Object) As ADODB.Command
+    Friend Shared Function Animal_Command(ByVal SQL As String, ByVal ParamArray Values() As Object) As ADODB.Command
         Dim Cmd As New ADODB.Command
         Cmd.ActiveConnection = cn
         Cmd.CommandText = SQL
@@ -385,7 +385,7 @@ Partial Public Class frmCalving
         Return Cmd
     End Function
 
-    Private Sub Execute_Command(ByVal SQL As String, ByVal ParamArray Values() As Object)
+    Friend Shared Sub Execute_Command(ByVal SQL As String, ByVal ParamArray Values() As Object)
         Animal_Command(SQL, Values).Execute()
     End Sub
 
@@ -393,7 +393,7 @@ Partial Public Class frmCalving
     ''' Inserts one row with every column of Fields (name, type "S"/"N"/"D", text width): the
     ''' value from Values when given, else blank text of the column's width, 0 or 01/01/1980.
     ''' </summary>
-    Private Sub Insert_Record(ByVal TableX As String, ByVal Fields(,) As String, ByVal Values As Dictionary(Of String, Object))
+    Friend Shared Sub Insert_Record(ByVal TableX As String, ByVal Fields(,) As String, ByVal Values As Dictionary(Of String, Object))
 
         Dim I As Short
         Dim Names As String = ""
