@@ -142,24 +142,20 @@ Partial Public Class frmPurchases
     End Sub
 
     ''' <summary>
-    ''' The form's accept button. With the passport's ID (typed, or read by a scanner that ends it
-    ''' with Enter) it starts a grid row for that animal: the ID holds its official tag. Enter in
-    ''' another box moves on to the next one.
+    ''' The form's accept button, so that a scanner ending the passport's ID with Enter scans it: the
+    ''' ID (its official tag) starts a grid row for that animal, and the box is ready for the next.
     ''' </summary>
     Private Sub ButtonScan_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonScan.Click
         Dim Official_Tag As String = UCase(Replace(Trim(TextBoxPassportID.Text), " ", ""))
         Dim Row As Integer
 
-        If Not (ActiveControl Is TextBoxPassportID Or ActiveControl Is ButtonScan) Then
-            Me.SelectNextControl(ActiveControl, True, True, True, True)
-            Exit Sub
-        End If
         If Official_Tag = "" Then Exit Sub
 
         Row = ClassDataGridView1.Rows.Add(New_Row())
         ClassDataGridView1.Rows(Row).Cells(8).Value = LSet(Official_Tag, 20)
         ClassDataGridView1.CurrentCell = ClassDataGridView1.Rows(Row).Cells(0)
         TextBoxPassportID.Text = ""
+        TextBoxPassportID.Focus()
         Save_Flag = True
         Call Update_Totals()
     End Sub
@@ -226,17 +222,17 @@ Partial Public Class frmPurchases
     End Sub
 
     ''' <summary>
-    ''' A box with a number format in its Tag (price, weight) takes digits and one point. Enter, where
-    ''' the accept button does not take it, scans the passport's ID or moves to the next box.
+    ''' A box with a number format in its Tag (price, weight) takes digits and one point. In the
+    ''' others a quote is typed as the backquote Insert_Record stores for it, so that the invoice
+    ''' number reads the same on the animals and on the invoice.
     ''' </summary>
     Private Sub TextBox_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBoxComment.KeyPress, TextBoxInvoiceNumber.KeyPress, TextBoxPassportID.KeyPress, TextBoxPrice.KeyPress, TextBoxWeight.KeyPress, TextBoxVehicleNumber.KeyPress
         Dim Box As TextBox = CType(sender, TextBox)
 
-        If e.KeyChar = vbCr Then
-            e.Handled = True
-            Call ButtonScan_Click(ButtonScan, New System.EventArgs())
-        ElseIf CStr(Box.Tag) <> "" And Not Char.IsControl(e.KeyChar) Then
+        If CStr(Box.Tag) <> "" And Not Char.IsControl(e.KeyChar) Then
             e.Handled = Not (Char.IsDigit(e.KeyChar) Or (e.KeyChar = "." And InStr(Box.Text, ".") = 0))
+        ElseIf e.KeyChar = "'"c Then
+            e.KeyChar = "`"c
         End If
     End Sub
 

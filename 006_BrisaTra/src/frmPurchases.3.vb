@@ -55,10 +55,12 @@ Partial Public Class frmPurchases
         Select Case e.ColumnIndex
             Case 1 'Born
                 e.Cancel = Not IsDate(Value)
-            Case 3 'Sex
-                Row.Cells(2).Value = Sex_Code(Trim(Value))
-                e.Cancel = (Row.Cells(2).Value = 0)
-                If Not e.Cancel Then Selected_Code = Sex(Row.Cells(2).Value)
+            Case 3 'Sex, its code beside it
+                e.Cancel = (Sex_Code(Trim(Value)) = 0)
+                If Not e.Cancel Then
+                    Row.Cells(2).Value = Sex_Code(Trim(Value))
+                    Selected_Code = Sex(Row.Cells(2).Value)
+                End If
             Case 4 'Breed, its code
                 e.Cancel = Not Look_Up("Breed Codes", "Code", Value, 6)
                 If Not e.Cancel Then Selected_Code = Trim(Codes.Fields("Code").Value)
