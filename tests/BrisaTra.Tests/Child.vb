@@ -57,6 +57,10 @@ Module Child
             Case "start"
                 SetUpBefore(DataDir)
                 Started(StartMenu(warning))
+            Case "purchases typed", "purchases imported", "purchases refused"
+                SetUpBefore(DataDir)
+                Started(StartMenu(warning))
+                Log.AddRange(Buy(Environment.GetEnvironmentVariable("BRISATRA_SCENARIO"), DataDir).Select(Function(s) "seen=" & s))
             Case "convert"
                 SetUpBefore(DataDir)
                 StartMenu(warning, New Answer("MessageBoxForm", "Yes"),
