@@ -103,6 +103,10 @@ Module Child
                                                     End Sub))
                 End Using
                 Log.AddRange(Menu().ClassListView1.Items.Cast(Of ListViewItem).Select(Function(i) "found=" & Trim(i.Text) & "|" & Trim(i.SubItems(2).Text)))
+            Case "purchases typed", "purchases imported", "purchases refused"
+                SetUpBefore(DataDir)
+                Started(StartMenu(warning))
+                Log.AddRange(Buy(Environment.GetEnvironmentVariable("BRISATRA_SCENARIO"), DataDir).Select(Function(s) "seen=" & s))
             Case "convert"
                 SetUpBefore(DataDir)
                 StartMenu(warning, New Answer("MessageBoxForm", "Yes"),
