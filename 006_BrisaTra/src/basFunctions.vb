@@ -116,4 +116,78 @@ Module basFunctions
         rs_NextSeq.Close()
     End Function
 
+    ' The date the program stores for "no date".
+    Friend Const NoDate As String = "01/01/1980"
+
+    ''' <summary>
+    ''' A command on conn with the values as its parameters, in order (Add_Parameter).
+    ''' </summary>
+    Public Function New_Command(conn As ADODB.Connection, SQL As String, ParamArray Values() As Object) As ADODB.Command
+        Dim Cmd As New ADODB.Command
+        Cmd.ActiveConnection = conn
+        Cmd.CommandText = SQL
+        For Each V As Object In Values
+            Add_Parameter(Cmd, V)
+        Next
+        Return Cmd
+    End Function
+
+    ''' <summary>
+    ''' Inserts one row into conn's TableX with every column of Fields (name, type "S"/"N"/"D",
+    ''' text width): the value from Values when given, else blank text of the column's width, 0 or
+    ''' 01/01/1980.
+    ''' </summary>
+    Public Sub Insert_Record(conn As ADODB.Connection, TableX As String, Fields(,) As String, Values As Dictionary(Of String, Object))
+
+        Dim I As Short
+        Dim Names As String = ""
+        Dim Marks As String = ""
+        Dim Row(UBound(Fields)) As Object
+
+        For I = 0 To UBound(Fields)
+            If I > 0 Then Names &= "," : Marks &= ","
+            Names &= "[" & Fields(I, 0) & "]"
+            Marks &= "?"
+            Select Case Fields(I, 1)
+                Case "S"
+                    Row(I) = LSet(Replace(If(Values.ContainsKey(Fields(I, 0)), Values(Fields(I, 0)) & "", ""), "'", "`"), CInt(Fields(I, 2)))
+                Case "D"
+                    Row(I) = If(Values.ContainsKey(Fields(I, 0)), Values(Fields(I, 0)), CDate(NoDate))
+                Case Else
+                    Row(I) = If(Values.ContainsKey(Fields(I, 0)), CDbl(Values(Fields(I, 0))), 0.0)
+            End Select
+        Next I
+        New_Command(conn, "INSERT INTO [" & TableX & "] (" & Names & ") VALUES (" & Marks & ")", Row).Execute()
+
+    End Sub
+
+    ''' <summary>
+    ''' Offers to save a screen's unsaved changes as it closes (Check_Save), saving with Save. True
+    ''' keeps the screen open: the user chose Cancel, or the save found an error and left Save_Flag
+    ''' set.
+    ''' </summary>
+    Public Function Save_It(ByRef Save_Flag As Boolean, Save As Action) As Boolean
+        Dim Response As Short
+
+        Response = Check_Save(Save_Flag)
+        If Response = MsgBoxResult.Yes Then
+            Save()
+            If Save_Flag Then Response = MsgBoxResult.Cancel
+        End If
+        Save_It = (Response = MsgBoxResult.Cancel)
+
+    End Function
+
+    ''' <summary>
+    ''' The Include list of the occurrence screens: "(Please Select)", then the codes of TableX
+    ''' when the Type chosen is a group or location; enabled only then.
+    ''' </summary>
+    Public Sub Load_Include(CBox As ComboBox, TableX As String, By_Group As Boolean)
+        CBox.Items.Clear()
+        CBox.Items.Add("(Please Select)")
+        If By_Group Then Load_Codes(TableX, CBox, "", True, False)
+        CBox.Enabled = By_Group
+        CBox.SelectedIndex = 0
+    End Sub
+
 End Module

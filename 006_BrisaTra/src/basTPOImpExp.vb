@@ -66,7 +66,7 @@ Partial Module basTPOImpExp
                             {"Comment", "S", 30}}
     Private alertRecDef(,) As String = {{"Animal Number", "N", 0}, {"Type", "N", 0}, {"Sequence", "N", 0}, {"Status", "N", 0},
                             {"Date Submitted", "D", 0}, {"Ref No", "N", 0}, {"Comment", "S", 30}}
-    Private movementRecDef(,) As String = {{"Animal Number", "N", 0}, {"Date", "D", 0}, {"Sequence", "N", 0},
+    Friend movementRecDef(,) As String = {{"Animal Number", "N", 0}, {"Date", "D", 0}, {"Sequence", "N", 0},
                             {"Moved From", "S", 6}, {"Moved To", "S", 6}, {"Haulier", "S", 6}, {"Vehicle Number", "S", 15},
                             {"Registered", "N", 0}, {"Comment", "S", 30}}
     Private weighingRecDef(,) As String = {{"Animal Number", "N", 0}, {"Date", "D", 0}, {"Sequence", "N", 0},

@@ -8,9 +8,6 @@
 Partial Public Class frmCalving
     Inherits System.Windows.Forms.Form
 
-    ' The date the program stores for "no date".
-    Private Const NoDate As String = "01/01/1980"
-
     Private Function IsValid_Input() As Boolean
 
         Dim I As Short
@@ -182,7 +179,7 @@ Partial Public Class frmCalving
                 Values("Calf " & I + 1 & " Status") = If(Is_Checked(I, 11), 6, If(Is_Checked(I, 10), 5, 1))
             End With
         Next I
-        Insert_Record("Calvings", calvingRecDef, Values)
+        Insert_Record(cn, "Calvings", calvingRecDef, Values)
 
         '=== Calf records ===
         If Params.Fields("Maintain Calf Records").Value <> 0 Then
@@ -217,7 +214,7 @@ Partial Public Class frmCalving
                         Calf("Date Grouped") = Calving_Date
                         Calf("Sex") = Val(.Cells(1).Value & "")
                     End With
-                    Insert_Record("Calf Records", calfRecDef, Calf)
+                    Insert_Record(cn, "Calf Records", calfRecDef, Calf)
                 End If
             Next I
         End If
@@ -343,22 +340,43 @@ Partial Public Class frmCalving
     End Sub
 
     ''' <summary>
-    ''' Takes the dam chosen on the list and starts her calving with one calf of the default sex
-    ''' (a reader entry also passes its sequence to the calf row).
+    ''' Takes the dam chosen on the list and starts her calving with one calf of the default sex.
     ''' </summary>
     Private Sub ListBoxAnimals_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListBoxAnimals.Click
 
         If ListBoxAnimals.SelectedIndex = -1 Then Exit Sub
 
-        Dim Item As String = ListBoxAnimals.SelectedItem.ToString
-        Animal_Number = Val(Mid(Item, 211, 10))
+        Animal_Number = Val(Mid(ListBoxAnimals.SelectedItem.ToString, 211, 10))
 
         ClassDataGridView1.Rows.Clear()
-        ClassDataGridView1.Rows.Add(Space(10), Default_Sex, If(Default_Sex >= 0 And Default_Sex <= 3, Sex(Default_Sex), ""), Space(6), "", Space(20), 0, "", 0, "", False, False, Space(20), Space(30), "", If(From_Reader, Val(Mid(Item, 221)), 0))
         NumericBoxTotalAnimals.Value = 1
-        Call Update_Totals()
+        Call Set_CalfRows()
         Save_Flag = True
 
+    End Sub
+
+    ''' <summary>
+    ''' Gives the grid one row for each calf in the number of calves: new rows get the defaults,
+    ''' rows past the number go.
+    ''' </summary>
+    Private Sub Set_CalfRows()
+
+        Do While ClassDataGridView1.Rows.Count < NumericBoxTotalAnimals.Value
+            Call Set_CalfDefaults(ClassDataGridView1.Rows(ClassDataGridView1.Rows.Add()))
+        Loop
+        Do While ClassDataGridView1.Rows.Count > NumericBoxTotalAnimals.Value
+            ClassDataGridView1.Rows.RemoveAt(ClassDataGridView1.Rows.Count - 1)
+        Loop
+        Call Update_Totals()
+
+    End Sub
+
+    ''' <summary>
+    ''' A calf of the default sex (a reader entry also passes its sequence to the calf row).
+    ''' </summary>
+    Private Sub Set_CalfDefaults(ByVal Row As DataGridViewRow)
+        Dim Item As String = ListBoxAnimals.SelectedItem & ""
+        Row.SetValues(Space(10), Default_Sex, If(Default_Sex >= 0 And Default_Sex <= 3, Sex(Default_Sex), ""), Space(6), "", Space(20), 0, "", 0, "", False, False, Space(20), Space(30), "", If(From_Reader, Val(Mid(Item, 221)), 0))
     End Sub
 
     '=== Helpers of the routines above ===
@@ -376,45 +394,11 @@ Partial Public Class frmCalving
     End Function
 
     Private Function Animal_Command(ByVal SQL As String, ByVal ParamArray Values() As Object) As ADODB.Command
-        Dim Cmd As New ADODB.Command
-        Cmd.ActiveConnection = cn
-        Cmd.CommandText = SQL
-        For Each V As Object In Values
-            Add_Parameter(Cmd, V)
-        Next
-        Return Cmd
+        Return New_Command(cn, SQL, Values)
     End Function
 
     Private Sub Execute_Command(ByVal SQL As String, ByVal ParamArray Values() As Object)
         Animal_Command(SQL, Values).Execute()
-    End Sub
-
-    ''' <summary>
-    ''' Inserts one row with every column of Fields (name, type "S"/"N"/"D", text width): the
-    ''' value from Values when given, else blank text of the column's width, 0 or 01/01/1980.
-    ''' </summary>
-    Private Sub Insert_Record(ByVal TableX As String, ByVal Fields(,) As String, ByVal Values As Dictionary(Of String, Object))
-
-        Dim I As Short
-        Dim Names As String = ""
-        Dim Marks As String = ""
-        Dim Row(UBound(Fields)) As Object
-
-        For I = 0 To UBound(Fields)
-            If I > 0 Then Names &= "," : Marks &= ","
-            Names &= "[" & Fields(I, 0) & "]"
-            Marks &= "?"
-            Select Case Fields(I, 1)
-                Case "S"
-                    Row(I) = LSet(Replace(If(Values.ContainsKey(Fields(I, 0)), Values(Fields(I, 0)) & "", ""), "'", "`"), CInt(Fields(I, 2)))
-                Case "D"
-                    Row(I) = If(Values.ContainsKey(Fields(I, 0)), Values(Fields(I, 0)), CDate(NoDate))
-                Case Else
-                    Row(I) = If(Values.ContainsKey(Fields(I, 0)), CDbl(Values(Fields(I, 0))), 0.0)
-            End Select
-        Next I
-        Execute_Command("INSERT INTO [" & TableX & "] (" & Names & ") VALUES (" & Marks & ")", Row)
-
     End Sub
 
     ''' <summary>
