@@ -57,6 +57,9 @@ Module Child
             Case "start"
                 SetUpBefore(DataDir)
                 Started(StartMenu(warning))
+            Case "calving", "calving refused", "transfer"
+                SetUpBefore(DataDir)
+                Occurrences.Run(Environment.GetEnvironmentVariable("BRISATRA_SCENARIO"), Log)
             Case "convert"
                 SetUpBefore(DataDir)
                 StartMenu(warning, New Answer("MessageBoxForm", "Yes"),
