@@ -34,24 +34,8 @@ Partial Public Class frmPurchases
     End Sub
 
     Private Sub frmPurchases_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        e.Cancel = Save_It(Save_Flag)
+        e.Cancel = Save_It(Save_Flag, Sub() ButtonSave_Click(ButtonSave, New System.EventArgs()))
     End Sub
-
-    ''' <summary>
-    ''' Offers to save unsaved animals (Check_Save). True keeps the form open: the user chose Cancel,
-    ''' or the save found an error and left Save_Flag set.
-    ''' </summary>
-    Private Function Save_It(ByRef Save_Flag As Boolean) As Boolean
-        Dim Response As Short
-
-        Response = Check_Save(Save_Flag)
-        If Response = MsgBoxResult.Yes Then
-            Call ButtonSave_Click(ButtonSave, New System.EventArgs())
-            If Save_Flag Then Response = MsgBoxResult.Cancel
-        End If
-        Save_It = (Response = MsgBoxResult.Cancel)
-
-    End Function
 
     '=== Add buttons: a code added in its maintenance window is listed and chosen ===
 

@@ -141,10 +141,10 @@ Partial Public Class frmPurchases
     ''' Codes is left open either way.
     ''' </summary>
     Private Function Look_Up(ByVal TableX As String, ByVal Column As String, ByVal Value As String, ByVal Width As Short) As Boolean
-        Codes.Open(frmCalving.Animal_Command("SELECT * FROM [" & TableX & "] WHERE [" & Column & "] = ?", LSet(Trim(Value), Width)), , ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
+        Codes.Open(New_Command(cn, "SELECT * FROM [" & TableX & "] WHERE [" & Column & "] = ?", LSet(Trim(Value), Width)), , ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
         If Codes.EOF Then
             Codes.Close()
-            Codes.Open(frmCalving.Animal_Command("SELECT * FROM [" & TableX & "] WHERE [Code] = ?", LSet(Get_StringCodeList(TableX, Value, 6), 6)), , ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
+            Codes.Open(New_Command(cn, "SELECT * FROM [" & TableX & "] WHERE [Code] = ?", LSet(Get_StringCodeList(TableX, Value, 6), 6)), , ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
         End If
         Return Not Codes.EOF
     End Function
@@ -250,7 +250,7 @@ Partial Public Class frmPurchases
             If ImportColumns(I) < 0 Then ImportColumns(I) = UBound(H)
         Next I
 
-        Params.Open(frmCalving.Animal_Command("SELECT * FROM [Import Settings] WHERE [Occurrence] = ?", Purchases_Occurrence), , ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
+        Params.Open(New_Command(cn, "SELECT * FROM [Import Settings] WHERE [Occurrence] = ?", Purchases_Occurrence), , ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
         Do While Not Params.EOF
             For I = 0 To NoOfColumns - 1
                 If String.Equals(Trim(Params.Fields("Heading").Value & ""), Trim(Headings(I)), StringComparison.OrdinalIgnoreCase) Then
@@ -294,7 +294,7 @@ Partial Public Class frmPurchases
             If Cell(Row, 9) = Tag Then Return True
         Next
         For Each TableX In T
-            Animals.Open(frmCalving.Animal_Command("SELECT [Animal Number] FROM [" & TableX & "] WHERE Trim([Electronic Tag]) = ?", Tag), , ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
+            Animals.Open(New_Command(cn, "SELECT [Animal Number] FROM [" & TableX & "] WHERE Trim([Electronic Tag]) = ?", Tag), , ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
             Is_Known = Not Animals.EOF
             Animals.Close()
             If Is_Known Then Exit Function
@@ -407,7 +407,7 @@ Partial Public Class frmPurchases
                 Sex_Table = T(2)
                 Fields = Bull_Fields()
             End If
-            frmCalving.Insert_Record(Sex_Table, Fields, Values)
+            Insert_Record(cn, Sex_Table, Fields, Values)
 
             Values = New Dictionary(Of String, Object)
             Values("Animal Number") = Animal_Number
@@ -418,15 +418,15 @@ Partial Public Class frmPurchases
             Values("Haulier") = Haulier_Code
             Values("Vehicle Number") = TextBoxVehicleNumber.Text
             Values("Comment") = TextBoxComment.Text
-            frmCalving.Insert_Record("Movements", movementRecDef, Values)
+            Insert_Record(cn, "Movements", movementRecDef, Values)
 
             If Val(TextBoxWeight.Text) > 0 Then
                 Values("Sequence") = Get_NextSequence(cn, "Weighings", Animal_Number)
                 Values("Weight") = Val(TextBoxWeight.Text)
-                frmCalving.Insert_Record("Weighings", weighingRecDef, Values)
+                Insert_Record(cn, "Weighings", weighingRecDef, Values)
             End If
 
-            If Cell(Row, 16) <> "" Then frmCalving.Execute_Command("DELETE FROM [Anilog History] WHERE Trim([Electronic Tag]) = ?", Cell(Row, 9))
+            If Cell(Row, 16) <> "" Then New_Command(cn, "DELETE FROM [Anilog History] WHERE Trim([Electronic Tag]) = ?", Cell(Row, 9)).Execute()
             Saved.Add(Row)
         Next
 
@@ -440,9 +440,9 @@ Partial Public Class frmPurchases
     Private Sub Update_Invoice(ByVal Purchase_Date As Date)
         Dim Invoice_Number As String = LSet(Trim(TextBoxInvoiceNumber.Text), 10)
 
-        Invoices.Open(frmCalving.Animal_Command("SELECT * FROM [Invoice Details] WHERE [Type] = 'P' AND [Invoice Number] = ?", Invoice_Number), , ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
+        Invoices.Open(New_Command(cn, "SELECT * FROM [Invoice Details] WHERE [Type] = 'P' AND [Invoice Number] = ?", Invoice_Number), , ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
         If Invoices.EOF Then
-            frmCalving.Execute_Command("INSERT INTO [Invoice Details] ([Type],[Invoice Number],[Invoice Date],[Date Moved],[Moved From],[Comment]) VALUES ('P',?,?,?,?,?)", Invoice_Number, Purchase_Date, Purchase_Date, Moved_From, LSet(TextBoxComment.Text, 30))
+            New_Command(cn, "INSERT INTO [Invoice Details] ([Type],[Invoice Number],[Invoice Date],[Date Moved],[Moved From],[Comment]) VALUES ('P',?,?,?,?,?)", Invoice_Number, Purchase_Date, Purchase_Date, Moved_From, LSet(TextBoxComment.Text, 30)).Execute()
         End If
         Invoices.Close()
     End Sub

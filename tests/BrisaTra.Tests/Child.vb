@@ -107,6 +107,9 @@ Module Child
                 SetUpBefore(DataDir)
                 Started(StartMenu(warning))
                 Log.AddRange(Buy(Environment.GetEnvironmentVariable("BRISATRA_SCENARIO"), DataDir).Select(Function(s) "seen=" & s))
+            Case "calving", "calving refused", "transfer"
+                SetUpBefore(DataDir)
+                Occurrences.Run(Environment.GetEnvironmentVariable("BRISATRA_SCENARIO"), Log)
             Case "convert"
                 SetUpBefore(DataDir)
                 StartMenu(warning, New Answer("MessageBoxForm", "Yes"),
