@@ -152,13 +152,7 @@ Public Class frmCodeTable
 
     ''' <summary>A command on the open business with the values as its parameters, in order.</summary>
     Friend Shared Function Code_Command(ByVal SQL As String, ByVal ParamArray Values() As Object) As ADODB.Command
-        Dim Cmd As New ADODB.Command
-        Cmd.ActiveConnection = cn
-        Cmd.CommandText = SQL
-        For Each V As Object In Values
-            Add_Parameter(Cmd, V)
-        Next
-        Return Cmd
+        Return New_Command(cn, SQL, Values)
     End Function
 
     ''' <summary>
