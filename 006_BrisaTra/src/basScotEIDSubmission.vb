@@ -22,21 +22,23 @@ Module basScotEIDSubmission
     Dim Weighings As New ADODB.Recordset
 
     ''' <summary>
-    ''' SMP is inserted into the host name, so the default "" targets the main api host and ".smp"
+    ''' SMP is inserted into the address, so the default "" targets the main api host and ".smp"
     ''' targets the api.smp host. Credentials are re-read from the first row of ScotEID Parameters
     ''' each time a client is built.
     ''' </summary>
     Function BuildApiClient(Optional SMP As String = "") As apiClient
 
         Dim bind As New BasicHttpBinding
-        ' Transport mode means the Basic credentials are only sent over HTTPS.
-        bind.Security.Mode = BasicHttpSecurityMode.Transport
+        ' The address comes from the setting ScotEIDApiUrl, SMP in place of its {0}.
+        Dim Api_Address As New EndpointAddress(String.Format(My.Settings.ScotEIDApiUrl, SMP))
+        ' Transport mode sends the Basic credentials over HTTPS; a plain http address (a service on
+        ' this machine) sends them as they are.
+        bind.Security.Mode = If(Api_Address.Uri.Scheme = "http", BasicHttpSecurityMode.TransportCredentialOnly, BasicHttpSecurityMode.Transport)
         bind.Security.Transport.ClientCredentialType = HttpClientCredentialType.Basic
         ' MAX_SIZE is 5 * 1024 * 1024 = 5,242,880 bytes. In buffered transfer mode WCF requires
         ' MaxBufferSize and MaxReceivedMessageSize to be equal, so both are set from it.
         bind.MaxBufferSize = MAX_SIZE
         bind.MaxReceivedMessageSize = CInt(MAX_SIZE)
-        Dim Api_Address As New EndpointAddress("https://api" & SMP & ".scoteid.com/api")
         Dim sc_api_Client = New BrisaTra.ScotEID.apiClient(bind, Api_Address)
 
         'Add the header removal behaviour to the endpoint

@@ -54,6 +54,17 @@ Namespace My
             End Get
         End Property
         
+        ''' <summary>The ScotEID service's address; {0} takes the host's suffix ("" for api, ".smp" for api.smp).</summary>
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://api{0}.scoteid.com/api")>  _
+        Public ReadOnly Property ScotEIDApiUrl() As String
+            Get
+                Return CType(Me("ScotEIDApiUrl"),String)
+            End Get
+        End Property
+        
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.DefaultSettingValueAttribute("Data Source=localhost\ip16;Initial Catalog=PR_8539;Persist Security Info=True;U"& _ 
