@@ -133,7 +133,7 @@ Module basScotEIDSubmission
                 req_Create_BESCalving.BESCalving = BESCalving
                 ' Notifications are only updated once the call returns. If it throws, the rows
                 ' keep their previous status and the loop moves on to the next submission. A
-                ' MessageSecurityException also writes its inner message to REPLY.XML.
+                ' MessageSecurityException also writes its inner message (else its own) to REPLY.XML.
                 Try
                     'Call the CreateBESCalving Function in ScotEID
                     Dim reply As CreateBESCalvingResponse_Structure = api_client.CreateBESCalving(req_Create_BESCalving)
@@ -149,7 +149,7 @@ Module basScotEIDSubmission
                     Next
 
                 Catch ex As MessageSecurityException
-                    Update_ServiceModelException(ex.InnerException.Message)
+                    Update_ServiceModelException(If(ex.InnerException, ex).Message)
                 Catch ex As Exception
                 End Try
             Next
@@ -203,7 +203,7 @@ Module basScotEIDSubmission
                     Update_Notifications(BESDisposalSubmission.selectSingleNode("AnimalNo").text, 2, 1, Today, CInt(reply.RecordID))
 
                 Catch ex As MessageSecurityException
-                    Update_ServiceModelException(ex.InnerException.Message)
+                    Update_ServiceModelException(If(ex.InnerException, ex).Message)
                 Catch ex As Exception
                 End Try
 
@@ -255,7 +255,7 @@ Module basScotEIDSubmission
                                          CShort(BESWeighingSubmission.selectSingleNode("Sequence").text), Today, CInt(reply.RecordID))
 
                 Catch ex As MessageSecurityException
-                    Update_ServiceModelException(ex.InnerException.Message)
+                    Update_ServiceModelException(If(ex.InnerException, ex).Message)
                 Catch ex As Exception
                 End Try
             Next
@@ -282,6 +282,7 @@ Module basScotEIDSubmission
                 'Loop through each of the Events
                 Dim Allocation(CattleAllocations.length - 1) As SMAllocation_Structure
                 Dim UserReference(CattleAllocations.length - 1) As String
+                x = 0
 
                 For Each CattleAllocation In CattleAllocations
                     Dim Alloc As New SMAllocation_Structure
@@ -321,7 +322,7 @@ Module basScotEIDSubmission
                     Next
 
                 Catch ex As ServiceModel.Security.MessageSecurityException
-                    Update_ServiceModelException(ex.InnerException.Message)
+                    Update_ServiceModelException(If(ex.InnerException, ex).Message)
                 Catch ex As Exception
                 End Try
 
@@ -350,6 +351,7 @@ Module basScotEIDSubmission
                 'Loop through each of the Events
                 Dim CattleMovement(CattleMovements.length - 1) As CattleMovement_Structure
                 Dim UserReference(CattleMovements.length - 1) As String
+                x = 0
 
                 For Each CattleMovementNode In CattleMovements
                     Dim Movement As New CattleMovement_Structure
@@ -389,7 +391,7 @@ Module basScotEIDSubmission
                     Next
 
                 Catch ex As ServiceModel.Security.MessageSecurityException
-                    Update_ServiceModelException(ex.InnerException.Message)
+                    Update_ServiceModelException(If(ex.InnerException, ex).Message)
                 Catch ex As Exception
                 End Try
 
@@ -418,6 +420,7 @@ Module basScotEIDSubmission
                 'Loop through each of the Events
                 Dim CattleDeath(SMECattleDeaths.length - 1) As CattleDeath_Structure
                 Dim UserReference(SMECattleDeaths.length - 1) As String
+                x = 0
 
                 For Each SMECattleDeath In SMECattleDeaths
                     Dim C_Death As New CattleDeath_Structure
@@ -457,7 +460,7 @@ Module basScotEIDSubmission
                     Next
 
                 Catch ex As MessageSecurityException
-                    Update_ServiceModelException(ex.InnerException.Message)
+                    Update_ServiceModelException(If(ex.InnerException, ex).Message)
                 Catch ex As Exception
                 End Try
 
@@ -486,6 +489,7 @@ Module basScotEIDSubmission
                 'Loop through each of the Events
                 Dim SMECattleMovement(SMECattleMovements.length - 1) As SMECattleMovement_Structure
                 Dim UserReference(SMECattleMovements.length - 1) As String
+                x = 0
 
                 For Each SMECattleMovementNode In SMECattleMovements
                     Dim SME_Movement As New SMECattleMovement_Structure
@@ -526,7 +530,7 @@ Module basScotEIDSubmission
                     Next
 
                 Catch ex As MessageSecurityException
-                    Update_ServiceModelException(ex.InnerException.Message)
+                    Update_ServiceModelException(If(ex.InnerException, ex).Message)
                 Catch ex As Exception
                 End Try
 
@@ -555,6 +559,7 @@ Module basScotEIDSubmission
                 'Loop through each of the Events
                 Dim SMECattleRegistration(SMECattleRegistrations.length - 1) As CattleBirthRegistration_Structure
                 Dim UserReference(SMECattleRegistrations.length - 1) As String
+                x = 0
 
                 For Each SMECattleRegistrationNode In SMECattleRegistrations
                     Dim SME_Registration As New CattleBirthRegistration_Structure
@@ -601,7 +606,7 @@ Module basScotEIDSubmission
                     Next
 
                 Catch ex As MessageSecurityException
-                    Update_ServiceModelException(ex.InnerException.Message)
+                    Update_ServiceModelException(If(ex.InnerException, ex).Message)
                 Catch ex As Exception
                 End Try
 
