@@ -1,7 +1,11 @@
 ''' <summary>
-''' BCMS Deaths.
+''' BCMS Deaths. The deaths sent to BCMS as a return.
 ''' </summary>
 Public Class frmBCMSDeaths
-    Inherits System.Windows.Forms.Form
+    Inherits frmNotify
+
+    Public Sub New()
+        MyBase.New("BCMS Deaths", "Deaths", "")
+    End Sub
 
 End Class

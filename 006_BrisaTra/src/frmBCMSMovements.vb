@@ -1,7 +1,11 @@
 ''' <summary>
-''' BCMS Movements.
+''' BCMS Movements. The movements sent to BCMS as a return.
 ''' </summary>
 Public Class frmBCMSMovements
-    Inherits System.Windows.Forms.Form
+    Inherits frmNotify
+
+    Public Sub New()
+        MyBase.New("BCMS Movements", "Movements", "")
+    End Sub
 
 End Class

@@ -1,7 +1,11 @@
 ''' <summary>
-''' BCMS Registrations.
+''' BCMS Registrations. The calves' births registered with BCMS as a return.
 ''' </summary>
 Public Class frmBCMSRegistrations
-    Inherits System.Windows.Forms.Form
+    Inherits frmNotify
+
+    Public Sub New()
+        MyBase.New("BCMS Registrations", "Registrations", "")
+    End Sub
 
 End Class

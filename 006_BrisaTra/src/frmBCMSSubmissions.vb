@@ -1,7 +1,11 @@
 ''' <summary>
-''' BCMS Submissions.
+''' BCMS Submissions. The BCMS returns sent and their receipts (frmScotEIDSubmissions).
 ''' </summary>
 Public Class frmBCMSSubmissions
-    Inherits System.Windows.Forms.Form
+    Inherits frmScotEIDSubmissions
+
+    Public Sub New()
+        MyBase.New("BCMS")
+    End Sub
 
 End Class

@@ -1,7 +1,11 @@
 ''' <summary>
-''' Scot EID Deaths.
+''' Scot EID Deaths. The deaths notified to ScotMoves+ (CreateSMECattleDeaths).
 ''' </summary>
 Public Class frmScotEIDDeaths
-    Inherits System.Windows.Forms.Form
+    Inherits frmNotify
+
+    Public Sub New()
+        MyBase.New("ScotMoves+ Deaths", "Deaths", "CreateSMECattleDeaths")
+    End Sub
 
 End Class

@@ -1,7 +1,15 @@
 ''' <summary>
-''' Scot EID Movements.
+''' Scot EID Movements. The menu sets LiveFlag before it opens: "A" allocates the live cattle to their holdings
+''' (CreateSMCattleAllocations), "M" notifies the movements to ScotMoves (CreateSMCattleMovements), "" to ScotMoves+
+''' (CreateSMECattleMovements).
 ''' </summary>
 Public Class frmScotEIDMovements
-    Inherits System.Windows.Forms.Form
+    Inherits frmNotify
+
+    Public Sub New()
+        MyBase.New(If(LiveFlag = "A", "ScotMoves Allocate Cattle", If(LiveFlag = "M", "ScotMoves Movements", "ScotMoves+ Movements")),
+                   If(LiveFlag = "A", "Allocations", "Movements"),
+                   If(LiveFlag = "A", "CreateSMCattleAllocations", If(LiveFlag = "M", "CreateSMCattleMovements", "CreateSMECattleMovements")))
+    End Sub
 
 End Class

@@ -1,7 +1,11 @@
 ''' <summary>
-''' Scot EID Registrations.
+''' Scot EID Registrations. The calves' births registered with ScotMoves+ (CreateSMECattleRegistrations).
 ''' </summary>
 Public Class frmScotEIDRegistrations
-    Inherits System.Windows.Forms.Form
+    Inherits frmNotify
+
+    Public Sub New()
+        MyBase.New("ScotMoves+ Registrations", "Registrations", "CreateSMECattleRegistrations")
+    End Sub
 
 End Class

@@ -1,7 +1,11 @@
 ''' <summary>
-''' Scot EID Weighings.
+''' Scot EID Weighings. The BES weighings notified to ScotEID (CreateBESWeighing).
 ''' </summary>
 Public Class frmScotEIDWeighings
-    Inherits System.Windows.Forms.Form
+    Inherits frmNotify
+
+    Public Sub New()
+        MyBase.New("BES Weighings", "Weighings", "CreateBESWeighing")
+    End Sub
 
 End Class
