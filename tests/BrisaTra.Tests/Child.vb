@@ -67,6 +67,22 @@ Module Child
                                                           Write()
                                                       End Sub),
                           New Answer("MessageBoxForm", "OK"))
+            Case "scotmoves movements"
+                StandIn.PointAt(Environment.GetEnvironmentVariable("BRISATRA_SERVICES"))
+                SetUpBefore(DataDir)
+                StartMenu(warning)
+                ' The tree's item opens the window (the menu sets LiveFlag first); all it lists are ticked and sent.
+                Dim window As New Answers({New Answer("frmScotEIDMovements", Sub(f As frmScotEIDMovements)
+                                                                                  For Each item As ListViewItem In f.ListViewEvents.Items
+                                                                                      item.Checked = True
+                                                                                  Next
+                                                                                  f.ButtonSend.PerformClick()
+                                                                                  Log.Add("outcome=" & f.TextBoxOutcome.Text.Replace(vbCrLf, "|"))
+                                                                                  Log.Add("listed=" & String.Join(",", f.ListViewEvents.Items.Cast(Of ListViewItem).Select(Function(i) i.Text)))
+                                                                                  f.Close()
+                                                                              End Sub)})
+                Menu().TreeView1.SelectedNode = Menu().TreeView1.Nodes(0).Nodes("ScotEID").Nodes("ScotMoves Movements")
+                window.Dispose()
             Case "expired"
                 SetUpBefore(DataDir, Today.AddMonths(-1))
                 Started(StartMenu(New Answer("MessageBoxForm", "OK"),
