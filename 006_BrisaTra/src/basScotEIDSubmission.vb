@@ -22,21 +22,23 @@ Module basScotEIDSubmission
     Dim Weighings As New ADODB.Recordset
 
     ''' <summary>
-    ''' SMP is inserted into the host name, so the default "" targets the main api host and ".smp"
+    ''' SMP is inserted into the address, so the default "" targets the main api host and ".smp"
     ''' targets the api.smp host. Credentials are re-read from the first row of ScotEID Parameters
     ''' each time a client is built.
     ''' </summary>
     Function BuildApiClient(Optional SMP As String = "") As apiClient
 
         Dim bind As New BasicHttpBinding
-        ' Transport mode means the Basic credentials are only sent over HTTPS.
-        bind.Security.Mode = BasicHttpSecurityMode.Transport
+        ' The address comes from the setting ScotEIDApiUrl, SMP in place of its {0}.
+        Dim Api_Address As New EndpointAddress(String.Format(My.Settings.ScotEIDApiUrl, SMP))
+        ' Transport mode sends the Basic credentials over HTTPS; a plain http address (a service on
+        ' this machine) sends them as they are.
+        bind.Security.Mode = If(Api_Address.Uri.Scheme = "http", BasicHttpSecurityMode.TransportCredentialOnly, BasicHttpSecurityMode.Transport)
         bind.Security.Transport.ClientCredentialType = HttpClientCredentialType.Basic
         ' MAX_SIZE is 5 * 1024 * 1024 = 5,242,880 bytes. In buffered transfer mode WCF requires
         ' MaxBufferSize and MaxReceivedMessageSize to be equal, so both are set from it.
         bind.MaxBufferSize = MAX_SIZE
         bind.MaxReceivedMessageSize = CInt(MAX_SIZE)
-        Dim Api_Address As New EndpointAddress("https://api" & SMP & ".scoteid.com/api")
         Dim sc_api_Client = New BrisaTra.ScotEID.apiClient(bind, Api_Address)
 
         'Add the header removal behaviour to the endpoint
@@ -131,7 +133,7 @@ Module basScotEIDSubmission
                 req_Create_BESCalving.BESCalving = BESCalving
                 ' Notifications are only updated once the call returns. If it throws, the rows
                 ' keep their previous status and the loop moves on to the next submission. A
-                ' MessageSecurityException also writes its inner message to REPLY.XML.
+                ' MessageSecurityException also writes its inner message (else its own) to REPLY.XML.
                 Try
                     'Call the CreateBESCalving Function in ScotEID
                     Dim reply As CreateBESCalvingResponse_Structure = api_client.CreateBESCalving(req_Create_BESCalving)
@@ -147,7 +149,7 @@ Module basScotEIDSubmission
                     Next
 
                 Catch ex As MessageSecurityException
-                    Update_ServiceModelException(ex.InnerException.Message)
+                    Update_ServiceModelException(If(ex.InnerException, ex).Message)
                 Catch ex As Exception
                 End Try
             Next
@@ -201,7 +203,7 @@ Module basScotEIDSubmission
                     Update_Notifications(BESDisposalSubmission.selectSingleNode("AnimalNo").text, 2, 1, Today, CInt(reply.RecordID))
 
                 Catch ex As MessageSecurityException
-                    Update_ServiceModelException(ex.InnerException.Message)
+                    Update_ServiceModelException(If(ex.InnerException, ex).Message)
                 Catch ex As Exception
                 End Try
 
@@ -253,7 +255,7 @@ Module basScotEIDSubmission
                                          CShort(BESWeighingSubmission.selectSingleNode("Sequence").text), Today, CInt(reply.RecordID))
 
                 Catch ex As MessageSecurityException
-                    Update_ServiceModelException(ex.InnerException.Message)
+                    Update_ServiceModelException(If(ex.InnerException, ex).Message)
                 Catch ex As Exception
                 End Try
             Next
@@ -280,6 +282,7 @@ Module basScotEIDSubmission
                 'Loop through each of the Events
                 Dim Allocation(CattleAllocations.length - 1) As SMAllocation_Structure
                 Dim UserReference(CattleAllocations.length - 1) As String
+                x = 0
 
                 For Each CattleAllocation In CattleAllocations
                     Dim Alloc As New SMAllocation_Structure
@@ -319,7 +322,7 @@ Module basScotEIDSubmission
                     Next
 
                 Catch ex As ServiceModel.Security.MessageSecurityException
-                    Update_ServiceModelException(ex.InnerException.Message)
+                    Update_ServiceModelException(If(ex.InnerException, ex).Message)
                 Catch ex As Exception
                 End Try
 
@@ -348,6 +351,7 @@ Module basScotEIDSubmission
                 'Loop through each of the Events
                 Dim CattleMovement(CattleMovements.length - 1) As CattleMovement_Structure
                 Dim UserReference(CattleMovements.length - 1) As String
+                x = 0
 
                 For Each CattleMovementNode In CattleMovements
                     Dim Movement As New CattleMovement_Structure
@@ -387,7 +391,7 @@ Module basScotEIDSubmission
                     Next
 
                 Catch ex As ServiceModel.Security.MessageSecurityException
-                    Update_ServiceModelException(ex.InnerException.Message)
+                    Update_ServiceModelException(If(ex.InnerException, ex).Message)
                 Catch ex As Exception
                 End Try
 
@@ -416,6 +420,7 @@ Module basScotEIDSubmission
                 'Loop through each of the Events
                 Dim CattleDeath(SMECattleDeaths.length - 1) As CattleDeath_Structure
                 Dim UserReference(SMECattleDeaths.length - 1) As String
+                x = 0
 
                 For Each SMECattleDeath In SMECattleDeaths
                     Dim C_Death As New CattleDeath_Structure
@@ -455,7 +460,7 @@ Module basScotEIDSubmission
                     Next
 
                 Catch ex As MessageSecurityException
-                    Update_ServiceModelException(ex.InnerException.Message)
+                    Update_ServiceModelException(If(ex.InnerException, ex).Message)
                 Catch ex As Exception
                 End Try
 
@@ -484,6 +489,7 @@ Module basScotEIDSubmission
                 'Loop through each of the Events
                 Dim SMECattleMovement(SMECattleMovements.length - 1) As SMECattleMovement_Structure
                 Dim UserReference(SMECattleMovements.length - 1) As String
+                x = 0
 
                 For Each SMECattleMovementNode In SMECattleMovements
                     Dim SME_Movement As New SMECattleMovement_Structure
@@ -524,7 +530,7 @@ Module basScotEIDSubmission
                     Next
 
                 Catch ex As MessageSecurityException
-                    Update_ServiceModelException(ex.InnerException.Message)
+                    Update_ServiceModelException(If(ex.InnerException, ex).Message)
                 Catch ex As Exception
                 End Try
 
@@ -553,6 +559,7 @@ Module basScotEIDSubmission
                 'Loop through each of the Events
                 Dim SMECattleRegistration(SMECattleRegistrations.length - 1) As CattleBirthRegistration_Structure
                 Dim UserReference(SMECattleRegistrations.length - 1) As String
+                x = 0
 
                 For Each SMECattleRegistrationNode In SMECattleRegistrations
                     Dim SME_Registration As New CattleBirthRegistration_Structure
@@ -599,7 +606,7 @@ Module basScotEIDSubmission
                     Next
 
                 Catch ex As MessageSecurityException
-                    Update_ServiceModelException(ex.InnerException.Message)
+                    Update_ServiceModelException(If(ex.InnerException, ex).Message)
                 Catch ex As Exception
                 End Try
 
@@ -669,7 +676,7 @@ Module basScotEIDSubmission
     ''' to 1 to mark it submitted. The type codes used in this module are: 0 calf, 1 dam, 2
     ''' disposal, 3 weighing, 5 allocation or movement, 6 birth registration, 7 death.
     ''' </summary>
-    Private Sub Update_Notifications(Animal_Number As Integer, Event_Type As Short, Sequence As Short, Date_Submitted As Date, Ref_No As Integer)
+    Friend Sub Update_Notifications(Animal_Number As Integer, Event_Type As Short, Sequence As Short, Date_Submitted As Date, Ref_No As Integer)
 
         Dim SQL_String As String
 
