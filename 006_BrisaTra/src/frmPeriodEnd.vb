@@ -26,19 +26,19 @@ Public Class frmPeriodEnd
                          New With {.Text = "Last Recording Date:", .Control = Me.DateTimePickerLastRecording}}
             Dim Caption As New System.Windows.Forms.Label With {.Text = Box.Text}
             Caption.SetBounds(12, Y + 3, 150, 20)
-            Box.Control.SetBounds(170, Y, 100, 23)
+            Box.Control.SetBounds(170, Y, 158, 23)
             Box.Control.Format = System.Windows.Forms.DateTimePickerFormat.Short
             Me.Controls.AddRange(New System.Windows.Forms.Control() {Caption, Box.Control})
             Y += 30
         Next
-        Me.ButtonStart.SetBounds(120, Y + 6, 72, 28)
+        Me.ButtonStart.SetBounds(178, Y + 6, 72, 28)
         Me.ButtonStart.Text = "&Start"
-        Me.ButtonCancel.SetBounds(198, Y + 6, 72, 28)
+        Me.ButtonCancel.SetBounds(256, Y + 6, 72, 28)
         Me.ButtonCancel.Text = "&Cancel"
         Me.ButtonCancel.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.ButtonStart, Me.ButtonCancel})
         Me.CancelButton = Me.ButtonCancel
-        Me.ClientSize = New System.Drawing.Size(286, Y + 46)
+        Me.ClientSize = New System.Drawing.Size(340, Y + 46)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.MaximizeBox = False
         Me.MinimizeBox = False
