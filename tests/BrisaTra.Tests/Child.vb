@@ -14,7 +14,8 @@ Module Child
     Sub Main()
         Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
         Dim warning As New Answer("frmWarning", Sub(f As frmWarning) f.ButtonOK.PerformClick())
-        Select Case Environment.GetEnvironmentVariable("BRISATRA_SCENARIO")
+        Dim scenario = Environment.GetEnvironmentVariable("BRISATRA_SCENARIO")
+        Select Case If(scenario Like "run *", "run", scenario)
             Case "first run"
                 Started(StartMenu(New Answer("frmSetup", Sub(f As frmSetup)
                                                              f.TextBoxFolder.Text = DataDir
@@ -165,6 +166,79 @@ Module Child
                                                   End Sub))
                 Menu().TreeView1.SelectedNode = root.Nodes("Animal Records").Nodes("Bulls in Herd")
                 Log.Add("bulls=" & String.Join(",", Menu().ClassListView1.Items.Cast(Of ListViewItem).Select(Function(i) Trim(i.Text) & " " & Trim(i.SubItems(3).Text))))
+            Case "period end"
+                SetUpBefore(DataDir)
+                Started(StartMenu(warning))
+                Answered(Sub() Chosen("Milk Occurrences", "Period End"),
+                         New Answer("frmPeriodEnd", Sub(f As frmPeriodEnd)
+                                                        f.DateTimePickerPreviousRecording.Value = #3/1/2024#
+                                                        f.DateTimePickerLastRecording.Value = #3/8/2024#
+                                                        f.ButtonStart.PerformClick()
+                                                    End Sub))
+            Case "action list"
+                SetUpBefore(DataDir)
+                Started(StartMenu(warning))
+                Answered(Sub() Chosen("Milk Occurrences", "Re-Calculate Action List"),
+                         New Answer("frmActionList", Sub(f As frmActionList)
+                                                         f.DateTimePickerCurrentActionListDate.Value = #3/8/2024#
+                                                         f.ButtonStart.PerformClick()
+                                                     End Sub))
+            Case "run"
+                ' Utilities › Run, once for each program named after "run ". Its prompt is placed over the active
+                ' window, which Mono learns from a window manager.
+                SetUpBefore(DataDir)
+                Started(StartMenu(warning))
+                Using wm = Process.Start("twm")
+                    Do Until Form.ActiveForm IsNot Nothing
+                        Menu().Activate()
+                        Application.DoEvents()
+                        Threading.Thread.Sleep(50)
+                    Loop
+                    For Each name In Mid(scenario, 5).Split(","c)
+                        Answered(Sub() Menu().ToolStripMenuItemRun.PerformClick(),
+                                 New Answer("frmInput", Sub(f As frmInput)
+                                                            f.TextBoxInput.Text = name
+                                                            f.ButtonOK.PerformClick()
+                                                        End Sub))
+                    Next
+                    wm.Kill()
+                End Using
+            Case "compact"
+                SetUpBefore(DataDir)
+                Started(StartMenu(warning))
+                Answered(Sub() Menu().ToolStripMenuItemCompactDatabase.PerformClick(), New Answer("MessageBoxForm", "OK"))
+            Case "backup restore"
+                ' Backed up from the toolbar, the business changed, then restored from the menu.
+                SetUpBefore(DataDir)
+                Started(StartMenu(warning))
+                Dim zip = Path.Combine(DataDir, "saved.zip")
+                Answered(Sub() Menu().ToolStripButtonBackupData.PerformClick(),
+                         New Answer("frmBackup", Sub(f As frmBackup)
+                                                     f.TextBoxFile.Text = zip
+                                                     f.ButtonStart.PerformClick()
+                                                 End Sub),
+                         New Answer("MessageBoxForm", "OK"))
+                cn.Execute("DELETE * FROM [Cow Records]")
+                Answered(Sub() Menu().ToolStripMenuItemRestoreData.PerformClick(),
+                         New Answer("frmRestore", Sub(f As frmRestore)
+                                                      f.TextBoxFile.Text = zip
+                                                      f.ButtonStart.PerformClick()
+                                                  End Sub),
+                         New Answer("MessageBoxForm", "Yes"), New Answer("MessageBoxForm", "OK"))
+            Case "copy data"
+                SetUpBefore(DataDir)
+                Started(StartMenu(warning))
+                Answered(Sub() Menu().ToolStripMenuItemCopyData.PerformClick(),
+                         New Answer("frmCopyData", Sub(f As frmCopyData)
+                                                       f.TextBoxFolder.Text = Path.Combine(DataDir, "copy")
+                                                       f.ButtonStart.PerformClick()
+                                                   End Sub),
+                         New Answer("MessageBoxForm", "OK"))
+            Case "print"
+                SetUpBefore(DataDir)
+                Started(StartMenu(warning))
+                Menu().TreeView1.SelectedNode = Menu().TreeView1.Nodes(0).Nodes("Animal Records").Nodes("Cows in Herd")
+                Answered(Sub() Menu().ToolStripButtonPrint.PerformClick(), New Answer("MessageBoxForm", "OK"))
         End Select
         Menu().Close()
         Log.Add("closed, connection state=" & cn.State)
@@ -192,6 +266,13 @@ Module Child
             action()
             Log.AddRange(driver.Seen.Select(Function(s) "seen=" & s))
         End Using
+    End Sub
+
+    ''' <summary>Chooses an item of the main list that a folder of the tree shows, as the user's click does.</summary>
+    Private Sub Chosen(folder As String, item As String)
+        Menu().TreeView1.SelectedNode = Menu().TreeView1.Nodes(0).Nodes(folder)
+        Menu().ClassListView1.FindItemWithText(item).Selected = True
+        Raise(Menu().ClassListView1, "OnClick")
     End Sub
 
     ''' <summary>Raises a control's event as the user's mouse does, through its On... method (OnClick, OnDoubleClick).</summary>
