@@ -274,6 +274,9 @@ Partial Module basHeader
         ' Example: DataSource "localhost\sqlexpress", dbName "X" and Security "User=sa;Pwd=p" give
         ' "Server=localhost\sqlexpress;Database=X;User=sa;Pwd=p".
         Set_DBConnection = "Server=" & ServerConfig.DataSource & ";Database=" & dbName & ";" & ServerConfig.Security
+        ' With SQL Server Compact named as the .udl's Provider, Data Source is the folder that holds one file for each
+        ' database, e.g. "C:\Data\" and "CattleDAT" give "Data Source=C:\Data\CattleDAT.sdf".
+        If InStr(ServerConfig.Provider, "SQLSERVER.CE", CompareMethod.Text) > 0 Then Set_DBConnection = "Data Source=" & ServerConfig.DataSource & dbName & ".sdf"
     End Function
 
     Public Sub CheckServicesRunning()

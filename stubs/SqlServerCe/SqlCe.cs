@@ -53,12 +53,16 @@ namespace System.Data.SqlServerCe
         public SqlCeConnection() { }
         public SqlCeConnection(string connectionString) { ConnectionString = connectionString; }
 
-        /// <summary>The file a SQL CE connection string names ("Data Source", quotes allowed).</summary>
+        /// <summary>The file a SQL CE connection string names ("Data Source", quotes allowed), with '\' as '/' on Unix.</summary>
         internal static string FileOf(string connectionString)
         {
             var builder = new DbConnectionStringBuilder { ConnectionString = connectionString };
             foreach (string key in new[] { "Data Source", "DataSource", "Initial Catalog", "Database" })
-                if (builder.ContainsKey(key)) return Convert.ToString(builder[key]).Trim().Trim('\'', '"');
+                if (builder.ContainsKey(key))
+                {
+                    string file = Convert.ToString(builder[key]).Trim().Trim('\'', '"');
+                    return Path.DirectorySeparatorChar == '/' ? file.Replace('\\', '/') : file;
+                }
             throw new ArgumentException("The connection string names no Data Source: " + connectionString);
         }
 
