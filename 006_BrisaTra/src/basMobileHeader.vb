@@ -15,7 +15,11 @@ Module basMobileHeader
     ''' open it for the table builds.
     ''' </summary>
     Public MobileConnection As String
-    Public MobileDB As String
+    ''' <summary>
+    ''' The handheld's database file: built in DATA_PATH\Mobile, copied to the device's program folder, and fetched
+    ''' back into DATA_PATH\Mobile\Uploads, where it stays until its records are in the business.
+    ''' </summary>
+    Public MobileDB As String = "MOBILE.SDF"
 
     Public Sub Create_MobileAnilogHistory(ByVal dbconnection As SqlCeConnection)
 
@@ -642,6 +646,77 @@ Module basMobileHeader
         Dim cmdCreateTable As New SqlCeCommand(SQLStr, dbconnection)
         cmdCreateTable.ExecuteNonQuery()
 
+
+    End Sub
+
+    ''' <summary>
+    ''' The device's copy of MobileDB, in the program folder where frmMobileSetup puts CONFIG.DAT.
+    ''' </summary>
+    Public Function Get_MobileDevicePath() As String
+        Get_MobileDevicePath = "\Program Files\" & StrConv(APP_NAME, VbStrConv.ProperCase) & "\DAT\" & MobileDB
+    End Function
+
+    ''' <summary>
+    ''' Adds the device table's new records to the table of the same name in the main database, in the columns the
+    ''' device table has. A new record is one whose [Mobile Status] is not blank: the download leaves a space there. A
+    ''' record of an animal with a [Sequence] takes the animal's next sequence in the main database, as the device
+    ''' cannot know it. Returns the number of records added.
+    ''' </summary>
+    Public Function Get_MobileRecords(ByVal dbconnection As SqlCeConnection, ByVal TableName As String) As Integer
+        Dim RSo As New ADODB.Recordset
+        Dim Name As String
+        Dim i As Short
+
+        RSo.Open("SELECT * FROM [" & TableName & "]", cn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+        Using Reader = New SqlCeCommand("SELECT * FROM [" & TableName & "]", dbconnection).ExecuteReader()
+            Do While Reader.Read()
+                If Trim(Reader("Mobile Status") & "") <> "" Then
+                    RSo.AddNew()
+                    For i = 0 To Reader.FieldCount - 1
+                        Name = Reader.GetName(i)
+                        If Name <> "Mobile Status" Then RSo.Fields(Name).Value = Reader.GetValue(i)
+                        If Name = "Sequence" And Reader.GetName(0) = "Animal Number" Then RSo.Fields(Name).Value = Get_NextSequence(cn, TableName, Reader.GetValue(0))
+                    Next i
+                    RSo.Update()
+                    Get_MobileRecords = Get_MobileRecords + 1
+                End If
+            Loop
+        End Using
+        RSo.Close()
+
+    End Function
+
+    ''' <summary>
+    ''' Copies every row of the main database's table into the device table of the same name, in the columns the device
+    ''' table has; [Mobile Status] gets a single space, as Set_MobileCode gives the code lists.
+    ''' </summary>
+    Public Sub Set_MobileRecords(ByVal dbconnection As SqlCeConnection, ByVal TableName As String)
+        Dim RSo As New ADODB.Recordset
+        Dim Columns As New List(Of String)
+        Dim cmdAddRecord As SqlCeCommand
+        Dim Value As System.Data.Common.DbParameter
+        Dim i As Short
+
+        Using Reader = New SqlCeCommand("SELECT * FROM [" & TableName & "]", dbconnection).ExecuteReader()
+            For i = 0 To Reader.FieldCount - 1
+                Columns.Add(Reader.GetName(i))
+            Next i
+        End Using
+        cmdAddRecord = New SqlCeCommand("INSERT INTO [" & TableName & "] ([" & String.Join("],[", Columns) & "]) VALUES (" & String.Join(",", Columns.Select(Function(c, n) "@p" & n)) & ")", dbconnection)
+
+        RSo.Open("SELECT * FROM [" & TableName & "]", cn, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockOptimistic)
+        Do Until RSo.EOF
+            cmdAddRecord.Parameters.Clear()
+            For i = 0 To Columns.Count - 1
+                Value = cmdAddRecord.CreateParameter()
+                Value.ParameterName = "@p" & i
+                If Columns(i) = "Mobile Status" Then Value.Value = " " Else Value.Value = RSo.Fields(Columns(i)).Value
+                cmdAddRecord.Parameters.Add(Value)
+            Next i
+            cmdAddRecord.ExecuteNonQuery()
+            RSo.MoveNext()
+        Loop
+        RSo.Close()
 
     End Sub
 
