@@ -216,6 +216,58 @@ Module Child
                                                          f.ButtonOK.PerformClick()
                                                      End Sub),
                      New Answer("frmSelectiveReports", Sub(f As frmSelectiveReports) f.ButtonDisplay.PerformClick()), Viewer(Log), New Answer("frmSelectiveReports", Sub(f As frmSelectiveReports) f.ButtonExit.PerformClick()))
+            Case "mobile app"
+                SetUpBefore(DataDir)
+                Started(StartMenu(warning))
+                ' Behind the licence's mobile app option, which the trial lacks: the start with the option points the
+                ' program's SQL databases where the .udl says and keeps their herd list (checkSQL); then the sync runs.
+                Get_SQLServerSettings()
+                DatDBConnection = Set_DBConnection(DAT_DB)
+                checkSQL()
+                TPO_ExportImport(Path.Combine(DataDir, "export.json"), Path.Combine(DataDir, "import.json"), True)
+            Case "run tpo"
+                SetUpBefore(DataDir)
+                Started(StartMenu(warning))
+                Using WindowManager()
+                    Answered(Sub() Menu().ToolStripMenuItemRun.PerformClick(),
+                             New Answer("frmInput", Sub(f As frmInput)
+                                                        f.TextBoxInput.Text = "tpo"
+                                                        f.ButtonOK.PerformClick()
+                                                    End Sub),
+                             New Answer("frmTPOMobExp", Sub(f As frmTPOMobExp)
+                                                            f.TextBoxExportFile.Text = Path.Combine(DataDir, "export.json")
+                                                            f.ButtonStart.PerformClick()
+                                                            f.Close()
+                                                        End Sub),
+                             New Answer("MessageBoxForm", "OK"))
+                End Using
+            Case "command line"
+                ' A user of this PC as the command line looks for them, under HKEY_USERS (MONO_REGISTRY_PATH's Users),
+                ' with the data folder and no licence key; then the program started with the sync's five arguments.
+                Dim user = Registry.Users.CreateSubKey("S-1-5-21-1\Software\Solrevo\Cattledata")
+                user.SetValue("Folder for Data Files", DataDir & "\")
+                user.Close()
+                File.Delete("C:\tmp\Brisatraerrlog.txt")
+                Process.Start(New ProcessStartInfo("mono", "BrisaTra.exe 1 import.json export.json x") With {.UseShellExecute = False}).WaitForExit()
+                Log.Add("errlog=" & File.ReadAllText("C:\tmp\Brisatraerrlog.txt").Trim())
+            Case "pocket pc download", "pocket pc upload", "pocket pc retry"
+                SetUpBefore(DataDir)
+                Started(StartMenu(warning))
+                ' The Pocket PC: the RAPI stand-in's device folder.
+                Environment.SetEnvironmentVariable("RAPI_DEVICE_ROOT", Path.Combine(DataDir, "device"))
+                Dim mobile = Menu().TreeView1.Nodes(0).Nodes("Windows Mobile")
+                Dim upload As New Answer("frmMobileUpload", Sub(f As frmMobileUpload) f.ButtonStart.PerformClick())
+                Select Case Environment.GetEnvironmentVariable("BRISATRA_SCENARIO")
+                    Case "pocket pc download"
+                        Answered(Sub() Menu().TreeView1.SelectedNode = mobile.Nodes("Download to Pocket PC"),
+                                 New Answer("frmMobileDownload", Sub(f As frmMobileDownload) f.ButtonStart.PerformClick()), New Answer("MessageBoxForm", "OK"))
+                    Case "pocket pc upload"
+                        Answered(Sub() Menu().TreeView1.SelectedNode = mobile.Nodes("Upload from Pocket PC"), upload, New Answer("MessageBoxForm", "OK"))
+                    Case Else
+                        ' The file of an upload that failed: the download offers to bring it in first.
+                        Answered(Sub() Menu().TreeView1.SelectedNode = mobile.Nodes("Download to Pocket PC"),
+                                 New Answer("MessageBoxForm", "OK"), upload, New Answer("MessageBoxForm", "OK"))
+                End Select
             Case "startup report"
                 SetUpBefore(DataDir)
                 Started(StartMenu(warning))

@@ -25,6 +25,8 @@ Public Class StartTests
         Dim log = Path.Combine(DataDir, "child.log")
         Dim start As New ProcessStartInfo("mono", """" & GetType(StartTests).Assembly.Location & """") With {.UseShellExecute = False}
         start.EnvironmentVariables("HOME") = Path.Combine(DataDir, "home")
+        ' The registry's machine part too (HKEY_USERS, HKEY_LOCAL_MACHINE), which Mono keeps under /etc otherwise.
+        start.EnvironmentVariables("MONO_REGISTRY_PATH") = Path.Combine(DataDir, "registry")
         ' Closing the program deletes every *.MDB in the temp folder: it gets one of its own.
         start.EnvironmentVariables("TMPDIR") = Directory.CreateDirectory(Path.Combine(DataDir, "tmp")).FullName
         start.EnvironmentVariables("BRISATRA_SCENARIO") = scenario
