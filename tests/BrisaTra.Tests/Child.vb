@@ -247,9 +247,9 @@ Module Child
                 Dim user = Registry.Users.CreateSubKey("S-1-5-21-1\Software\Solrevo\Cattledata")
                 user.SetValue("Folder for Data Files", DataDir & "\")
                 user.Close()
-                File.Delete("C:\tmp\Brisatraerrlog.txt")
-                Process.Start(New ProcessStartInfo("mono", "BrisaTra.exe 1 import.json export.json x") With {.UseShellExecute = False}).WaitForExit()
-                Log.Add("errlog=" & File.ReadAllText("C:\tmp\Brisatraerrlog.txt").Trim())
+                ' Started in the data folder: its log, C:\tmp\Brisatraerrlog.txt, lands in a folder C: there under Mono.
+                Process.Start(New ProcessStartInfo("mono", """" & Path.GetFullPath("BrisaTra.exe") & """ 1 import.json export.json x") With {.UseShellExecute = False, .WorkingDirectory = DataDir}).WaitForExit()
+                Log.Add("errlog=" & File.ReadAllText(Path.Combine(DataDir, "C:", "tmp", "Brisatraerrlog.txt")).Trim())
             Case "pocket pc download", "pocket pc upload", "pocket pc retry"
                 SetUpBefore(DataDir)
                 Started(StartMenu(warning))
