@@ -249,7 +249,7 @@ Module Child
                 DatDBConnection = Set_DBConnection(DAT_DB)
                 checkSQL()
                 TPO_ExportImport(Path.Combine(DataDir, "export.json"), Path.Combine(DataDir, "import.json"), True)
-            Case "run tpo"
+            Case "tpo window"
                 SetUpBefore(DataDir)
                 Started(StartMenu(warning))
                 Using WindowManager()

@@ -114,7 +114,7 @@ Partial Public Class StartTests
         File.WriteAllText(Path.Combine(DataDir, "Brisatra.udl"), "Provider=Microsoft.SQLSERVER.CE.OLEDB.3.5;Data Source=" & DataDir & "/" & vbCrLf)
 
         Assert.Contains("errlog=Brisatra: PC has no valid licence keys!", Run("command line"))
-        Assert.Equal({"seen=frmInput", "seen=frmTPOMobExp", "seen=Not licensed for mobile App!"}, Run("run tpo").Where(Function(s) s.StartsWith("seen=")).Skip(1))
+        Assert.Equal({"seen=frmInput", "seen=frmTPOMobExp", "seen=Not licensed for mobile App!"}, Run("tpo window").Where(Function(s) s.StartsWith("seen=")).Skip(1))
         Assert.False(File.Exists(Path.Combine(DataDir, "export.json")))
     End Sub
 
