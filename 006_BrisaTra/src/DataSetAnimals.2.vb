@@ -16,6 +16,17 @@ Partial Public Class DataSetAnimals
         New String() {"PDs", "PD Result", "Desc", "Foetal Count", "Age of Foetus", "Gestation", "Calving Due", "Comment"},
         New String() {"Weighings", "Weight Type", "Desc", "Weight", "Creep Fed", "Comment"}}
 
+    ' The history columns that hold numbers (as the business file's tables declare them); the others are dates or text.
+    Private Shared ReadOnly Whole_Numbers As String() = {"Tags Lost", "Year", "Claimed", "Duration", "Batch ID", "Beef Withdrawal", "Milk Withdrawal", "Registered", "Service Type", "Bull Used", "PD Result", "Foetal Count", "Age of Foetus", "Gestation", "Weight Type", "Creep Fed"}
+    Private Shared ReadOnly Fractions As String() = {"Quantity", "Total Quantity", "Cost", "Weight"}
+
+    Friend Shared Function Column_Type(ByVal Name As String) As Global.System.Type
+        If Name Like "*Date*" OrElse Name = "Expiry" OrElse Name = "Calving Due" Then Return GetType(Date)
+        If Whole_Numbers.Contains(Name) Then Return GetType(Integer)
+        If Fractions.Contains(Name) Then Return GetType(Single)
+        Return GetType(String)
+    End Function
+
     Public ReadOnly Property Calvings As CalvingsDataTable
     Public ReadOnly Property Groups As GroupsDataTable
 
@@ -31,7 +42,7 @@ Partial Public Class DataSetAnimals
             table.Columns.Add("Date", GetType(Date))
             table.Columns.Add("Sequence", GetType(Integer))
             For i = 1 To t.Length - 1
-                table.Columns.Add(t(i), If(t(i) Like "*Date*" OrElse t(i) = "Expiry" OrElse t(i) = "Calving Due", GetType(Date), GetType(Object)))
+                table.Columns.Add(t(i), Column_Type(t(i)))
             Next
             table.PrimaryKey = New Global.System.Data.DataColumn() {table.Columns(0), table.Columns(1), table.Columns(2)}
             Me.Tables.Add(table)
@@ -334,7 +345,7 @@ Partial Public Class DataSetAnimals
             Columns.Add("Desc", GetType(String))
             Moved_ToColumn = Columns.Add("Moved To", GetType(String))
             For Each c In {"Expr1", "Haulier", "Expr2", "Vehicle Number", "Registered", "Expr3", "Comment"}
-                Columns.Add(c, GetType(Object))
+                Columns.Add(c, Column_Type(c))
             Next
             Me.PrimaryKey = New Global.System.Data.DataColumn() {Animal_NumberColumn, DateColumn, SequenceColumn}
         End Sub
@@ -352,20 +363,174 @@ End Class
 
 Namespace DataSetAnimalsTableAdapters
 
-    ''' <summary>What the frmAnimals designer sets on its TableAdapters.</summary>
+    ''' <summary>
+    ''' A history table of the business file, read and written through the program's connection (cn): Fill loads the rows of
+    ''' one animal, in date order, with the description of each code joined in under the name its grid binds (Desc,
+    ''' Ear Number, ExprN); Update writes back the rows added, changed or deleted since, keyed by Animal Number, Date and
+    ''' Sequence, and leaves the descriptions out.
+    ''' </summary>
     Public Class TableAdapterBase
         Inherits Global.System.ComponentModel.Component
+
         Public Property ClearBeforeFill As Boolean
+        Public ReadOnly Property History_Table As String
+        ' Each lookup is three names: the column it fills, the code column it reads and the code table.
+        Private ReadOnly Lookups As String()
+
+        Protected Sub New(ByVal History_Table As String, ByVal ParamArray Lookups As String())
+            Me.History_Table = History_Table
+            Me.Lookups = Lookups
+        End Sub
+
+        ''' <summary>The code table a description column is looked up in, or "" when the column is the history table's own.</summary>
+        Friend Function Lookup_Table(ByVal Column As String) As String
+            For I = 0 To Lookups.Length - 1 Step 3
+                If Lookups(I) = Column Then Return Lookups(I + 2)
+            Next
+            Return ""
+        End Function
+
+        Public Function Fill(ByVal Table As Global.System.Data.DataTable, ByVal Animal_Number As Integer) As Integer
+            Dim Rs As New ADODB.Recordset
+            Dim From As String = "[" & History_Table & "]"
+            Dim Names As String = From & ".*"
+
+            For I = 0 To Lookups.Length - 1 Step 3
+                ' A bull is found by his Animal Number and named by his Ear Number; other codes by Code and Desc.
+                Dim Bull As Boolean = Lookups(I + 2) = "Bull Records"
+                Dim Code As String = "L" & I \ 3
+                If I > 0 Then From = "(" & From & ")"
+                From &= " LEFT JOIN [" & Lookups(I + 2) & "] AS " & Code & " ON [" & History_Table & "].[" & Lookups(I + 1) & "] = " & Code & If(Bull, ".[Animal Number]", ".[Code]")
+                Names &= ", " & Code & If(Bull, ".[Ear Number]", ".[Desc]") & " AS [" & Lookups(I) & "]"
+            Next
+            If ClearBeforeFill Then Table.Clear()
+            Rs.Open(Command("SELECT " & Names & " FROM " & From & " WHERE [" & History_Table & "].[Animal Number] = ? ORDER BY [" & History_Table & "].[Date], [" & History_Table & "].[Sequence]", Animal_Number),
+                    , ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
+            Do Until Rs.EOF
+                Dim Row As Global.System.Data.DataRow = Table.NewRow()
+                For Each Column As Global.System.Data.DataColumn In Table.Columns
+                    Row(Column) = Rs.Fields(Column.ColumnName).Value
+                Next
+                Table.Rows.Add(Row)
+                Rs.MoveNext()
+            Loop
+            Rs.Close()
+            Table.AcceptChanges()
+            Return Table.Rows.Count
+        End Function
+
+        Public Function Update(ByVal Table As Global.System.Data.DataTable) As Integer
+            Const Key As String = " WHERE [Animal Number] = ? AND [Date] = ? AND [Sequence] = ?"
+            Dim Changed As Global.System.Data.DataRow() = Table.Select("", "", Global.System.Data.DataViewRowState.Added Or Global.System.Data.DataViewRowState.ModifiedCurrent Or Global.System.Data.DataViewRowState.Deleted)
+
+            For Each Row As Global.System.Data.DataRow In Changed
+                Dim Names As New List(Of String)
+                Dim Values As New List(Of Object)
+                Dim SQL As String
+                If Row.RowState <> Global.System.Data.DataRowState.Deleted Then
+                    For Each Column As Global.System.Data.DataColumn In Table.Columns
+                        If Lookup_Table(Column.ColumnName) = "" Then
+                            Names.Add("[" & Column.ColumnName & "]")
+                            Values.Add(Row(Column))
+                        End If
+                    Next
+                End If
+                Select Case Row.RowState
+                    Case Global.System.Data.DataRowState.Added
+                        SQL = "INSERT INTO [" & History_Table & "] (" & String.Join(",", Names) & ") VALUES (" & String.Join(",", Names.Select(Function(N) "?")) & ")"
+                    Case Global.System.Data.DataRowState.Modified
+                        SQL = "UPDATE [" & History_Table & "] SET " & String.Join(",", Names.Select(Function(N) N & " = ?")) & Key
+                    Case Else
+                        SQL = "DELETE FROM [" & History_Table & "]" & Key
+                End Select
+                If Row.RowState <> Global.System.Data.DataRowState.Added Then
+                    For Each Column In {"Animal Number", "Date", "Sequence"}
+                        Values.Add(Row(Column, Global.System.Data.DataRowVersion.Original))
+                    Next
+                End If
+                Command(SQL, Values.ToArray()).Execute()
+            Next
+            Table.AcceptChanges()
+            Return Changed.Length
+        End Function
+
+        ''' <summary>A command on the business file with its values as parameters, in order.</summary>
+        Friend Shared Function Command(ByVal SQL As String, ByVal ParamArray Values As Object()) As ADODB.Command
+            Dim Cmd As New ADODB.Command
+            Cmd.ActiveConnection = cn
+            Cmd.CommandText = SQL
+            For Each Value In Values
+                Add_Parameter(Cmd, Value)
+            Next
+            Return Cmd
+        End Function
     End Class
 
-    Public Class ReTaggingsTableAdapter : Inherits TableAdapterBase : End Class
-    Public Class PremiumsTableAdapter : Inherits TableAdapterBase : End Class
-    Public Class HealthTableAdapter : Inherits TableAdapterBase : End Class
-    Public Class GroupsTableAdapter : Inherits TableAdapterBase : End Class
-    Public Class MovementsTableAdapter : Inherits TableAdapterBase : End Class
-    Public Class ServicesTableAdapter : Inherits TableAdapterBase : End Class
-    Public Class CalvingsTableAdapter : Inherits TableAdapterBase : End Class
-    Public Class WeighingsTableAdapter : Inherits TableAdapterBase : End Class
-    Public Class PDsTableAdapter : Inherits TableAdapterBase : End Class
+    Public Class ReTaggingsTableAdapter : Inherits TableAdapterBase
+        Public Sub New()
+            MyBase.New("ReTaggings", "Desc", "Tags Lost", "Tags Lost")
+        End Sub
+    End Class
+
+    Public Class PremiumsTableAdapter : Inherits TableAdapterBase
+        Public Sub New()
+            MyBase.New("Premiums", "Desc", "Claimed", "Premium Status")
+        End Sub
+    End Class
+
+    Public Class HealthTableAdapter : Inherits TableAdapterBase
+        Public Sub New()
+            MyBase.New("Health", "Desc", "Health Code", "Health Codes", "Expr1", "Drug Code", "Drug Codes")
+        End Sub
+    End Class
+
+    Public Class GroupsTableAdapter : Inherits TableAdapterBase
+        Public Sub New()
+            MyBase.New("Groups", "Desc", "Moved From", "Group Codes", "Expr1", "Moved To", "Group Codes", "Expr2", "Haulier", "Haulier Codes", "Expr3", "Registered", "Movement Status")
+        End Sub
+    End Class
+
+    Public Class MovementsTableAdapter : Inherits TableAdapterBase
+        Public Sub New()
+            MyBase.New("Movements", "Desc", "Moved From", "Location Codes", "Expr1", "Moved To", "Location Codes", "Expr2", "Haulier", "Haulier Codes", "Expr3", "Registered", "Movement Status")
+        End Sub
+    End Class
+
+    Public Class ServicesTableAdapter : Inherits TableAdapterBase
+        Public Sub New()
+            MyBase.New("Services", "Desc", "Service Type", "Service Type", "Ear Number", "Bull Used", "Bull Records", "Expr1", "Inseminator Used", "Inseminator Records", "Expr2", "PD Result", "PD Results")
+        End Sub
+    End Class
+
+    Public Class CalvingsTableAdapter : Inherits TableAdapterBase
+        Public Sub New()
+            MyBase.New("Calvings", Calving_Lookups())
+        End Sub
+
+        ' The calving's own codes, then each calf's five (Expr2 to Expr16).
+        Private Shared Function Calving_Lookups() As String()
+            Dim Lookups As New List(Of String) From {"Desc", "Score Code", "Calving Codes", "Ear Number", "Bull Used", "Bull Records", "Expr1", "Cow Docility", "Cow Docility"}
+            Dim Expr As Integer = 2
+            For Calf = 1 To 3
+                For Each Code In {"Sex:Sex", "Colour:Colour Codes", "Vigour:Calf Vigour", "Size:Calf Size", "Status:Calf Status"}
+                    Lookups.AddRange({"Expr" & Expr, "Calf " & Calf & " " & Split(Code, ":")(0), Split(Code, ":")(1)})
+                    Expr += 1
+                Next
+            Next
+            Return Lookups.ToArray()
+        End Function
+    End Class
+
+    Public Class WeighingsTableAdapter : Inherits TableAdapterBase
+        Public Sub New()
+            MyBase.New("Weighings", "Desc", "Weight Type", "Weight Type")
+        End Sub
+    End Class
+
+    Public Class PDsTableAdapter : Inherits TableAdapterBase
+        Public Sub New()
+            MyBase.New("PDs", "Desc", "PD Result", "PD Results")
+        End Sub
+    End Class
 
 End Namespace
