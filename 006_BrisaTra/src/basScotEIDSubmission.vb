@@ -669,7 +669,7 @@ Module basScotEIDSubmission
     ''' to 1 to mark it submitted. The type codes used in this module are: 0 calf, 1 dam, 2
     ''' disposal, 3 weighing, 5 allocation or movement, 6 birth registration, 7 death.
     ''' </summary>
-    Private Sub Update_Notifications(Animal_Number As Integer, Event_Type As Short, Sequence As Short, Date_Submitted As Date, Ref_No As Integer)
+    Friend Sub Update_Notifications(Animal_Number As Integer, Event_Type As Short, Sequence As Short, Date_Submitted As Date, Ref_No As Integer)
 
         Dim SQL_String As String
 

@@ -192,7 +192,7 @@ Partial Module basTPOImpExp
     ''' The record has one entry per row of defArr, in the same order, with defaults by type: "N"
     ''' gives "0", "D" gives "#01/01/1980#", anything else gives "".
     ''' </summary>
-    Private Function emptyRecfromArr(ByVal defArr(,) As String) As String()
+    Friend Function emptyRecfromArr(ByVal defArr(,) As String) As String()
         Dim rsize As Integer
         Dim cTxt As String
         Dim cRec() As String
@@ -253,7 +253,7 @@ Partial Module basTPOImpExp
     ''' <summary>
     ''' Exact linear match on column 0; returns the row index, or -1 when nothing matches.
     ''' </summary>
-    Private Function getStrpos(ByVal etxt As String, ByVal defArr(,) As String) As Integer
+    Friend Function getStrpos(ByVal etxt As String, ByVal defArr(,) As String) As Integer
 
         Dim tlast As Integer
         Dim tFlag As Boolean
@@ -319,7 +319,7 @@ Partial Module basTPOImpExp
     ''' crec must have an entry for every row of defArr; values are bound to the positional "?"
     ''' placeholders in row order.
     ''' </summary>
-    Private Sub create_RecfromArr(ByVal crec() As String, ByRef tblName As String, ByVal defArr(,) As String)
+    Friend Sub create_RecfromArr(ByVal crec() As String, ByRef tblName As String, ByVal defArr(,) As String)
         Dim rlimit As Integer
         Dim cFld As String
         Dim tField As String

@@ -41,7 +41,7 @@ Partial Module basTPOImpExp
 
     Private genTagNo As Boolean = False
     Friend calfRecDef(,) As String
-    Private cowRecDef(,) As String
+    Friend cowRecDef(,) As String
     ''' <summary>
     ''' Each row is field name, type code and length. Only "S" entries carry a nonzero length; "N"
     ''' and "D" entries use 0.

@@ -446,7 +446,7 @@ Partial Public Class frmAnimals
         If e.Cancel = False Then Save_Flag = True
     End Sub
 
-    Private Sub ComboBoxAlert_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ComboBoxAlert_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboBoxAlert.SelectedIndexChanged
         Save_Flag = True
     End Sub
 
@@ -460,7 +460,7 @@ Partial Public Class frmAnimals
         Save_Flag = True
     End Sub
 
-    Private Sub ComboBoxBESDisposalStatus_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ComboBoxBESDisposalStatus_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboBoxBESDisposalStatus.SelectedIndexChanged
         ' Index 0 clears the disposal details in the same way as the birth status.
         If ComboBoxBESDisposalStatus.SelectedIndex = 0 Then
             DateTimePickerBESDisposalDate.Value = "01/01/1980"
