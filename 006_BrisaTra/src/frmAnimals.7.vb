@@ -158,6 +158,16 @@ Partial Public Class frmAnimals
 
     Private ReadOnly Grid_Items As String() = {"ReTagging", "Premium", "Health Record", "Group Change", "Movement", "Service", "PD Result", "Calving", "Weighing"}
 
+    ''' <summary>
+    ''' Ends the edit of a history grid's current row. A row Mono's grid begins by itself, as its current cell comes to the
+    ''' row for new records, has had no defaults (DefaultValuesNeeded) and is dropped instead.
+    ''' </summary>
+    Private Sub End_Edit(ByVal I As Integer)
+        Dim Current As DataRowView = TryCast(Sources()(I).Current, DataRowView)
+        Grids()(I).EndEdit()
+        If Current IsNot Nothing AndAlso Current.IsNew AndAlso IsDBNull(Current("Animal Number")) Then Sources()(I).CancelEdit() Else Sources()(I).EndEdit()
+    End Sub
+
     ''' <summary>The grid of the tab shown, Nothing on a tab without one.</summary>
     Private Function Tab_Grid() As DataGridView
         For Each Grid In Grids()
@@ -217,15 +227,15 @@ Partial Public Class frmAnimals
         Show_Notification(0, ComboBoxBESBirthStatus, DateTimePickerBESBirthDate, TextBoxBESBirthRefNo)
         Show_Notification(2, ComboBoxBESDisposalStatus, DateTimePickerBESDisposalDate, TextBoxBESDisposalRefNo)
         List_Exact(ComboBoxAlert, Last_Alert(), 71, 10)
-        ' A row begun in a grid and not ended is dropped, before and after the grids are filled again.
+        ' A row begun in a grid and not ended is dropped. While a grid is filled it has no row for new records: Mono's
+        ' grid would begin one by itself as its rows are cleared.
         For Each Source In Sources()
             Source.CancelEdit()
         Next
-        For Each Adapter In Adapters()
-            Adapter.Fill(DataSetAnimals.Tables(Adapter.History_Table), Animal_Number)
-        Next
-        For Each Source In Sources()
-            Source.CancelEdit()
+        For I = 0 To 8
+            Grids()(I).AllowUserToAddRows = False
+            Adapters()(I).Fill(DataSetAnimals.Tables(Adapters()(I).History_Table), Animal_Number)
+            Grids()(I).AllowUserToAddRows = True
         Next
         CheckBoxUndoSale.Checked = False
         TabControl1_SelectedIndexChanged(TabControl1, System.EventArgs.Empty)
@@ -274,11 +284,7 @@ Partial Public Class frmAnimals
             If Not AnimalCountOK() Then Exit Sub
         End If
         For I = 0 To 8
-            ' A row Mono's grid begins by itself as its current cell comes to the new row has not been given its
-            ' defaults (DefaultValuesNeeded) and is dropped; a row begun by the user is ended and written.
-            Dim Current As DataRowView = TryCast(Sources()(I).Current, DataRowView)
-            Grids()(I).EndEdit()
-            If Current IsNot Nothing AndAlso Current.IsNew AndAlso IsDBNull(Current("Animal Number")) Then Sources()(I).CancelEdit() Else Sources()(I).EndEdit()
+            End_Edit(I)
         Next
 
         If New_Flag Then

@@ -97,6 +97,16 @@ Partial Public Class frmAnimals
                          TextBoxMovementsEarNumber, TextBoxServicesEarNumber, TextBoxPDsEarNumber, TextBoxCalvingsEarNumber, TextBoxWeighingsEarNumber, TextBoxSalesEarNumber}
             Box.Text = Ear_Number
         Next
+        ' Mono's grid shows its rows as they were when its tab was last shown: the grids shown are bound afresh.
+        For I = 0 To 8
+            If Grids()(I).Parent Is TabControl1.SelectedTab Then
+                End_Edit(I)
+                Grids()(I).AllowUserToAddRows = False
+                Grids()(I).DataSource = Nothing
+                Grids()(I).DataSource = Sources()(I)
+                Grids()(I).AllowUserToAddRows = True
+            End If
+        Next
     End Sub
 
     Private Sub CheckBoxShowSCPS_CheckStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBoxShowSCPS.CheckStateChanged
