@@ -7,7 +7,7 @@ Imports Microsoft.Win32
 ''' BRISATRA_SCENARIO names what to do, BRISATRA_DATA the data folder, BRISATRA_LOG the file where it writes what it
 ''' saw, one "name=value" a line.
 ''' </summary>
-Module Child
+Partial Module Child
     Private ReadOnly DataDir As String = Environment.GetEnvironmentVariable("BRISATRA_DATA")
     Private ReadOnly Log As New List(Of String)
 
@@ -57,6 +57,10 @@ Module Child
             Case "start"
                 SetUpBefore(DataDir)
                 Started(StartMenu(warning))
+            Case "animal record", "new animal", "delete animal"
+                SetUpBefore(DataDir)
+                Started(StartMenu(warning))
+                OpenCows(Environment.GetEnvironmentVariable("BRISATRA_SCENARIO"))
             Case "convert"
                 SetUpBefore(DataDir)
                 StartMenu(warning, New Answer("MessageBoxForm", "Yes"),

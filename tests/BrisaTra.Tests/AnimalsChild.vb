@@ -1,0 +1,59 @@
+Imports BrisaTra
+
+' The animal records as the user opens them: Animal Records > Cows in Herd in the main window's tree (the business goes
+' direct to the records), the buttons pressed and what the window shows written to the log.
+Partial Module Child
+
+    Private Sub OpenCows(scenario As String)
+        Dim answers As New List(Of Answer)
+        Select Case scenario
+            Case "animal record"
+                answers.Add(New Answer("frmAnimals", Sub(f As frmAnimals)
+                                                         Log.Add("shown=" & Shown(f))
+                                                         f.TextBoxName.Text = "Buttercup"
+                                                         f.TabControl1.SelectedTab = f.TabPage11
+                                                         f.ClassDataGridView9.Rows(0).Cells(5).Value = 321
+                                                         f.ButtonSave.PerformClick()
+                                                         f.TabControl1.SelectedTab = f.TabPage1
+                                                         f.ButtonNext.PerformClick()
+                                                         Log.Add("next=" & Shown(f))
+                                                         f.ButtonPrevious.PerformClick()
+                                                         Log.Add("previous=" & Shown(f))
+                                                         f.Close()
+                                                     End Sub))
+            Case "new animal"
+                ' A licence of one unit: 100 live animals.
+                App_MxUnits = 1
+                answers.Add(New Answer("frmAnimals", Sub(f As frmAnimals)
+                                                         f.ButtonNew.PerformClick()
+                                                         f.ComboBoxEarNumber.Text = "C3"
+                                                         f.TextBoxName.Text = "Bluebell"
+                                                         f.ButtonSave.PerformClick()
+                                                         Log.Add("saved=" & Shown(f))
+                                                         f.ButtonNew.PerformClick()
+                                                         Log.Add("refused=" & Shown(f))
+                                                         f.Close()
+                                                     End Sub))
+                answers.Add(New Answer("MessageBoxForm", "OK"))
+            Case "delete animal"
+                answers.Add(New Answer("frmAnimals", Sub(f As frmAnimals)
+                                                         f.ButtonNext.PerformClick()
+                                                         f.ButtonDelete.PerformClick()
+                                                         Log.Add("shown=" & Shown(f))
+                                                         Log.Add("listed=" & f.ComboBoxEarNumber.Items.Count)
+                                                         f.Close()
+                                                     End Sub))
+                answers.Add(New Answer("MessageBoxForm", "Yes"))
+        End Select
+        Dim driver As New Answers(answers)
+        Menu().TreeView1.SelectedNode = Menu().TreeView1.Nodes(0).Nodes("Animal Records").Nodes("Cows in Herd")
+        driver.Dispose()
+        Log.AddRange(driver.Seen.Select(Function(s) "seen=" & s))
+    End Sub
+
+    ''' <summary>Ear number, name, breed and the weighings of the animal shown.</summary>
+    Private Function Shown(f As frmAnimals) As String
+        Return String.Join("|", Trim(Left(f.ComboBoxEarNumber.Text, 10)), f.TextBoxName.Text, Trim(Left(f.ComboBoxBreed.Text, 70)),
+                           f.DataSetAnimals.Tables("Weighings").Rows.Count)
+    End Function
+End Module
