@@ -50,6 +50,18 @@ Public Class classDataGridView
         If keyData = Keys.Return Then keyData = Keys.Tab
         Return MyBase.ProcessDialogKey(keyData)
     End Function
+
+    ' Mono's grid begins a row for new records (UserAddedRow) whenever its current cell comes to that row, also as
+    ' its rows are removed or read again, and once more as it moves to the row it has just begun: the first, still
+    ' blank, then fails its table's required columns. A row is begun only as the user comes to it, and once.
+    Private Adding_Row As Boolean
+
+    Protected Overrides Sub OnUserAddedRow(ByVal e As DataGridViewRowEventArgs)
+        If Adding_Row Or Not (ContainsFocus Or MouseButtons <> MouseButtons.None) Then Exit Sub
+        Adding_Row = True
+        MyBase.OnUserAddedRow(e)
+        Adding_Row = False
+    End Sub
 End Class
 
 
@@ -90,9 +102,10 @@ Public Class CalendarCell
         MyBase.InitializeEditingControl(rowIndex, initialFormattedValue, _
             dataGridViewCellStyle)
         Dim ctl As CalendarEditingControl = _
-            DirectCast(DataGridView.EditingControl, CalendarEditingControl)
-        ' The cell value must convert with CDate to a date the picker accepts, or this throws.
-        ctl.Value = CDate(Me.Value)
+            TryCast(DataGridView.EditingControl, CalendarEditingControl)
+        ' The cell value must convert with CDate to a date the picker accepts, or this throws. Mono's
+        ' grid edits every cell in its own text box, where the date is typed: it has no picker to set.
+        If ctl IsNot Nothing Then ctl.Value = CDate(Me.Value)
     End Sub
 
     Public Overrides ReadOnly Property EditType() As Type
