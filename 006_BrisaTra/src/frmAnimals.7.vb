@@ -229,10 +229,8 @@ Partial Public Class frmAnimals
         List_Exact(ComboBoxAlert, Last_Alert(), 71, 10)
         ' A row begun in a grid and not ended is dropped. While a grid is filled it has no row for new records: Mono's
         ' grid would begin one by itself as its rows are cleared.
-        For Each Source In Sources()
-            Source.CancelEdit()
-        Next
         For I = 0 To 8
+            Sources()(I).CancelEdit()
             Grids()(I).AllowUserToAddRows = False
             Adapters()(I).Fill(DataSetAnimals.Tables(Adapters()(I).History_Table), Animal_Number)
             Grids()(I).AllowUserToAddRows = True
@@ -363,7 +361,13 @@ Partial Public Class frmAnimals
         Dim Index As Integer = ComboBoxEarNumber.SelectedIndex
 
         If Grid IsNot Nothing Then
-            If Grid_Delete(Grid, Grid_Items(Array.IndexOf(Grids(), Grid)), Me.Text) Then Save_Flag = True
+            Dim Item As DataRowView = If(Grid.CurrentRow Is Nothing, Nothing, TryCast(Grid.CurrentRow.DataBoundItem, DataRowView))
+            If Grid_Delete(Grid, Grid_Items(Array.IndexOf(Grids(), Grid)), Me.Text) Then
+                ' Mono's grid takes the row off the screen only: it goes from its table here, and the grid reads it again.
+                If Item IsNot Nothing AndAlso (Item.Row.RowState And (DataRowState.Deleted Or DataRowState.Detached)) = 0 Then Item.Delete()
+                TabControl1_SelectedIndexChanged(TabControl1, e)
+                Save_Flag = True
+            End If
             Exit Sub
         End If
         If MessageBox.Show("Please confirm the deletion of this Animal ?", Me.Text, MessageBoxButtons.YesNo, MessageBoxIcon.Question) <> Windows.Forms.DialogResult.Yes Then Exit Sub
@@ -386,12 +390,22 @@ Partial Public Class frmAnimals
 
     Private Sub ButtonNext_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonNext.Click
         Dim Grid As DataGridView = Tab_Grid()
-        If Grid Is Nothing Then List_Next(ComboBoxEarNumber) Else Grid_Next(Grid)
+        If Grid Is Nothing Then
+            List_Next(ComboBoxEarNumber)
+            ComboBoxEarNumber.Select(0, 0)
+        Else
+            Grid_Next(Grid)
+        End If
     End Sub
 
     Private Sub ButtonPrevious_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonPrevious.Click
         Dim Grid As DataGridView = Tab_Grid()
-        If Grid Is Nothing Then List_Previous(ComboBoxEarNumber) Else Grid_Previous(Grid)
+        If Grid Is Nothing Then
+            List_Previous(ComboBoxEarNumber)
+            ComboBoxEarNumber.Select(0, 0)
+        Else
+            Grid_Previous(Grid)
+        End If
     End Sub
 
     Private Sub ButtonFind_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonFind.Click
@@ -431,22 +445,22 @@ Partial Public Class frmAnimals
             End If
         Next
         For Each Grid In Grids()
-            If Grid.Rows.Count > 1 Then
+            Dim Table As DataTable = DataSetAnimals.Tables(Adapters()(Array.IndexOf(Grids(), Grid)).History_Table)
+            If Table.Rows.Count > 0 Then
                 PrintLine(FileNumber, "")
-                PrintLine(FileNumber, Adapters()(Array.IndexOf(Grids(), Grid)).History_Table & ":")
+                PrintLine(FileNumber, Table.TableName & ":")
                 Line = ""
                 For Each Column As DataGridViewColumn In Grid.Columns
                     If Column.Visible Then Line &= LSet(Column.HeaderText, Column.Width \ 7)
                 Next
                 PrintLine(FileNumber, Line)
-                For Each History As DataGridViewRow In Grid.Rows
-                    If Not History.IsNewRow Then
-                        Line = ""
-                        For Each Column As DataGridViewColumn In Grid.Columns
-                            If Column.Visible Then Line &= LSet(Trim(History.Cells(Column.Index).FormattedValue & ""), Column.Width \ 7)
-                        Next
-                        PrintLine(FileNumber, Line)
-                    End If
+                For Each History As DataRow In Table.Rows
+                    Line = ""
+                    For Each Column As DataGridViewColumn In Grid.Columns
+                        Dim Value As Object = History(Column.DataPropertyName)
+                        If Column.Visible Then Line &= LSet(Trim(If(TypeOf Value Is Date, Format(Value, "dd/MM/yyyy"), Value & "")), Column.Width \ 7)
+                    Next
+                    PrintLine(FileNumber, Line)
                 Next
             End If
         Next

@@ -77,6 +77,8 @@ Partial Public Class frmAnimals
         Animal_Number = Val(Mid(ComboBoxEarNumber.SelectedItem, 71))
         New_Flag = False
         Show_Record()
+        ' The ear number at the start of the item is what shows, not the Animal Number at its end.
+        ComboBoxEarNumber.Select(0, 0)
     End Sub
 
     ''' <summary>Enter on a typed ear number: a new animal's moves on, else the list goes to the first at or after it.</summary>
@@ -97,13 +99,13 @@ Partial Public Class frmAnimals
                          TextBoxMovementsEarNumber, TextBoxServicesEarNumber, TextBoxPDsEarNumber, TextBoxCalvingsEarNumber, TextBoxWeighingsEarNumber, TextBoxSalesEarNumber}
             Box.Text = Ear_Number
         Next
-        ' Mono's grid shows its rows as they were when its tab was last shown: the grids shown are bound afresh.
+        ' Mono's grid shows its rows as they were when its tab was last shown: the grids shown read theirs again (with
+        ' no row for new records meanwhile, as in Show_Record).
         For I = 0 To 8
             If Grids()(I).Parent Is TabControl1.SelectedTab Then
                 End_Edit(I)
                 Grids()(I).AllowUserToAddRows = False
-                Grids()(I).DataSource = Nothing
-                Grids()(I).DataSource = Sources()(I)
+                Sources()(I).ResetBindings(False)
                 Grids()(I).AllowUserToAddRows = True
             End If
         Next

@@ -51,18 +51,20 @@ Partial Public Class StartTests
     End Sub
 
     <Fact>
-    Public Sub Delete_RemovesTheCowAndHerHistory_TheOtherCowStays()
+    Public Sub Delete_OnAHistoryTabRemovesTheRow_OnTheAnimalTabTheCowAndHerHistory()
         Dim db = MakeHerd()
 
         Dim seen = Run("delete animal")
 
+        Assert.Contains("seen=Please confirm the deletion of this Weighing ?", seen)
         Assert.Contains("seen=Please confirm the deletion of this Animal ?", seen)
-        Assert.Contains("shown=C1|Daisy|Holstein Friesian|1", seen)
+        Assert.Contains("shown=C1|Daisy|Holstein Friesian|0", seen)
         Assert.Contains("listed=1", seen)
         Assert.Equal(0, Count(db, "SELECT * FROM [Cow Records] WHERE [Animal Number] = 2"))
         For Each history In {"Weighings", "Health", "Movements", "Services", "Notifications"}
             Assert.Equal(0, Count(db, "SELECT * FROM [" & history & "] WHERE [Animal Number] = 2"))
         Next
-        Assert.Equal(1, Count(db, "SELECT * FROM [Weighings] WHERE [Animal Number] = 1"))
+        Assert.Equal(0, Count(db, "SELECT * FROM [Weighings] WHERE [Animal Number] = 1"))
+        Assert.Equal(1, Count(db, "SELECT * FROM [Cow Records] WHERE [Animal Number] = 1"))
     End Sub
 End Class

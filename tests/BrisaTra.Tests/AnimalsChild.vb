@@ -37,12 +37,18 @@ Partial Module Child
                 answers.Add(New Answer("MessageBoxForm", "OK"))
             Case "delete animal"
                 answers.Add(New Answer("frmAnimals", Sub(f As frmAnimals)
+                                                         ' On the Weighings tab Delete takes the weighing away.
+                                                         f.TabControl1.SelectedTab = f.TabPage11
+                                                         f.ButtonDelete.PerformClick()
+                                                         f.ButtonSave.PerformClick()
+                                                         f.TabControl1.SelectedTab = f.TabPage1
                                                          f.ButtonNext.PerformClick()
                                                          f.ButtonDelete.PerformClick()
                                                          Log.Add("shown=" & Shown(f))
                                                          Log.Add("listed=" & f.ComboBoxEarNumber.Items.Count)
                                                          f.Close()
                                                      End Sub))
+                answers.Add(New Answer("MessageBoxForm", "Yes"))
                 answers.Add(New Answer("MessageBoxForm", "Yes"))
         End Select
         Dim driver As New Answers(answers)
