@@ -628,6 +628,7 @@ Partial Class frmMenu2020
         Me.RiButDryOff.LargeImage = My.Resources.Resources.dryoff32x32
         Me.RiButDryOff.Name = "RiButDryOff"
         Me.RiButDryOff.SmallImage = My.Resources.Resources.dryoff16x16
+        Me.RiButDryOff.Tag = "2"
         Me.RiButDryOff.Text = "Drying Off"
         Me.RiButDryOff.ToolTip = "Drying Off"
         Me.RiButDryOff.Value = "frmWeaning"
