@@ -91,6 +91,54 @@ Module Child
                                                              Write()
                                                              f.ButtonCancel.PerformClick()
                                                          End Sub)))
+            Case "ribbon", "ribbon items", "ribbon change"
+                SetUpBefore(DataDir)
+                Dim choose = Function(row As Integer) New Answer("frmSelectBusiness", Sub(f As frmSelectBusiness)
+                                                                                          f.BS_Herds.Position = row
+                                                                                          f.ButtonOK.PerformClick()
+                                                                                      End Sub)
+                StartMenu(warning, choose(0))
+                ' The ribbon window as a user opens it: Utilities, Run, "M2"; after each window it opens, it is on top again.
+                Dim steps As New List(Of Answer) From {New Answer("frmInput", Sub(f As frmInput)
+                                                                                  f.TextBoxInput.Text = "M2"
+                                                                                  f.ButtonOK.PerformClick()
+                                                                              End Sub)}
+                ' Given a result, a dialog closes whether or not the window manager has made it the active window.
+                Dim globals = Function(name As String) New Answer(name, Sub(f As Form)
+                                                                            Log.Add(name & "=" & TableName & ", " & GroupName)
+                                                                            f.DialogResult = DialogResult.Cancel
+                                                                        End Sub)
+                Select Case Environment.GetEnvironmentVariable("BRISATRA_SCENARIO")
+                    Case "ribbon"
+                        Registry.CurrentUser.OpenSubKey(RegKey, True).SetValue("UseLegacyMenu", "1")
+                        steps.Add(Ribbon(Sub(f)
+                                             Shows(f)
+                                             Log.Add("legacy box=" & f.RiChkBoxLegacy.Checked)
+                                             Dim opened = f.Size
+                                             f.SetBounds(5, 5, 300, 200)
+                                             f.RiButUtilFreset.OnClick(EventArgs.Empty)
+                                             Log.Add("reset to the centre at its first size=" & (f.Bounds = New Drawing.Rectangle((Screen.PrimaryScreen.Bounds.Width - opened.Width) \ 2, (Screen.PrimaryScreen.Bounds.Height - opened.Height) \ 2, opened.Width, opened.Height)))
+                                             f.RiChkBoxLegacy.Checked = False
+                                             f.Close()
+                                         End Sub))
+                    Case "ribbon items"
+                        steps.Add(Ribbon(Sub(f) f.RiButO03Cows.OnClick(EventArgs.Empty)))
+                        steps.Add(globals("frmCalving"))
+                        steps.Add(Ribbon(Sub(f) f.RiButO12Cows.OnClick(EventArgs.Empty)))
+                        steps.Add(globals("frmMovements"))
+                        steps.Add(Ribbon(Sub(f) f.Close()))
+                    Case "ribbon change"
+                        steps.Add(Ribbon(Sub(f) f.RiOrbChBus.OnClick(EventArgs.Empty)))
+                        steps.Add(choose(1))
+                        steps.Add(Ribbon(Sub(f)
+                                             Shows(f)
+                                             f.Close()
+                                         End Sub))
+                End Select
+                Using New Answers(steps)
+                    Menu().ToolStripMenuItemRun.PerformClick()
+                End Using
+                Log.Add("UseLegacyMenu=" & CStr(Registry.CurrentUser.OpenSubKey(RegKey).GetValue("UseLegacyMenu")))
         End Select
         Menu().Close()
         Log.Add("closed, connection state=" & cn.State)
@@ -102,6 +150,25 @@ Module Child
         Log.AddRange(seen.Select(Function(s) "seen=" & s))
         Log.Add("title=" & Menu().Text)
         Log.Add("tree=" & Trim(Menu().TreeView1.Nodes(0).Text))
+    End Sub
+
+    Private Function Ribbon(act As Action(Of frmMenu2020)) As Answer
+        Return New Answer("frmMenu2020", Sub(f As Form) act(f))
+    End Function
+
+    ''' <summary>
+    ''' What the ribbon window shows: its caption and the animals of "Animals (New Version)", a list column's value by the
+    ''' name its list gives it (Mono's grid shows the bare value).
+    ''' </summary>
+    Private Sub Shows(f As frmMenu2020)
+        f.RiButAnimals.OnClick(EventArgs.Empty)
+        Log.Add("ribbon=" & f.Text)
+        Dim named = Function(c As DataGridViewCell) If(TypeOf c Is DataGridViewComboBoxCell,
+            CType(CType(c.OwningColumn, DataGridViewComboBoxColumn).DataSource, ArrayList).Cast(Of LongShort).Where(Function(i) i.RefName = CInt(c.Value)).Select(Function(i) i.LongName).FirstOrDefault(),
+            CStr(c.Value))
+        For Each row As DataGridViewRow In f.DGV_Animals.Rows
+            Log.Add("row=" & String.Join(",", {0, 2, 3}.Select(Function(i) named(row.Cells(i)))))
+        Next
     End Sub
 
     Private Sub Write()
