@@ -52,12 +52,13 @@ Public Class classDataGridView
     End Function
 
     ' Mono's grid begins a row for new records (UserAddedRow) whenever its current cell comes to that row, also as
-    ' its rows are removed or read again, and once more as it moves to the row it has just begun: the first, still
-    ' blank, then fails its table's required columns. A row is begun only as the user comes to it, and once.
+    ' its rows are removed or read again, and once more as it moves to the row it has just begun: in a grid bound to
+    ' a table the first, still blank, then fails the table's required columns. There a row is begun only as the user
+    ' comes to it, and once.
     Private Adding_Row As Boolean
 
     Protected Overrides Sub OnUserAddedRow(ByVal e As DataGridViewRowEventArgs)
-        If Adding_Row Or Not (ContainsFocus Or MouseButtons <> MouseButtons.None) Then Exit Sub
+        If DataSource IsNot Nothing And (Adding_Row Or Not (ContainsFocus Or MouseButtons <> MouseButtons.None)) Then Exit Sub
         Adding_Row = True
         MyBase.OnUserAddedRow(e)
         Adding_Row = False
