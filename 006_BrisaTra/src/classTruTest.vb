@@ -6,7 +6,7 @@
 Public Class classTruTest
   Dim ListBox1 As ListBox = New ListBox
   Dim rxBuffer As String = ""
-  Dim SerialPort1 As IO.Ports.SerialPort = New IO.Ports.SerialPort
+  Dim SerialPort1 As SerialPort = New SerialPort
   Dim U() As String = {" ", vbCr, vbLf}
 
   Public Sub New()

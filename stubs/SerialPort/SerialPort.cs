@@ -3,7 +3,8 @@
 // by DataReceived alone. Compiled into this assembly, this class takes the place of System.dll's type
 // (warning CS0436) for the driver's code, which stays as it is. It holds the members the driver calls:
 // the tty is opened through libc, set raw with the baud rate, data bits, parity and stop bits (stty),
-// and a reader thread queues incoming bytes and raises DataReceived.
+// and a reader thread queues incoming bytes and raises DataReceived. 006_BrisaTra's reader classes use it
+// too, through PtySerialPort below and stubs/SerialPort/SerialPort.vb, with the text members they call.
 using System.Collections.Generic;
 using System.ComponentModel;
 using System.Diagnostics;
@@ -153,6 +154,19 @@ namespace System.IO.Ports
             }
         }
 
+        /// <summary>What has come in and is not read yet, as text (ASCII, System.dll's default encoding).</summary>
+        public string ReadExisting()
+        {
+            byte[] buffer = new byte[BytesToRead];
+            return Text.Encoding.ASCII.GetString(buffer, 0, Read(buffer, 0, buffer.Length));
+        }
+
+        public void Write(string text)
+        {
+            byte[] bytes = Text.Encoding.ASCII.GetBytes(text);
+            Write(bytes, 0, bytes.Length);
+        }
+
         public void Write(byte[] buffer, int offset, int count)
         {
             if (!IsOpen) throw new InvalidOperationException("The port is closed.");
@@ -218,5 +232,16 @@ namespace System.IO.Ports
 
         [DllImport("libc", SetLastError = true)]
         private static extern int poll([In, Out] PollFd[] fds, uint nfds, int timeout);
+    }
+}
+
+namespace System.IO.Ports.Pty
+{
+    /// <summary>
+    /// The port above under a name of its own, for Visual Basic code: an assembly that references this one and
+    /// System.dll sees two System.IO.Ports.SerialPort types, which Visual Basic cannot tell apart by name.
+    /// </summary>
+    public class PtySerialPort : SerialPort
+    {
     }
 }

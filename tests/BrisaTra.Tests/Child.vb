@@ -57,6 +57,17 @@ Module Child
             Case "start"
                 SetUpBefore(DataDir)
                 Started(StartMenu(warning))
+            Case "reader upload", "reader download"
+                ' The reader stand-in's port, linked in the data folder, is the business's COM3.
+                SetUpBefore(DataDir)
+                Registry.CurrentUser.CreateSubKey(RegKey & "\\Ports").SetValue("COM3", Path.Combine(DataDir, "COM3"))
+                Started(StartMenu(warning))
+                Dim window = If(Environment.GetEnvironmentVariable("BRISATRA_SCENARIO") = "reader upload", "frmReaderUpload", "frmReaderDownload")
+                Log.AddRange(Choose("Electronic Identification", If(window = "frmReaderUpload", "Upload from Reader", "Download to Reader"),
+                                    New Answer(window, Sub(f As frmReaderTransfer)
+                                                           f.ButtonStart.PerformClick()
+                                                           f.Close()
+                                                       End Sub)).Select(Function(s) "seen=" & s))
             Case "convert"
                 SetUpBefore(DataDir)
                 StartMenu(warning, New Answer("MessageBoxForm", "Yes"),
@@ -94,6 +105,14 @@ Module Child
         Log.Add("title=" & Menu().Text)
         Log.Add("tree=" & Trim(Menu().TreeView1.Nodes(0).Text))
     End Sub
+
+    ''' <summary>Chooses an item of a folder in the main window's tree, answering the windows it opens; returns what they said.</summary>
+    Private Function Choose(folder As String, item As String, ParamArray answers() As Answer) As List(Of String)
+        Dim driver As New Answers(answers)
+        Menu().TreeView1.SelectedNode = Menu().TreeView1.Nodes(0).Nodes(folder).Nodes(item)
+        driver.Dispose()
+        Return driver.Seen
+    End Function
 
     Private Sub Write()
         File.WriteAllLines(Environment.GetEnvironmentVariable("BRISATRA_LOG"), Log)
