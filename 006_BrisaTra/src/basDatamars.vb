@@ -20,7 +20,24 @@ Module basDatamars
         GetDatamarsErrorMessage = ErrorMessage
     End Function
     ''' <summary>
-    ''' Scans every ready removable drive for Session*.txt files in its root. Returns 0 when the
+    ''' The root folders of the ready removable drives, where a USB reader shows its files; with none, the folder
+    ''' the registry value "Reader Drive" names (the reader mounted elsewhere, or a copy of its files).
+    ''' </summary>
+    Public Function Reader_Drives() As List(Of String)
+        Dim Roots As New List(Of String)
+        Dim Folder As String = Get_RegistryKey("Reader Drive")
+
+        For Each d As System.IO.DriveInfo In System.IO.DriveInfo.GetDrives
+            If d.IsReady AndAlso d.DriveType = System.IO.DriveType.Removable Then Roots.Add(d.RootDirectory.ToString)
+        Next
+        If Roots.Count = 0 And Folder <> "" Then
+            Add_Separator(Folder, System.IO.Path.DirectorySeparatorChar)
+            Roots.Add(Folder)
+        End If
+        Return Roots
+    End Function
+    ''' <summary>
+    ''' Scans every ready removable drive (Reader_Drives) for Session*.txt files in its root. Returns 0 when the
     ''' last file read gave records, 1 when it gave none, and 2 when no session file was found on
     ''' any drive.
     ''' </summary>
@@ -33,20 +50,14 @@ Module basDatamars
         Dim HistReadFlag As Short
         Dim LastFileName As String
         Dim getFile As String
-        Dim dinfo As System.IO.DriveInfo()
-        Dim d As System.IO.DriveInfo
 
         ReadHistory = ""
         FoundFlag = False
 
-        dinfo = System.IO.DriveInfo.GetDrives
-
-        For Each d In dinfo
-            If d.IsReady Then
-                'Removable USB Reader in Receiver mode.
-                If d.DriveType = System.IO.DriveType.Removable Then
+        'Removable USB Reader in Receiver mode.
+        For Each Root As String In Reader_Drives()
                     'Read Tags Screen Removable USB Flash Stick
-                    getFile = Dir(d.RootDirectory.ToString & "Session*.txt")
+                    getFile = Dir(Root & "Session*.txt")
 
                     If (getFile <> "") Then
 
@@ -69,7 +80,7 @@ Module basDatamars
 
                             'open the first file                
                             Dim InputFile As Short = FreeFile()
-                            FileOpen(InputFile, d.RootDirectory.ToString & getFile, OpenMode.Input)
+                            FileOpen(InputFile, Root & getFile, OpenMode.Input)
 
                             'Read list of EID's from the Datamars
                             While Not EOF(InputFile)
@@ -110,8 +121,6 @@ Module basDatamars
                         FileClose(FNum)
                         FileClose(FHist)
                     End If
-                End If
-            End If
         Next
 
         If FoundFlag Then

@@ -22,13 +22,12 @@ Module basRoyalTag
     End Function
 
     ''' <summary>
-    ''' Reads Code.txt from every ready removable drive; returns 0 after writing tags, 1 when none
+    ''' Reads Code.txt from every ready removable drive (Reader_Drives); returns 0 after writing tags, 1 when none
     ''' were read, 2 when no drive had the file.
     ''' </summary>
     Public Function UploadIReadNewTagsHistory(ByVal TagFile As String, ByVal HistoryFile As String) As Integer
 
         Dim DriveFound As Boolean = False
-        Dim DriveInfo As IO.DriveInfo
 
         Dim SourceCode As String = ""
         Dim Name() As String
@@ -46,14 +45,12 @@ Module basRoyalTag
         Dim lstTagResult As New ListBox
         lstTagResult.Sorted = True
 
-        For Each DriveInfo In IO.DriveInfo.GetDrives()
-            If DriveInfo.IsReady = True Then
-                If DriveInfo.DriveType = IO.DriveType.Removable Then
-                    If My.Computer.FileSystem.FileExists(DriveInfo.RootDirectory.ToString & "Code.txt") = True Then
+        For Each Root As String In Reader_Drives()
+                    If My.Computer.FileSystem.FileExists(Root & "Code.txt") = True Then
                         'So we know that we have the correct directory
                         DriveFound = True
                         FileNo = FreeFile()
-                        FileOpen(FileNo, DriveInfo.RootDirectory.ToString & "Code.txt", OpenMode.Input)
+                        FileOpen(FileNo, Root & "Code.txt", OpenMode.Input)
                         If Not EOF(FileNo) Then TagData = LineInput(FileNo)
 
                         'Read the data into the list
@@ -84,8 +81,6 @@ Module basRoyalTag
                         End While
                         FileClose(FileNo)
                     End If 'FileCheck
-                End If 'Check drive type
-            End If 'Drive Ready
         Next
 
         'Now write to file

@@ -18,8 +18,8 @@ Public Class frmReaderDownload
     Private ReadOnly Sex As String() = {"", "Male", "Female", "Bull"}
 
     Private Sub ButtonStart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonStart.Click
-        Dim TagFile As String = TEMP_PATH & "TAGS.TXT"
-        Dim ActionsFile As String = TEMP_PATH & "ACTIONS.TXT"
+        Dim TagFile As String = TEMP_PATH & "READER.TXT"
+        Dim ActionsFile As String = TEMP_PATH & "READACTS.TXT"
         Dim Count As Integer = Write_Files(TagFile, ActionsFile)
         Dim Message As String
 

@@ -28,12 +28,12 @@ Partial Class frmReaderTransfer
         '
         Me.LabelReader.Location = New System.Drawing.Point(12, 20)
         Me.LabelReader.Name = "LabelReader"
-        Me.LabelReader.Size = New System.Drawing.Size(296, 40)
+        Me.LabelReader.Size = New System.Drawing.Size(376, 40)
         Me.LabelReader.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'ButtonStart
         '
-        Me.ButtonStart.Location = New System.Drawing.Point(174, 72)
+        Me.ButtonStart.Location = New System.Drawing.Point(254, 72)
         Me.ButtonStart.Name = "ButtonStart"
         Me.ButtonStart.Size = New System.Drawing.Size(64, 28)
         Me.ButtonStart.TabIndex = 0
@@ -41,7 +41,7 @@ Partial Class frmReaderTransfer
         '
         'ButtonExit
         '
-        Me.ButtonExit.Location = New System.Drawing.Point(244, 72)
+        Me.ButtonExit.Location = New System.Drawing.Point(324, 72)
         Me.ButtonExit.Name = "ButtonExit"
         Me.ButtonExit.Size = New System.Drawing.Size(64, 28)
         Me.ButtonExit.TabIndex = 1
@@ -51,7 +51,7 @@ Partial Class frmReaderTransfer
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(320, 112)
+        Me.ClientSize = New System.Drawing.Size(400, 112)
         Me.Controls.Add(Me.LabelReader)
         Me.Controls.Add(Me.ButtonStart)
         Me.Controls.Add(Me.ButtonExit)

@@ -58,9 +58,11 @@ Module Child
                 SetUpBefore(DataDir)
                 Started(StartMenu(warning))
             Case "reader upload", "reader download"
-                ' The reader stand-in's port, linked in the data folder, is the business's COM3.
+                ' The reader stand-in's port, linked in the data folder, is the business's COM3; the folder "drive" in it
+                ' stands for the removable drive of a USB reader.
                 SetUpBefore(DataDir)
                 Registry.CurrentUser.CreateSubKey(RegKey & "\\Ports").SetValue("COM3", Path.Combine(DataDir, "COM3"))
+                Registry.CurrentUser.CreateSubKey(RegKey).SetValue("Reader Drive", Path.Combine(DataDir, "drive"))
                 Started(StartMenu(warning))
                 Dim window = If(Environment.GetEnvironmentVariable("BRISATRA_SCENARIO") = "reader upload", "frmReaderUpload", "frmReaderDownload")
                 Log.AddRange(Choose("Electronic Identification", If(window = "frmReaderUpload", "Upload from Reader", "Download to Reader"),

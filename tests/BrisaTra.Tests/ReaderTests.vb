@@ -1,6 +1,6 @@
 ' Electronic identification as the tree's Electronic Identification folder opens it, on a business of the program's
 ' own making, with the stand-in readers of stubs/: a Tru-Test on a pseudo-terminal (stubs/SerialReader) linked as the
-' business's COM3.
+' business's COM3; a Datamars reader's files in the folder the registry names when no removable drive is found.
 Partial Public Class StartTests
 
     ''' <summary>Starts stubs/SerialReader as a reader of the kind given, holding the memory lines given, linked at DataDir/COM3.</summary>
@@ -54,6 +54,19 @@ Partial Public Class StartTests
 
         Assert.Contains("seen=Success.", seen)
         Assert.Equal({"tag|C1,826000000000011", "tag|K3,826000000000013"}, File.ReadAllLines(Path.Combine(DataDir, "reader.txt")))
+    End Sub
+
+    <Fact>
+    Public Sub DatamarsUpload_TheSessionFileOnTheDriveIsBroughtIn()
+        Dim db = MakeBusiness(1, "Home Farm")
+        Execute(db, "UPDATE [Business Parameters] SET [Anilog Version] = 10")
+        Directory.CreateDirectory(Path.Combine(DataDir, "drive"))
+        File.WriteAllLines(Path.Combine(DataDir, "drive", "Session1.txt"), {"05012024 10:20:30       826000000000021", "05012024 10:21:00       826000000000022"})
+
+        Assert.Contains("seen=2 New Tags and 2 Histories have been uploaded.", Run("reader upload"))
+        Assert.Equal({"826000000000021 UK000000000021 00021", "826000000000022 UK000000000022 00022"},
+                     Query(db, "SELECT * FROM [Anilog New Tags] ORDER BY [Electronic Tag]").Rows.Cast(Of DataRow).Select(Function(r) Trim(r("Electronic Tag")) & " " & Trim(r("Official Tag")) & " " & Trim(r("Ear Number"))))
+        Assert.All(Query(db, "SELECT * FROM [Anilog History]").Rows.Cast(Of DataRow), Sub(r) Assert.Equal("Z 05/01/2024", r("Type") & " " & Format(r("Date"), "dd/MM/yyyy")))
     End Sub
 
     <Fact>
