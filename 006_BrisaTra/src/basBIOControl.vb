@@ -70,9 +70,10 @@ Module basBIOControl
     'HistoryFile.HIS    -   Reader history file (depricated, because HHR Manager is no longasp:doing this)
     'Program.PRG    -   Reader program
     'ModSetup.MOD       -   Reader module file. Used for specifying the Reader code, type and configuration settings.
-    Private HHRManager As String = "C:\Program Files\BioControl\HHR 3000 PRO V2 ver.4.00\HHR Manager\HHR Manager.exe"
+    ' Where HHR Manager is: the registry value "HHR Manager" when it is installed elsewhere, else its own folder.
+    Private HHRManager As String = If(Get_RegistryKey("HHR Manager") <> "", Get_RegistryKey("HHR Manager"), "C:\Program Files\BioControl\HHR 3000 PRO V2 ver.4.00\HHR Manager\HHR Manager.exe")
     ''' <summary>
-    ''' Returns 0 on success, 3 if HHR Manager is not at its fixed path, and 4 if starting it fails.
+    ''' Returns 0 on success, 3 if HHR Manager is not where HHRManager says, and 4 if starting it fails.
     ''' These match GetBIOControlErrorMessage.
     ''' </summary>
     Public Function ClearHHRProgramTags() As Short
@@ -84,7 +85,7 @@ Module basBIOControl
             Try
                 'send the HHR3000 settings file to the Reader
                 HHRSilentProcess = New System.Diagnostics.Process
-                HHRSilentProcess.StartInfo.Arguments = "-s " & PROG_PATH & "DAT\HHR3000.DAT /nw"
+                HHRSilentProcess.StartInfo.Arguments = "-s """ & PROG_PATH & "DAT\HHR3000.DAT"" /nw"
                 HHRSilentProcess.StartInfo.FileName = HHRManager
                 HHRSilentProcess.Start()
                 ' This loops until HHR Manager exits, so the call blocks the calling thread until
@@ -117,7 +118,7 @@ Module basBIOControl
             Try
                 'send the program and tags files to the Reader
                 HHRSilentProcess = New System.Diagnostics.Process
-                HHRSilentProcess.StartInfo.Arguments = "-s " & ProgramFile & " " & TagFile & " /nw"
+                HHRSilentProcess.StartInfo.Arguments = "-s """ & ProgramFile & """ """ & TagFile & """ /nw"
                 HHRSilentProcess.StartInfo.FileName = HHRManager
                 HHRSilentProcess.Start()
                 While Not HHRSilentProcess.HasExited
@@ -179,7 +180,7 @@ Module basBIOControl
                 HHRSilentProcess = New System.Diagnostics.Process
                 ' HHR Manager writes the tags to tags.txt in TEMP_PATH. The parsing below reads
                 ' that file and, if present, tags log.txt beside it.
-                HHRSilentProcess.StartInfo.Arguments = "-g " & TEMP_PATH & "tags.txt /nw"
+                HHRSilentProcess.StartInfo.Arguments = "-g """ & TEMP_PATH & "tags.txt"" /nw"
                 HHRSilentProcess.StartInfo.FileName = HHRManager
                 HHRSilentProcess.Start()
                 While Not HHRSilentProcess.HasExited

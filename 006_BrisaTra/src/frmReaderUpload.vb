@@ -13,7 +13,7 @@ Public Class frmReaderUpload
 
     Private Sub ButtonStart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonStart.Click
         Dim TagFile As String = TEMP_PATH & "NEWTAGS.TXT"
-        Dim HistoryFile As String = TEMP_PATH & "HISTORY.TXT"
+        Dim HistoryFile As String = TEMP_PATH & "NEWHIST.TXT"
         Dim Message As String
 
         Cursor = Cursors.WaitCursor
@@ -68,6 +68,10 @@ Public Class frmReaderUpload
                 Result = UploadAPRHistory(TagFile, HistoryFile) : Message = GetAPRErrorMessage(Result)
             Case 6
                 Result = UploadAWRNewTagsHistory(TagFile, HistoryFile) : Message = GetAWRErrorMessage(Result)
+            Case 7
+                Result = Upload_Nedap()
+                If Result = 0 Then UpdateNedapNewTagsHistories(TagFile, HistoryFile)
+                Message = GetDatamarsErrorMessage(Result)
             Case 10
                 Result = UploadDatamarsNewTagsHistory(TagFile, HistoryFile) : Message = GetDatamarsErrorMessage(Result)
             Case 11
@@ -82,6 +86,34 @@ Public Class frmReaderUpload
                 Return "Please choose the Reader in Reader Settings."
         End Select
         Return If(Result = 0, "", Message)
+    End Function
+
+    ''' <summary>
+    ''' The Nedap / Charm reader, a V-Scan, through 008_VScanComm: the library finds the reader on the serial ports
+    ''' and its records are saved, as its table text, to TEMP_PATH\NEDAP.TXT, which basNedap reads. Returns 0, or 2
+    ''' when no reader answered or its records did not come within half a minute.
+    ''' </summary>
+    Private Function Upload_Nedap() As Integer
+        Dim Reader As New VScanComm.P3eCommHandler
+        Dim Connected As New Threading.ManualResetEvent(False)
+        Dim Done As New Threading.ManualResetEvent(False)
+        Dim Records As VScanComm.Database.VScanTable = Nothing
+
+        AddHandler Reader.OnConnectionStatusChanged, Sub(Status) If Status = VScanComm.P3eCommHandler.ConnectionStatus.CONNECTED Then Connected.Set()
+        Reader.Open()
+        Try
+            If Not Connected.WaitOne(30000) Then Return 2
+            Dim Database As New VScanComm.Database.VScanDatabase(Reader)
+            AddHandler Database.OnDlRecordsProgress, Sub(Status, Errors, Total, Current, Table)
+                                                         If Status = VScanComm.ProgressStatus.FINISHED Then Records = Table
+                                                         If Status = VScanComm.ProgressStatus.FINISHED Or Status = VScanComm.ProgressStatus.ERROR Then Done.Set()
+                                                     End Sub
+            Database.DownloadRecords(False)
+            If Not Done.WaitOne(30000) OrElse Records Is Nothing Then Return 2
+            Return If(New VScanComm.Database.TableFile().SaveRecordsToText(TEMP_PATH & "NEDAP.TXT", Records), 0, 2)
+        Finally
+            Reader.Close()
+        End Try
     End Function
 
     ''' <summary>
