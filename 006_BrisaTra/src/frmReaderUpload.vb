@@ -35,6 +35,7 @@ Public Class frmReaderUpload
             Case 1
                 Return GetBIOControlErrorMessage(ClearHHRProgramTags())
             Case 2, 3
+                ' XEMEM empties the reader's memory (its history), as XGMEM reads it and XE sends a list in place of the last.
                 Dim Apr As New classAprTaskMode
                 Return Apr.GetAPRTaskErrorMessage(Apr.ClearAPRItem("XEMEM", PortNumber))
             Case 5
