@@ -115,6 +115,19 @@ Partial Module Child
                 SetUpBefore(DataDir)
                 Started(StartMenu(warning))
                 OpenCows(Environment.GetEnvironmentVariable("BRISATRA_SCENARIO"))
+            Case "reader upload", "reader download"
+                ' The reader stand-in's port, linked in the data folder, is the business's COM3; the folder "drive" in it
+                ' stands for the removable drive of a USB reader.
+                SetUpBefore(DataDir)
+                Registry.CurrentUser.CreateSubKey(RegKey & "\\Ports").SetValue("COM3", Path.Combine(DataDir, "COM3"))
+                Registry.CurrentUser.CreateSubKey(RegKey).SetValue("Reader Drive", Path.Combine(DataDir, "drive"))
+                Started(StartMenu(warning))
+                Dim window = If(Environment.GetEnvironmentVariable("BRISATRA_SCENARIO") = "reader upload", "frmReaderUpload", "frmReaderDownload")
+                Log.AddRange(Choose("Electronic Identification", If(window = "frmReaderUpload", "Upload from Reader", "Download to Reader"),
+                                    New Answer(window, Sub(f As frmReaderTransfer)
+                                                           f.ButtonStart.PerformClick()
+                                                           f.Close()
+                                                       End Sub)).Select(Function(s) "seen=" & s))
             Case "convert"
                 SetUpBefore(DataDir)
                 StartMenu(warning, New Answer("MessageBoxForm", "Yes"),
@@ -505,6 +518,14 @@ Partial Module Child
             Log.Add("row=" & String.Join(",", {0, 2, 3}.Select(Function(i) named(row.Cells(i)))))
         Next
     End Sub
+
+    ''' <summary>Chooses an item of a folder in the main window's tree, answering the windows it opens; returns what they said.</summary>
+    Private Function Choose(folder As String, item As String, ParamArray answers() As Answer) As List(Of String)
+        Dim driver As New Answers(answers)
+        Menu().TreeView1.SelectedNode = Menu().TreeView1.Nodes(0).Nodes(folder).Nodes(item)
+        driver.Dispose()
+        Return driver.Seen
+    End Function
 
     Private Sub Write()
         File.WriteAllLines(Environment.GetEnvironmentVariable("BRISATRA_LOG"), Log)
