@@ -64,6 +64,8 @@ namespace VScanComm.Tests
                 DlRecordsError error;
                 VScanTable table = reader.Download(false, out error);
                 reader.Command("silent");
+                // The stand-in takes the command from its input, while the link still counts it present.
+                Thread.Sleep(300);
 
                 Assert.Null(reader.Download(false, out error));
                 Assert.Equal(DlRecordsError.COMMUNICATION_ERROR, error);
