@@ -456,13 +456,7 @@ Namespace DataSetAnimalsTableAdapters
 
         ''' <summary>A command on the business file with its values as parameters, in order.</summary>
         Friend Shared Function Command(ByVal SQL As String, ByVal ParamArray Values As Object()) As ADODB.Command
-            Dim Cmd As New ADODB.Command
-            Cmd.ActiveConnection = cn
-            Cmd.CommandText = SQL
-            For Each Value In Values
-                Add_Parameter(Cmd, Value)
-            Next
-            Return Cmd
+            Return New_Command(cn, SQL, Values)
         End Function
     End Class
 

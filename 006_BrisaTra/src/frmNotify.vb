@@ -68,12 +68,7 @@ Public MustInherit Class frmNotify
 
     ''' <summary>SQL on the business with its values as parameters.</summary>
     Friend Shared Function Command(SQL As String, ParamArray Values() As Object) As ADODB.Command
-        Command = New ADODB.Command
-        Command.ActiveConnection = cn
-        Command.CommandText = SQL
-        For Each V As Object In Values
-            Add_Parameter(Command, V)
-        Next
+        Return New_Command(cn, SQL, Values)
     End Function
 
     Friend Shared Function Query(SQL As String, ParamArray Values() As Object) As ADODB.Recordset

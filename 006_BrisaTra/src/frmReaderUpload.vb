@@ -205,12 +205,6 @@ Public Class frmReaderUpload
 
     ''' <summary>A command on the business with its values as parameters, for the reader windows.</summary>
     Friend Shared Function Reader_Command(ByVal SQL As String, ByVal ParamArray Values() As Object) As ADODB.Command
-        Dim Cmd As New ADODB.Command
-        Cmd.ActiveConnection = cn
-        Cmd.CommandText = SQL
-        For Each V As Object In Values
-            Add_Parameter(Cmd, V)
-        Next
-        Return Cmd
+        Return New_Command(cn, SQL, Values)
     End Function
 End Class
