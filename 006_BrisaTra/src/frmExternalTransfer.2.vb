@@ -315,7 +315,7 @@ Partial Public Class frmExternalTransfer
             Call Add_Movement(cnBus, New_Number, Movement)
 
             If CheckBoxRecordAsSale.Checked Then
-                New_Command(cn, "UPDATE [" & Table_Name & "] SET [Live Flag] = 'D',[Date Sold] = ?,[Sale Type] = 'P',[Sale Price] = ? WHERE [Animal Number] = ?", Movement("Date"), Val(TextBoxPrice.Text), Animal_Number).Execute()
+                New_Command(cn, "UPDATE [" & Table_Name & "] SET [Live Flag] = 'D',[Date Sold] = ?,[Sale Type] = 'S',[Sale Price] = ? WHERE [Animal Number] = ?", Movement("Date"), Val(TextBoxPrice.Text), Animal_Number).Execute()
             Else
                 New_Command(cn, "UPDATE [" & Table_Name & "] SET [Live Flag] = 'D',[Date Sold] = ? WHERE [Animal Number] = ?", Movement("Date"), Animal_Number).Execute()
             End If

@@ -60,7 +60,7 @@ Partial Public Class StartTests
         Assert.Equal({"listed=2, to=(Please Select),Hill Farm", "listed=0"}, seen.Take(2))
         Assert.Equal({"21 A7 L FIELD", "22 B8 L FIELD"}, Query(hill, "SELECT * FROM [Calf Records] ORDER BY [Animal Number]").Rows.Cast(Of DataRow).Select(
                      Function(r) String.Join(" ", r("Animal Number"), Trim(r("Ear Number")), r("Live Flag"), Trim(r("Current Location")))))
-        Assert.Equal({"7 D  0", "8 D P 550"}, Query(home, "SELECT * FROM [Calf Records] ORDER BY [Animal Number]").Rows.Cast(Of DataRow).Select(
+        Assert.Equal({"7 D  0", "8 D S 550"}, Query(home, "SELECT * FROM [Calf Records] ORDER BY [Animal Number]").Rows.Cast(Of DataRow).Select(
                      Function(r) String.Join(" ", r("Animal Number"), r("Live Flag"), Trim(r("Sale Type")), r("Sale Price"))))
         For Each business In {New With {.Db = home, .Numbers = "7,8"}, New With {.Db = hill, .Numbers = "21,22"}}
             Dim moves = Query(business.Db, "SELECT * FROM [Movements] ORDER BY [Animal Number]").Rows.Cast(Of DataRow)
