@@ -47,20 +47,8 @@ Partial Public Class frmAnimals
     End Sub
 
     Private Sub frmAnimals_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        e.Cancel = Save_It(Save_Flag)
+        e.Cancel = Save_It(Save_Flag, Sub() ButtonSave_Click(ButtonSave, New System.EventArgs))
     End Sub
-
-    ''' <summary>Asks to save a changed record; True when the user cancels or the save did not go through.</summary>
-    Private Function Save_It(ByRef Save_Flag As Boolean) As Boolean
-        Select Case Check_Save(Save_Flag)
-            Case MsgBoxResult.Yes
-                ButtonSave_Click(ButtonSave, New System.EventArgs)
-                Return Save_Flag
-            Case MsgBoxResult.Cancel
-                Return True
-        End Select
-        Return False
-    End Function
 
     ''' <summary>
     ''' Lists the table's animals of the form's Live Flag as Load_Animals lists them (ear number and official tag,
@@ -351,7 +339,7 @@ Partial Public Class frmAnimals
         Dim Grid As DataGridView = Tab_Grid()
         If Grid IsNot Nothing Then
             Grid_New(Grid, 1)
-        ElseIf Not Save_It(Save_Flag) AndAlso AnimalCountOK() Then
+        ElseIf Not Save_It(Save_Flag, Sub() ButtonSave_Click(ButtonSave, New System.EventArgs)) AndAlso AnimalCountOK() Then
             Clear_Record()
         End If
     End Sub

@@ -69,7 +69,7 @@ Partial Public Class frmAnimals
     ''' <summary>Another animal chosen: the one shown is offered for saving first, and kept when the user cancels.</summary>
     Private Sub ComboBoxEarNumber_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboBoxEarNumber.SelectedIndexChanged
         If ComboBoxEarNumber.SelectedIndex < 0 Or ComboBoxEarNumber.SelectedIndex = OldIndex Then Exit Sub
-        If Save_It(Save_Flag) Then
+        If Save_It(Save_Flag, Sub() ButtonSave_Click(ButtonSave, New System.EventArgs)) Then
             ComboBoxEarNumber.SelectedIndex = OldIndex
             Exit Sub
         End If

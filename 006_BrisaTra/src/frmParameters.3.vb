@@ -321,7 +321,7 @@ Partial Public Class frmParameters
     Private Sub frmParameters_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         'check if ok to save
-        e.Cancel = Save_It(Save_Flag)
+        e.Cancel = Save_It(Save_Flag, Sub() ButtonSave_Click(ButtonSave, New System.EventArgs()))
         If e.Cancel = False Then
             If sqlActive = True Then
                 Call checkSQL()

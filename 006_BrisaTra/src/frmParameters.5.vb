@@ -1,22 +1,6 @@
 Partial Public Class frmParameters
 
     ''' <summary>
-    ''' Offers to save unsaved changes (Check_Save). True keeps the form open: the user chose
-    ''' Cancel, or the save found an error and left Save_Flag set.
-    ''' </summary>
-    Private Function Save_It(ByRef Save_Flag As Boolean) As Boolean
-        Dim Response As Short
-
-        Response = Check_Save(Save_Flag)
-        If Response = MsgBoxResult.Yes Then
-            Call ButtonSave_Click(ButtonSave, New System.EventArgs())
-            If Save_Flag Then Response = MsgBoxResult.Cancel
-        End If
-        Save_It = (Response = MsgBoxResult.Cancel)
-
-    End Function
-
-    ''' <summary>
     ''' Lists the businesses calf records can go to after "(Please Select)", one item per business
     ''' number up to the highest in use (blank where a number is free), so that an item's index is
     ''' its business number, the value saved as [Calf Business Number].

@@ -44,11 +44,7 @@ Public Class frmReaderSetup
     End Sub
 
     Private Sub frmReaderSetup_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
-        ' 6 and 2 are Yes and Cancel; Cancel keeps the window open.
-        Select Case Check_Save(Save_Flag)
-            Case 6 : ButtonSave_Click(ButtonSave, New System.EventArgs)
-            Case 2 : e.Cancel = True
-        End Select
+        e.Cancel = Save_It(Save_Flag, Sub() ButtonSave_Click(ButtonSave, New System.EventArgs))
     End Sub
 
     Private Sub frmReaderSetup_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
