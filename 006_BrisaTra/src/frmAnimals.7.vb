@@ -468,23 +468,14 @@ Partial Public Class frmAnimals
     ''' <summary>Add: opens the code's window in add mode and selects the code added.</summary>
     Private Sub ButtonAddCode_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonAddBreed.Click, ButtonAddColour.Click, ButtonAddCullCode.Click, ButtonAddAlert.Click
         If sender Is ButtonAddBreed Then
-            Add_Code(frmBreedCodes, ComboBoxBreed)
+            frmCodeTable.Add_Code(frmBreedCodes, ComboBoxBreed)
         ElseIf sender Is ButtonAddColour Then
-            Add_Code(frmColourCodes, ComboBoxColour)
+            frmCodeTable.Add_Code(frmColourCodes, ComboBoxColour)
         ElseIf sender Is ButtonAddCullCode Then
-            Add_Code(frmCullCodes, ComboBoxCullCode)
+            frmCodeTable.Add_Code(frmCullCodes, ComboBoxCullCode)
         Else
-            Add_Code(frmAlertCodes, ComboBoxAlert)
+            frmCodeTable.Add_Code(frmAlertCodes, ComboBoxAlert)
         End If
-    End Sub
-
-    Private Sub Add_Code(ByVal Codes As frmCodeTable, ByVal Box As ComboBox)
-        SetupFlag = 1
-        If Codes.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            Box.SelectedIndex = Box.Items.Add(LSet(Codes.TextBoxDescription.Text, 70) & LSet(Codes.TextBoxCode.Text, 6))
-        End If
-        Codes.Dispose()
-        SetupFlag = 0
     End Sub
 
 End Class

@@ -150,6 +150,19 @@ Public Class frmCodeTable
         Return Message = ""
     End Function
 
+    ''' <summary>
+    ''' Opens a code window in add mode (SetupFlag = 1); the code it adds is listed in CBox, as the description padded
+    ''' to 70 then the code, and chosen.
+    ''' </summary>
+    Friend Shared Sub Add_Code(ByVal CodeForm As frmCodeTable, ByVal CBox As ComboBox)
+        SetupFlag = 1
+        If CodeForm.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            CBox.SelectedIndex = CBox.Items.Add(LSet(CodeForm.TextBoxDescription.Text, 70) & LSet(CodeForm.TextBoxCode.Text, 6))
+        End If
+        CodeForm.Dispose()
+        SetupFlag = 0
+    End Sub
+
     ''' <summary>A command on the open business with the values as its parameters, in order.</summary>
     Friend Shared Function Code_Command(ByVal SQL As String, ByVal ParamArray Values() As Object) As ADODB.Command
         Return New_Command(cn, SQL, Values)

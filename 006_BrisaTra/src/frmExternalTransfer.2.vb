@@ -213,12 +213,7 @@ Partial Public Class frmExternalTransfer
     End Sub
 
     Private Sub ButtonAddHaulier_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonAddHaulier.Click
-        SetupFlag = 1
-        If frmHaulierCodes.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            ComboBoxHaulier.SelectedIndex = ComboBoxHaulier.Items.Add(LSet(frmHaulierCodes.TextBoxDescription.Text, 70) & LSet(frmHaulierCodes.TextBoxCode.Text, 6))
-        End If
-        frmHaulierCodes.Dispose()
-        SetupFlag = 0
+        frmCodeTable.Add_Code(frmHaulierCodes, ComboBoxHaulier)
     End Sub
 
     ''' <summary>
@@ -229,14 +224,7 @@ Partial Public Class frmExternalTransfer
             MessageBox.Show("Please select the Business the Animals go to.", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If
-        SetupFlag = 1
-        On_Business(Sub()
-                        If frmLocationCodes.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                            ComboBoxNewGroup.SelectedIndex = ComboBoxNewGroup.Items.Add(LSet(frmLocationCodes.TextBoxDescription.Text, 70) & LSet(frmLocationCodes.TextBoxCode.Text, 6))
-                        End If
-                        frmLocationCodes.Dispose()
-                    End Sub)
-        SetupFlag = 0
+        On_Business(Sub() frmCodeTable.Add_Code(frmLocationCodes, ComboBoxNewGroup))
     End Sub
 
     Private Sub CheckBoxRecordAsSale_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBoxRecordAsSale.CheckedChanged

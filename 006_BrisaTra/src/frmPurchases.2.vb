@@ -40,30 +40,19 @@ Partial Public Class frmPurchases
     '=== Add buttons: a code added in its maintenance window is listed and chosen ===
 
     Private Sub ButtonAddFrom_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonAddFrom.Click
-        Call Add_Code(frmLocationCodes, ComboBoxFrom)
+        Call frmCodeTable.Add_Code(frmLocationCodes, ComboBoxFrom)
     End Sub
 
     Private Sub ButtonAddTo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonAddTo.Click
-        Call Add_Code(frmLocationCodes, ComboBoxTo)
+        Call frmCodeTable.Add_Code(frmLocationCodes, ComboBoxTo)
     End Sub
 
     Private Sub ButtonAddGroupTo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonAddGroupTo.Click
-        Call Add_Code(frmGroupCodes, ComboBoxGroupTo)
+        Call frmCodeTable.Add_Code(frmGroupCodes, ComboBoxGroupTo)
     End Sub
 
     Private Sub ButtonAddHaulier_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonAddHaulier.Click
-        Call Add_Code(frmHaulierCodes, ComboBoxHaulier)
-    End Sub
-
-    Private Sub Add_Code(ByVal CodeForm As frmCodeTable, ByVal CBox As ComboBox)
-        SetupFlag = 1
-
-        If CodeForm.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            CBox.SelectedIndex = CBox.Items.Add(LSet(CodeForm.TextBoxDescription.Text, 70) & LSet(CodeForm.TextBoxCode.Text, 6))
-        End If
-        CodeForm.Dispose()
-
-        SetupFlag = 0
+        Call frmCodeTable.Add_Code(frmHaulierCodes, ComboBoxHaulier)
     End Sub
 
     '=== Buttons ===
