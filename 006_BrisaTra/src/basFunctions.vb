@@ -120,6 +120,29 @@ Module basFunctions
     Friend Const NoDate As String = "01/01/1980"
 
     ''' <summary>
+    ''' The businesses of the data folder, numbered 1 to mxBusNo: the name each business file holds, by its number.
+    ''' </summary>
+    Public Function Get_Businesses() As SortedDictionary(Of Short, String)
+        Dim BusinessDB As String
+        Dim cnBus As New ADODB.Connection
+        Dim Business As New ADODB.Recordset
+        Dim Businesses As New SortedDictionary(Of Short, String)
+
+        For BusCnt As Short = 1 To mxBusNo
+            BusinessDB = DATA_PATH & "BUS" & CStr(BusCnt) & "\" & PRODUCT & ".MDB"
+            If My.Computer.FileSystem.FileExists(BusinessDB) Then
+                cnBus.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & BusinessDB, "", "", -1)
+                Business.Open("SELECT * FROM [Business Parameters]", cnBus, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly, -1)
+                Businesses(BusCnt) = Trim(Business.Fields("Business Name").Value)
+                Business.Close()
+                cnBus.Close()
+            End If
+        Next
+        Return Businesses
+
+    End Function
+
+    ''' <summary>
     ''' A command on conn with the values as its parameters, in order (Add_Parameter).
     ''' </summary>
     Public Function New_Command(conn As ADODB.Connection, SQL As String, ParamArray Values() As Object) As ADODB.Command

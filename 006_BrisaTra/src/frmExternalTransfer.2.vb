@@ -49,18 +49,8 @@ Partial Public Class frmExternalTransfer
     ''' The other businesses of the data folder, each as its name padded to 70 and its number.
     ''' </summary>
     Private Sub Get_BusinessList()
-        Dim BusinessDB As String
-        Dim Business As New ADODB.Recordset
-
-        For BusCnt As Short = 1 To mxBusNo
-            BusinessDB = DATA_PATH & "BUS" & CStr(BusCnt) & "\" & PRODUCT & ".MDB"
-            If BusCnt <> BusNum And My.Computer.FileSystem.FileExists(BusinessDB) Then
-                cnBus.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & BusinessDB, "", "", -1)
-                Business.Open("SELECT * FROM [Business Parameters]", cnBus, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly, -1)
-                ComboBoxBusiness.Items.Add(LSet(Trim(Business.Fields("Business Name").Value), 70) & BusCnt)
-                Business.Close()
-                cnBus.Close()
-            End If
+        For Each Business In Get_Businesses()
+            If Business.Key <> BusNum Then ComboBoxBusiness.Items.Add(LSet(Business.Value, 70) & Business.Key)
         Next
 
     End Sub

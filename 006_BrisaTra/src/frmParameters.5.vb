@@ -6,24 +6,13 @@ Partial Public Class frmParameters
     ''' its business number, the value saved as [Calf Business Number].
     ''' </summary>
     Private Sub Get_BusinessList()
-        Dim BusinessDB As String
-        Dim cnBus As New ADODB.Connection
-        Dim Business As New ADODB.Recordset
-
         ComboBoxBusiness.Items.Clear()
         ComboBoxBusiness.Items.Add("(Please Select)")
-        For BusCnt As Short = 1 To mxBusNo
-            BusinessDB = DATA_PATH & "BUS" & CStr(BusCnt) & "\" & PRODUCT & ".MDB"
-            If My.Computer.FileSystem.FileExists(BusinessDB) Then
-                Do While ComboBoxBusiness.Items.Count < BusCnt
-                    ComboBoxBusiness.Items.Add("")
-                Loop
-                cnBus.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & BusinessDB, "", "", -1)
-                Business.Open("SELECT * FROM [Business Parameters]", cnBus, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly, -1)
-                ComboBoxBusiness.Items.Add(Trim(Business.Fields("Business Name").Value))
-                Business.Close()
-                cnBus.Close()
-            End If
+        For Each Business In Get_Businesses()
+            Do While ComboBoxBusiness.Items.Count < Business.Key
+                ComboBoxBusiness.Items.Add("")
+            Loop
+            ComboBoxBusiness.Items.Add(Business.Value)
         Next
 
     End Sub
