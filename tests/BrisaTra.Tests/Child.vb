@@ -427,8 +427,10 @@ Partial Module Child
                                              f.Close()
                                          End Sub))
                 End Select
-                Using New Answers(steps)
-                    Menu().ToolStripMenuItemRun.PerformClick()
+                Using WindowManager()
+                    Using New Answers(steps)
+                        Menu().ToolStripMenuItemRun.PerformClick()
+                    End Using
                 End Using
                 Log.Add("UseLegacyMenu=" & CStr(Registry.CurrentUser.OpenSubKey(RegKey).GetValue("UseLegacyMenu")))
         End Select

@@ -11,23 +11,11 @@ Partial Public Class StartTests
         AddRow(db, "Bull Records", "[Animal Number]=4", "[Ear Number]='B4'", "[Live Flag]='L'", "[Bull Type]=1")
     End Sub
 
-    ''' <summary>Runs the scenario under a window manager: Run's prompt is placed over the active window, which Mono learns from one.</summary>
-    Private Function RunManaged(scenario As String) As String()
-        Using wm = Process.Start("twm")
-            Try
-                Threading.Thread.Sleep(500)
-                Return Run(scenario)
-            Finally
-                If Not wm.HasExited Then wm.Kill()
-            End Try
-        End Using
-    End Function
-
     <Fact>
     Public Sub Ribbon_OpensOnTheLiveAnimalsAndTheLegacyChoice_ResetsItsSize_AndClosingKeepsTheChoice()
         MakeRibbonHerd()
 
-        Dim seen = RunManaged("ribbon")
+        Dim seen = Run("ribbon")
 
         Assert.Equal({"ribbon=Dairydata. Dairy Management System : Home Farm", "row=B4,Bull,Stock Bull", "row=C1,Cow,Female", "row=K3,Calf,Male",
                       "legacy box=True", "reset to the centre at its first size=True", "UseLegacyMenu=0", "closed, connection state=0"}, seen)
@@ -37,7 +25,7 @@ Partial Public Class StartTests
     Public Sub Ribbon_CalvingCowsAndMovementsCows_OpenTheirFormsForCowsByGroupAndByLocation()
         MakeRibbonHerd()
 
-        Assert.Equal({"frmCalving=Cow Records, Group", "frmMovements=Cow Records, Location"}, RunManaged("ribbon items").Where(Function(s) s.StartsWith("frm")))
+        Assert.Equal({"frmCalving=Cow Records, Group", "frmMovements=Cow Records, Location"}, Run("ribbon items").Where(Function(s) s.StartsWith("frm")))
     End Sub
 
     <Fact>
@@ -45,7 +33,7 @@ Partial Public Class StartTests
         MakeRibbonHerd()
         AddRow(MakeBusiness(2, "Hill Farm"), "Cow Records", "[Animal Number]=1", "[Ear Number]='H1'", "[Live Flag]='L'")
 
-        Assert.Equal({"ribbon=Dairydata. Dairy Management System : Hill Farm", "row=H1,Cow,Female"}, RunManaged("ribbon change").Where(Function(s) s.StartsWith("r")))
+        Assert.Equal({"ribbon=Dairydata. Dairy Management System : Hill Farm", "row=H1,Cow,Female"}, Run("ribbon change").Where(Function(s) s.StartsWith("r")))
     End Sub
 
 End Class
