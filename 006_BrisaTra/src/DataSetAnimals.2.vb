@@ -404,7 +404,7 @@ Namespace DataSetAnimalsTableAdapters
                 Names &= ", " & Code & If(Bull, ".[Ear Number]", ".[Desc]") & " AS [" & Lookups(I) & "]"
             Next
             If ClearBeforeFill Then Table.Clear()
-            Rs.Open(Command("SELECT " & Names & " FROM " & From & " WHERE [" & History_Table & "].[Animal Number] = ? ORDER BY [" & History_Table & "].[Date], [" & History_Table & "].[Sequence]", Animal_Number),
+            Rs.Open(New_Command(cn, "SELECT " & Names & " FROM " & From & " WHERE [" & History_Table & "].[Animal Number] = ? ORDER BY [" & History_Table & "].[Date], [" & History_Table & "].[Sequence]", Animal_Number),
                     , ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
             Do Until Rs.EOF
                 Dim Row As Global.System.Data.DataRow = Table.NewRow()
@@ -448,16 +448,12 @@ Namespace DataSetAnimalsTableAdapters
                         Values.Add(Row(Column, Global.System.Data.DataRowVersion.Original))
                     Next
                 End If
-                Command(SQL, Values.ToArray()).Execute()
+                New_Command(cn, SQL, Values.ToArray()).Execute()
             Next
             Table.AcceptChanges()
             Return Changed.Length
         End Function
 
-        ''' <summary>A command on the business file with its values as parameters, in order.</summary>
-        Friend Shared Function Command(ByVal SQL As String, ByVal ParamArray Values As Object()) As ADODB.Command
-            Return New_Command(cn, SQL, Values)
-        End Function
     End Class
 
     Public Class ReTaggingsTableAdapter : Inherits TableAdapterBase

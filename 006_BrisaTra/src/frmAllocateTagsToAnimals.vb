@@ -14,9 +14,9 @@ Public Class frmAllocateTagsToAnimals
         If ListBoxTags.SelectedIndex < 0 Or ListBoxAnimals.SelectedIndex < 0 Then Exit Sub
         Dim EID As String = Trim(Strings.Left(ListBoxTags.SelectedItem, 20))
 
-        frmReaderUpload.Reader_Command("UPDATE [" & Tables(ComboBoxType.SelectedIndex) & "] SET [Electronic Tag] = ? WHERE [Animal Number] = ?",
+        New_Command(cn, "UPDATE [" & Tables(ComboBoxType.SelectedIndex) & "] SET [Electronic Tag] = ? WHERE [Animal Number] = ?",
                                        EID, Numbers(ListBoxAnimals.SelectedIndex)).Execute()
-        frmReaderUpload.Reader_Command("DELETE FROM [" & Source & "] WHERE Trim([Electronic Tag]) = ?", EID).Execute()
+        New_Command(cn, "DELETE FROM [" & Source & "] WHERE Trim([Electronic Tag]) = ?", EID).Execute()
         Fill_Lists()
     End Sub
 

@@ -57,7 +57,7 @@ Partial Public Class frmAnimals
     Private Sub Load_List(ByVal Number As Integer)
         OldIndex = -1
         ComboBoxEarNumber.Items.Clear()
-        Animals.Open(TableAdapterBase.Command("SELECT * FROM [" & Table_Name & "] WHERE [Live Flag] = ?", Live_Flag), , CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockReadOnly)
+        Animals.Open(New_Command(cn, "SELECT * FROM [" & Table_Name & "] WHERE [Live Flag] = ?", Live_Flag), , CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockReadOnly)
         Do Until Animals.EOF
             ComboBoxEarNumber.Items.Add(LSet(LSet(Animals.Fields("Ear Number").Value, 10) & " " & Animals.Fields("Official Tag").Value, 70) & Animals.Fields("Animal Number").Value)
             Animals.MoveNext()
@@ -179,7 +179,7 @@ Partial Public Class frmAnimals
         Dim Map = Record_Controls()
         Dim I As Integer
 
-        If Not New_Flag Then Animals.Open(TableAdapterBase.Command("SELECT * FROM [" & Table_Name & "] WHERE [Animal Number] = ?", Animal_Number), , CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockReadOnly)
+        If Not New_Flag Then Animals.Open(New_Command(cn, "SELECT * FROM [" & Table_Name & "] WHERE [Animal Number] = ?", Animal_Number), , CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockReadOnly)
         For I = 0 To UBound(Map)
             If getStrpos(Map(I, 1), Def) >= 0 Then
                 ' Each numeric box keeps its format in Tag.
@@ -232,7 +232,7 @@ Partial Public Class frmAnimals
     Private Const Notification_Query As String = "SELECT * FROM [Notifications] WHERE [Animal Number] = ? AND [Type] = ? AND [Sequence] = 1"
 
     Private Sub Show_Notification(ByVal Type As Short, ByVal Status As ComboBox, ByVal Submitted As DateTimePicker, ByVal Ref_No As TextBox)
-        Notifications.Open(TableAdapterBase.Command(Notification_Query, Animal_Number, Type), , CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockReadOnly)
+        Notifications.Open(New_Command(cn, Notification_Query, Animal_Number, Type), , CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockReadOnly)
         Status.SelectedIndex = If(Notifications.EOF, 0, Math.Min(CInt(Notifications.Fields("Status").Value), 1))
         Submitted.Value = If(Notifications.EOF, CDate(No_Date), Notifications.Fields("Date Submitted").Value)
         Ref_No.Text = If(Notifications.EOF, 0, Notifications.Fields("Ref No").Value)
@@ -243,13 +243,13 @@ Partial Public Class frmAnimals
         If Status.SelectedIndex = 1 Then
             Update_Notifications(Animal_Number, Type, 1, Submitted.Value, CInt(Val(Ref_No.Text)))
         Else
-            TableAdapterBase.Command("UPDATE [Notifications] SET [Status] = 0, [Date Submitted] = ?, [Ref No] = 0 WHERE [Animal Number] = ? AND [Type] = ? AND [Sequence] = 1", CDate(No_Date), Animal_Number, Type).Execute()
+            New_Command(cn, "UPDATE [Notifications] SET [Status] = 0, [Date Submitted] = ?, [Ref No] = 0 WHERE [Animal Number] = ? AND [Type] = ? AND [Sequence] = 1", CDate(No_Date), Animal_Number, Type).Execute()
         End If
     End Sub
 
     ''' <summary>The code of the animal's latest alert (a Notification of Type 11 holds it in Status), "" when none.</summary>
     Private Function Last_Alert() As String
-        Notifications.Open(TableAdapterBase.Command("SELECT * FROM [Notifications] WHERE [Animal Number] = ? AND [Type] = 11 ORDER BY [Sequence] DESC", Animal_Number), , CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockReadOnly)
+        Notifications.Open(New_Command(cn, "SELECT * FROM [Notifications] WHERE [Animal Number] = ? AND [Type] = 11 ORDER BY [Sequence] DESC", Animal_Number), , CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockReadOnly)
         Last_Alert = If(Notifications.EOF, "", CStr(Notifications.Fields("Status").Value))
         Notifications.Close()
     End Function
@@ -283,7 +283,7 @@ Partial Public Class frmAnimals
             create_RecfromArr(Record, Table_Name, Def)
         End If
 
-        Animals.Open(TableAdapterBase.Command("SELECT * FROM [" & Table_Name & "] WHERE [Animal Number] = ?", Animal_Number), , CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockOptimistic)
+        Animals.Open(New_Command(cn, "SELECT * FROM [" & Table_Name & "] WHERE [Animal Number] = ?", Animal_Number), , CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockOptimistic)
         For I = 0 To UBound(Map)
             Row = getStrpos(Map(I, 1), Def)
             If Row >= 0 Then
@@ -318,7 +318,7 @@ Partial Public Class frmAnimals
         Save_Notification(0, ComboBoxBESBirthStatus, DateTimePickerBESBirthDate, TextBoxBESBirthRefNo)
         Save_Notification(2, ComboBoxBESDisposalStatus, DateTimePickerBESDisposalDate, TextBoxBESDisposalRefNo)
         If Alert <> "" AndAlso Alert <> Last_Alert() Then
-            TableAdapterBase.Command("INSERT INTO [Notifications] ([Animal Number],[Type],[Sequence],[Status],[Date Submitted],[Ref No],[Comment]) VALUES (?,11,?,?,?,0,?)",
+            New_Command(cn, "INSERT INTO [Notifications] ([Animal Number],[Type],[Sequence],[Status],[Date Submitted],[Ref No],[Comment]) VALUES (?,11,?,?,?,0,?)",
                                      Animal_Number, Get_NextSequence(cn, "Notifications", Animal_Number), Val(Alert), Today, Space(30)).Execute()
         End If
 
@@ -361,9 +361,9 @@ Partial Public Class frmAnimals
         If MessageBox.Show("Please confirm the deletion of this Animal ?", Me.Text, MessageBoxButtons.YesNo, MessageBoxIcon.Question) <> Windows.Forms.DialogResult.Yes Then Exit Sub
 
         If Not New_Flag Then
-            TableAdapterBase.Command("DELETE FROM [" & Table_Name & "] WHERE [Animal Number] = ?", Animal_Number).Execute()
+            New_Command(cn, "DELETE FROM [" & Table_Name & "] WHERE [Animal Number] = ?", Animal_Number).Execute()
             For Each History In U
-                TableAdapterBase.Command("DELETE FROM [" & History & "] WHERE [Animal Number] = ?", Animal_Number).Execute()
+                New_Command(cn, "DELETE FROM [" & History & "] WHERE [Animal Number] = ?", Animal_Number).Execute()
             Next
             ComboBoxEarNumber.Items.RemoveAt(Index)
         End If

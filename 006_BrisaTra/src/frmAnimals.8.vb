@@ -197,11 +197,11 @@ Partial Public Class frmAnimals
             Selected_Code = Space(20)
             Exit Sub
         End If
-        Animals.Open(TableAdapterBase.Command("SELECT * FROM [" & Table & "] WHERE [Desc] = ?", LSet(Typed, 20)), , CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockReadOnly)
+        Animals.Open(New_Command(cn, "SELECT * FROM [" & Table & "] WHERE [Desc] = ?", LSet(Typed, 20)), , CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockReadOnly)
         If Animals.EOF Then
             Animals.Close()
             Code.Value = If(Text_Code, LSet(Get_StringCodeList(Table, Typed, 6), 6), Get_NumericCodeList(Table, Typed, ""))
-            Animals.Open(TableAdapterBase.Command("SELECT * FROM [" & Table & "] WHERE [Code] = ?", Code.Value), , CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockReadOnly)
+            Animals.Open(New_Command(cn, "SELECT * FROM [" & Table & "] WHERE [Code] = ?", Code.Value), , CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockReadOnly)
         End If
         e.Cancel = Animals.EOF
         If e.Cancel = False Then

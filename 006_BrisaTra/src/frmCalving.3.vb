@@ -102,7 +102,7 @@ Partial Public Class frmCalving
         If ComboBoxBull.SelectedIndex > 0 Then Bull_Used = Val(Mid(ComboBoxBull.SelectedItem.ToString, 71)) Else Bull_Used = 0
 
         If Bull_Used > 0 Then
-            Bulls.Open(Animal_Command("SELECT [Gestation] FROM [Bull Records] WHERE [Animal Number] = ?", Bull_Used), , ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
+            Bulls.Open(New_Command(cn, "SELECT [Gestation] FROM [Bull Records] WHERE [Animal Number] = ?", Bull_Used), , ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
             If Not Bulls.EOF Then
                 If Bulls.Fields("Gestation").Value > 0 Then Default_Gestation = Bulls.Fields("Gestation").Value
             End If
@@ -393,12 +393,8 @@ Partial Public Class frmCalving
         Return Is_Checked(Row, 10) Or Is_Checked(Row, 11)
     End Function
 
-    Private Function Animal_Command(ByVal SQL As String, ByVal ParamArray Values() As Object) As ADODB.Command
-        Return New_Command(cn, SQL, Values)
-    End Function
-
     Private Sub Execute_Command(ByVal SQL As String, ByVal ParamArray Values() As Object)
-        Animal_Command(SQL, Values).Execute()
+        New_Command(cn, SQL, Values).Execute()
     End Sub
 
     ''' <summary>

@@ -138,11 +138,11 @@ Partial Public Class frmCalving
 
         Dim Code As DataGridViewCell = ClassDataGridView1.CurrentRow.Cells(ClassDataGridView1.CurrentCell.ColumnIndex - 1)
 
-        Codes.Open(Animal_Command("SELECT * FROM [" & TableX & "] WHERE [Desc] = ?", LSet(Desc, 20)), , ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
+        Codes.Open(New_Command(cn, "SELECT * FROM [" & TableX & "] WHERE [Desc] = ?", LSet(Desc, 20)), , ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
         If Codes.EOF Then
             Codes.Close()
             If Numeric Then Code.Value = Get_NumericCodeList(TableX, Desc, "") Else Code.Value = Get_StringCodeList(TableX, Desc, 6)
-            Codes.Open(Animal_Command("SELECT * FROM [" & TableX & "] WHERE [Code] = ?", If(Numeric, Val(Code.Value & ""), LSet(Code.Value & "", 6))), , ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
+            Codes.Open(New_Command(cn, "SELECT * FROM [" & TableX & "] WHERE [Code] = ?", If(Numeric, Val(Code.Value & ""), LSet(Code.Value & "", 6))), , ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
         End If
         Find_Code = Not Codes.EOF
         If Find_Code Then

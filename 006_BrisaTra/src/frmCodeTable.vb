@@ -107,14 +107,14 @@ Public Class frmCodeTable
 
     Private Sub ButtonChange_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonChange.Click
         If Not IsValid_Code(True) Then Exit Sub
-        Code_Command("UPDATE [" & Table_Name & "] SET [Desc] = ? WHERE [Code] = ?", LSet(TextBoxDescription.Text, 20), Code_Value()).Execute()
+        New_Command(cn, "UPDATE [" & Table_Name & "] SET [Desc] = ? WHERE [Code] = ?", LSet(TextBoxDescription.Text, 20), Code_Value()).Execute()
         List_Codes()
     End Sub
 
     Private Sub ButtonDelete_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonDelete.Click
         If Not IsValid_Code(True) Then Exit Sub
         If MessageBox.Show("Please confirm the deletion of this Code ?", Me.Text, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
-            Code_Command("DELETE FROM [" & Table_Name & "] WHERE [Code] = ?", Code_Value()).Execute()
+            New_Command(cn, "DELETE FROM [" & Table_Name & "] WHERE [Code] = ?", Code_Value()).Execute()
             TextBoxCode.Text = ""
             TextBoxDescription.Text = ""
             List_Codes()
@@ -137,7 +137,7 @@ Public Class frmCodeTable
             Message = "Please enter a Code."
         Else
             Dim Codes As New ADODB.Recordset
-            Codes.Open(Code_Command("SELECT * FROM [" & Table_Name & "] WHERE [Code] = ?", Code_Value()), , ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
+            Codes.Open(New_Command(cn, "SELECT * FROM [" & Table_Name & "] WHERE [Code] = ?", Code_Value()), , ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
             If Codes.EOF = MustExist Then
                 Message = If(MustExist, "Code " & Trim(TextBoxCode.Text) & " is not on file.", "Code " & Trim(TextBoxCode.Text) & " is already on file.")
             End If
@@ -163,11 +163,6 @@ Public Class frmCodeTable
         SetupFlag = 0
     End Sub
 
-    ''' <summary>A command on the open business with the values as its parameters, in order.</summary>
-    Friend Shared Function Code_Command(ByVal SQL As String, ByVal ParamArray Values() As Object) As ADODB.Command
-        Return New_Command(cn, SQL, Values)
-    End Function
-
     ''' <summary>
     ''' Inserts one row into TableX with every column it has: the value from Values when given, else the column's
     ''' plain default (blank text of its width, 0, or 01/01/1980 for a date).
@@ -190,7 +185,7 @@ Public Class frmCodeTable
             End If
         Next
         Columns.Close()
-        Code_Command("INSERT INTO [" & TableX & "] (" & String.Join(",", Names) & ") VALUES (" & String.Join(",", Names.Select(Function(N) "?")) & ")", Row.ToArray()).Execute()
+        New_Command(cn, "INSERT INTO [" & TableX & "] (" & String.Join(",", Names) & ") VALUES (" & String.Join(",", Names.Select(Function(N) "?")) & ")", Row.ToArray()).Execute()
     End Sub
 
 End Class

@@ -66,14 +66,9 @@ Public MustInherit Class frmNotify
         List_Events()
     End Sub
 
-    ''' <summary>SQL on the business with its values as parameters.</summary>
-    Friend Shared Function Command(SQL As String, ParamArray Values() As Object) As ADODB.Command
-        Return New_Command(cn, SQL, Values)
-    End Function
-
     Friend Shared Function Query(SQL As String, ParamArray Values() As Object) As ADODB.Recordset
         Query = New ADODB.Recordset
-        Query.Open(Command(SQL, Values), , ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
+        Query.Open(New_Command(cn, SQL, Values), , ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
     End Function
 
     ''' <summary>The [Notifications] type of the kind's events (the calves of a calving are noted as type 0).</summary>

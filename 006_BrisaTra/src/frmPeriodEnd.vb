@@ -64,7 +64,7 @@ Public Class frmPeriodEnd
             DateTimePickerLastRecording.Focus()
             Exit Sub
         End If
-        frmCodeTable.Code_Command("UPDATE [Recording Parameters] SET [Previous Recording Date] = ?, [Last Recording Date] = ?",
+        New_Command(cn, "UPDATE [Recording Parameters] SET [Previous Recording Date] = ?, [Last Recording Date] = ?",
                                   DateTimePickerPreviousRecording.Value.Date, DateTimePickerLastRecording.Value.Date).Execute()
         Call basMilkRecording.Process_ActionList(True)
         If FeedBudgeting Then Call basFeeding.Process_Feed()

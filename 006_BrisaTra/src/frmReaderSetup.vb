@@ -31,7 +31,7 @@ Public Class frmReaderSetup
         Dim Port As Short = CShort(ComboBoxPort.SelectedIndex + 1)
         Dim Feature As Short = If(CheckBoxActions.Checked, 1S, 0S)
 
-        frmReaderUpload.Reader_Command("UPDATE [Business Parameters] SET [Anilog Version] = ?, [Com Port] = ?, [Anilog Feature] = ?",
+        New_Command(cn, "UPDATE [Business Parameters] SET [Anilog Version] = ?, [Com Port] = ?, [Anilog Feature] = ?",
                                        Flags(ComboBoxReader.SelectedIndex), Port, Feature).Execute()
         Set_Flags(0, Flags(ComboBoxReader.SelectedIndex))
         Set_Flags(1, Port)

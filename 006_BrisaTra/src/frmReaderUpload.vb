@@ -154,7 +154,7 @@ Public Class frmReaderUpload
     Private Shared Function Is_TagHeld(ByVal EID As String, ByVal Table As String) As Boolean
         For Each T As String In {Table, "Cow Records", "Calf Records", "Bull Records"}
             Dim Found As New ADODB.Recordset
-            Found.Open(Reader_Command("SELECT * FROM [" & T & "] WHERE Trim([Electronic Tag]) = ?", EID), , ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
+            Found.Open(New_Command(cn, "SELECT * FROM [" & T & "] WHERE Trim([Electronic Tag]) = ?", EID), , ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
             Dim Held As Boolean = Not Found.EOF
             Found.Close()
             If Held Then Return True
@@ -203,8 +203,4 @@ Public Class frmReaderUpload
         Return Count
     End Function
 
-    ''' <summary>A command on the business with its values as parameters, for the reader windows.</summary>
-    Friend Shared Function Reader_Command(ByVal SQL As String, ByVal ParamArray Values() As Object) As ADODB.Command
-        Return New_Command(cn, SQL, Values)
-    End Function
 End Class

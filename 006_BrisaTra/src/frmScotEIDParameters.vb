@@ -37,7 +37,7 @@ Public Class frmScotEIDParameters
 
     Private Sub ButtonSave_Click(sender As Object, e As EventArgs) Handles ButtonSave.Click
         ' Kept at the columns' widths, as the business's other text is.
-        frmNotify.Command("UPDATE [" & Service & " Parameters] SET [" & Service & " Username] = ?, [" & Service & " Password] = ?, [Directory for " & Service & " Files] = ?",
+        New_Command(cn, "UPDATE [" & Service & " Parameters] SET [" & Service & " Username] = ?, [" & Service & " Password] = ?, [Directory for " & Service & " Files] = ?",
                           LSet(TextBoxUsername.Text, TextBoxUsername.MaxLength), LSet(TextBoxPassword.Text, 15), LSet(TextBoxDirectory.Text, 50)).Execute()
         Close()
     End Sub
