@@ -156,6 +156,27 @@ Module basFunctions
     End Function
 
     ''' <summary>
+    ''' The layout Insert_Record takes for every column conn's TableX has: its name, "S" (text, with its width), "D"
+    ''' (a date) or "N" (a number).
+    ''' </summary>
+    Public Function Table_Fields(conn As ADODB.Connection, TableX As String) As String(,)
+        Dim Columns As New ADODB.Recordset
+
+        Columns.Open("SELECT * FROM [" & TableX & "] WHERE 1 = 0", conn, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
+        Dim Fields(Columns.Fields.Count - 1, 2) As String
+        For I As Integer = 0 To Columns.Fields.Count - 1
+            With Columns.Fields(I)
+                Fields(I, 0) = .Name
+                Fields(I, 1) = If(.Type = ADODB.DataTypeEnum.adVarWChar, "S", If(.Type = ADODB.DataTypeEnum.adDate, "D", "N"))
+                Fields(I, 2) = If(.Type = ADODB.DataTypeEnum.adVarWChar, CStr(.DefinedSize), "0")
+            End With
+        Next I
+        Columns.Close()
+        Return Fields
+
+    End Function
+
+    ''' <summary>
     ''' Inserts one row into conn's TableX with every column of Fields (name, type "S"/"N"/"D",
     ''' text width): the value from Values when given, else blank text of the column's width, 0 or
     ''' 01/01/1980.

@@ -405,7 +405,7 @@ Partial Public Class frmPurchases
                 Values("Lactation Number") = Val(Cell(Row, 11))
             Else
                 Sex_Table = T(2)
-                Fields = Bull_Fields()
+                Fields = Table_Fields(cn, Sex_Table)
             End If
             Insert_Record(cn, Sex_Table, Fields, Values)
 
@@ -446,34 +446,5 @@ Partial Public Class frmPurchases
         End If
         Invoices.Close()
     End Sub
-
-    ''' <summary>
-    ''' The bull records' columns (Create_Records, type 2): those every animal record has, as the
-    ''' calf records' list holds them up to Dried Off, then the bull's own, all numbers.
-    ''' </summary>
-    Private Function Bull_Fields() As String(,)
-        Dim Common As Short = 0
-        Dim Own As New List(Of String)({"Bull Type", "Gestation", "Current Stock", "Stock Price"})
-        Dim I As Short
-
-        Do While calfRecDef(Common, 0) <> "Times Served"
-            Common += 1
-        Loop
-        For Each Prefix As String In {"Total ", "Current "}
-            For Each Counter As String In {"Services", "Positives", "Negatives", "Wastes", "Males", "Females", "Male Twins", "Female Twins", "Other Twins", "Stillborns"}
-                Own.Add(Prefix & Counter)
-            Next
-        Next
-        Own.Add("Omit from Occurrences")
-
-        Dim Fields(Common + Own.Count - 1, 2) As String
-        For I = 0 To Common - 1
-            Fields(I, 0) = calfRecDef(I, 0) : Fields(I, 1) = calfRecDef(I, 1) : Fields(I, 2) = calfRecDef(I, 2)
-        Next I
-        For I = 0 To Own.Count - 1
-            Fields(Common + I, 0) = Own(I) : Fields(Common + I, 1) = "N" : Fields(Common + I, 2) = "0"
-        Next I
-        Return Fields
-    End Function
 
 End Class
