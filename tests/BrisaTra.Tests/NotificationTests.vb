@@ -152,7 +152,15 @@ Partial Public Class StartTests
 
         Using service As New StandIn(DataDir)
             OpenBusiness(db)
-            CreateSMCattleMovements(file)
+            ' Run as frmNotify runs it: without this thread's synchronization context, which an earlier window left and
+            ' Mono's WCF client would hand parts of the call to.
+            Dim context = Threading.SynchronizationContext.Current
+            Threading.SynchronizationContext.SetSynchronizationContext(Nothing)
+            Try
+                CreateSMCattleMovements(file)
+            Finally
+                Threading.SynchronizationContext.SetSynchronizationContext(context)
+            End Try
             cn.Close()
 
             Assert.Equal(2, service.Received("SMCreateCattleMovements").Length)
