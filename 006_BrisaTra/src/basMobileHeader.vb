@@ -660,29 +660,29 @@ Module basMobileHeader
     ''' Adds the device table's new records to the table of the same name in the main database, in the columns the
     ''' device table has. A new record is one whose [Mobile Status] is not blank: the download leaves a space there. A
     ''' record of an animal with a [Sequence] takes the animal's next sequence in the main database, as the device
-    ''' cannot know it. Returns the number of records added.
+    ''' cannot know it. The columns the device left empty get blank text, 0 or 01/01/1980, as the program's own
+    ''' windows write them (Insert_Record). Returns the number of records added.
     ''' </summary>
     Public Function Get_MobileRecords(ByVal dbconnection As SqlCeConnection, ByVal TableName As String) As Integer
-        Dim RSo As New ADODB.Recordset
+        Dim Fields(,) As String = Table_Fields(cn, TableName)
+        Dim Values As Dictionary(Of String, Object)
         Dim Name As String
         Dim i As Short
 
-        RSo.Open("SELECT * FROM [" & TableName & "]", cn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Using Reader = New SqlCeCommand("SELECT * FROM [" & TableName & "]", dbconnection).ExecuteReader()
             Do While Reader.Read()
                 If Trim(Reader("Mobile Status") & "") <> "" Then
-                    RSo.AddNew()
+                    Values = New Dictionary(Of String, Object)
                     For i = 0 To Reader.FieldCount - 1
                         Name = Reader.GetName(i)
-                        If Name <> "Mobile Status" Then RSo.Fields(Name).Value = Reader.GetValue(i)
-                        If Name = "Sequence" And Reader.GetName(0) = "Animal Number" Then RSo.Fields(Name).Value = Get_NextSequence(cn, TableName, Reader.GetValue(0))
+                        If Name <> "Mobile Status" And Not IsDBNull(Reader.GetValue(i)) Then Values(Name) = Reader.GetValue(i)
+                        If Name = "Sequence" And Reader.GetName(0) = "Animal Number" Then Values(Name) = Get_NextSequence(cn, TableName, Reader.GetValue(0))
                     Next i
-                    RSo.Update()
+                    Insert_Record(cn, TableName, Fields, Values)
                     Get_MobileRecords = Get_MobileRecords + 1
                 End If
             Loop
         End Using
-        RSo.Close()
 
     End Function
 

@@ -154,8 +154,8 @@ namespace ADODB
             switch (d.Trim())
             {
                 case "": return null;
-                case "INTEGER": case "SHORT": case "SMALLINT": return typeof(short);
-                case "LONG": case "INT": case "COUNTER": case "AUTOINCREMENT": return typeof(int);
+                case "SHORT": case "SMALLINT": case "INTEGER2": return typeof(short);
+                case "INTEGER": case "LONG": case "INT": case "INTEGER4": case "COUNTER": case "AUTOINCREMENT": return typeof(int);
                 case "BYTE": case "TINYINT": return typeof(byte);
                 case "SINGLE": case "REAL": return typeof(float);
                 case "DOUBLE": case "FLOAT": case "NUMBER": return typeof(double);

@@ -48,7 +48,7 @@ Partial Public Class StartTests
 
         Assert.Contains("seen=Conversion Complete.", seen)
         Dim params = Query(db, "SELECT * FROM [Business Parameters]").Rows(0)
-        Assert.Equal(14S, params("Version Number"))
+        Assert.Equal(14, params("Version Number"))
         Assert.Equal("O`Neil Farm", Trim(params("Business Name")))
         Assert.Equal("scot1", Trim(Query(db, "SELECT * FROM [ScotEID Parameters]").Rows(0)("ScotEID Username")))
         Assert.Equal("Cross", Trim(Query(db, "SELECT * FROM [Breed Codes] WHERE [Code] = 'XX    '").Rows(0)("Desc")))

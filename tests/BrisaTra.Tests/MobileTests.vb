@@ -66,6 +66,8 @@ Partial Public Class StartTests
         Assert.Equal({"seen=frmMobileUpload", "seen=2 record(s) added. Upload Complete."}, seen.Where(Function(s) s.StartsWith("seen=")).Skip(1))
         Dim calving = Query(db, "SELECT * FROM [Calvings]").Rows(0)
         Assert.Equal({"1", "14/02/2026", "C21", "2"}, {CStr(calving("Animal Number")), Format(calving("Date"), "dd/MM/yyyy"), Trim(calving("Calf 1 ID")), CStr(calving("Calf 1 Sex"))})
+        ' The columns the handheld left empty are written as the program's own windows write them.
+        Assert.Equal({"0", "", "01/01/1980"}, {CStr(calving("Bull Used")), Trim(calving("Score Code")), Format(calving("Dried Off"), "dd/MM/yyyy")})
         Assert.Equal({"1 180", "2 212.5"}, Query(db, "SELECT * FROM [Weighings] ORDER BY [Sequence]").Rows.Cast(Of DataRow).Select(Function(r) r("Sequence") & " " & r("Weight")))
         Assert.False(File.Exists(DeviceFile()))
         Assert.False(File.Exists(Path.Combine(DataDir, "Mobile", "Uploads", "MOBILE.SDF")))
@@ -92,6 +94,9 @@ Partial Public Class StartTests
     <Fact>
     Public Sub MobileApp_TheHerdExportedToTheJsonFile_AWeighingOfOneOfItsAnimalsImportedBack()
         Dim db = MakeHerd()
+        ' The cow has calved.
+        Execute(db, "UPDATE [Cow Records] SET [Official Tag] = 'UK100001200020'")
+        AddRow(db, "Calvings", "[Animal Number]=1", "[Date]=#03/01/2025#", "[Sequence]=1", "[No of Calves]=1", "[Calf 1 Tag]='C10'")
         ' The .udl points the program's SQL databases (CattleDAT, CattleSync) at SQL Server Compact files in this folder.
         File.WriteAllText(Path.Combine(DataDir, "Brisatra.udl"), "Provider=Microsoft.SQLSERVER.CE.OLEDB.3.5;Data Source=" & DataDir & "/" & vbCrLf)
 
@@ -99,6 +104,7 @@ Partial Public Class StartTests
         Dim export = JObject.Parse(File.ReadAllText(Path.Combine(DataDir, "export.json")))
         Assert.Equal({"B30", "C10", "C20"}, export("Animals").Select(Function(a) CStr(a("WorkNumber"))).OrderBy(Function(n) n))
         Dim cow = export("Animals").Single(Function(a) CStr(a("WorkNumber")) = "C20")
+        Assert.Contains("12 01/03/2025", export("Events").Where(Function(ev) CStr(ev("AffectedAnimalId")) = CStr(cow("Id"))).Select(Function(ev) CStr(ev("EventKindId")) & " " & Format(ev("EventDate").ToObject(Of Date), "dd/MM/yyyy")))
         Dim weighing As New JObject From {{"Id", Guid.NewGuid()}, {"AnimalId", cow("Id")}, {"WeighingDate", "2026-01-10T00:00:00"}, {"WeighingKindId", 1}, {"Weight", 512.5}}
         File.WriteAllText(Path.Combine(DataDir, "import.json"), New JObject From {{"BreedingId", export("BreedingSpecies")("BreedingId")}, {"Weighing", New JArray(weighing)}}.ToString())
         Run("mobile app")

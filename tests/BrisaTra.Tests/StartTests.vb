@@ -137,10 +137,10 @@ Public Class StartTests
 
         Assert.Equal(0, Query(db, "SELECT * FROM [Alert Codes]").Rows.Count)
         Dim params = Query(db, "SELECT * FROM [Business Parameters]").Rows(0)
-        Assert.Equal(0S, params("Anilog Feature"))
+        Assert.Equal(0, params("Anilog Feature"))
         Assert.Equal(Space(20), params("Mobile Number"))
         Assert.Equal(Space(20), params("VAT Reg Number"))
         Assert.Equal({"N/A", "200", "54K"}, Query(db, "SELECT * FROM [DNA/SNP Test Type] ORDER BY [Code]").Rows.Cast(Of DataRow).Select(Function(r) Trim(r("Desc"))))
-        Assert.All(Query(db, "SELECT * FROM [Calving Codes]").Rows.Cast(Of DataRow), Sub(r) Assert.Equal(0S, r("Calving Score")))
+        Assert.All(Query(db, "SELECT * FROM [Calving Codes]").Rows.Cast(Of DataRow), Sub(r) Assert.Equal(0, r("Calving Score")))
     End Sub
 End Class

@@ -95,14 +95,14 @@ Public Class ConversionTests
 
         RunConversion(2)
 
-        Assert.Equal(11S, Query(bus1, "SELECT * FROM [Business Parameters]").Rows(0)("Version Number"))
+        Assert.Equal(11, Query(bus1, "SELECT * FROM [Business Parameters]").Rows(0)("Version Number"))
         Dim cows = Query(bus1, "SELECT * FROM [Cow Records] ORDER BY [Animal Number]")
         Assert.Equal(2, cows.Rows.Count)
         Assert.Equal("O`Neil", cows.Rows(0)("Ear Number"))
         Assert.Equal(#4/3/2015#, cows.Rows(0)("Date of Birth"))
         Assert.Equal(#6/5/2018#, cows.Rows(0)("Date Replaced"))
         Assert.Equal(#12/25/2016#, cows.Rows(1)("Date of Birth"))
-        Assert.Equal(11S, Query(bus2, "SELECT * FROM [Business Parameters]").Rows(0)("Version Number"))
+        Assert.Equal(11, Query(bus2, "SELECT * FROM [Business Parameters]").Rows(0)("Version Number"))
         Assert.Equal("Calf 7", Query(bus2, "SELECT * FROM [Calf Records]").Rows(0)("Ear Number"))
         ' The code tables are seeded again from CATCODE.DAT: text codes padded to six characters.
         Dim breeds = Query(bus1, "SELECT * FROM [Breed Codes] ORDER BY [Code]")

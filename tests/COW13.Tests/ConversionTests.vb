@@ -108,7 +108,7 @@ Public Class ConversionTests
 
         Convert()
 
-        Assert.Equal(13S, Read("SELECT * FROM [Business Parameters]", "Version Number"))
+        Assert.Equal(13, Read("SELECT * FROM [Business Parameters]", "Version Number"))
         Assert.Equal("O`Neil Farm", Read("SELECT * FROM [Business Parameters]", "Business Name"))
         Assert.Equal(2, Read("SELECT * FROM [Cow Records]", ""))
         Dim Cow1 = "SELECT * FROM [Cow Records] WHERE [Animal Number] = 1"
@@ -121,15 +121,15 @@ Public Class ConversionTests
         Assert.Equal(2, Read("SELECT * FROM [Health]", ""))
         Dim Health1 = "SELECT * FROM [Health] WHERE [Animal Number] = 1"
         Assert.Equal(#12/25/2019#, Read(Health1, "Date"))
-        Assert.Equal({2.5F, 3S, 7.5F}, {Read(Health1, "Quantity"), Read(Health1, "Duration"), Read(Health1, "Total Quantity")})
+        Assert.Equal({2.5F, 3, 7.5F}, {Read(Health1, "Quantity"), Read(Health1, "Duration"), Read(Health1, "Total Quantity")})
         Assert.Equal({"HAUL", "AB12 CDE"}, {Read("SELECT * FROM [Groups]", "Haulier"), Read("SELECT * FROM [Groups]", "Vehicle Number")})
-        Assert.Equal(2S, Read("SELECT * FROM [Anilog History]", "Group"))
+        Assert.Equal(2, Read("SELECT * FROM [Anilog History]", "Group"))
         Dim Tag = "SELECT * FROM [Anilog New Tags]"
-        Assert.Equal({#4/3/2015#, "F", "HF", 4S}, {Read(Tag, "Date of Birth"), Read(Tag, "Sex"), Read(Tag, "Breed"), Read(Tag, "Group")})
+        Assert.Equal({#4/3/2015#, "F", "HF", 4}, {Read(Tag, "Date of Birth"), Read(Tag, "Sex"), Read(Tag, "Breed"), Read(Tag, "Group")})
         Assert.Equal(#2/10/2021#, Read("SELECT * FROM [PDs]", "Calving Due"))
         ' The code tables new in version 13 are seeded from CATCODE.DAT.
         Assert.Equal(3, Read("SELECT * FROM [Disposal Reasons]", ""))
-        Assert.Equal(2S, Read("SELECT * FROM [Disposal Reasons] WHERE [Code] = '" & LSet("SL", 6) & "'", "BES Ref No"))
+        Assert.Equal(2, Read("SELECT * FROM [Disposal Reasons] WHERE [Code] = '" & LSet("SL", 6) & "'", "BES Ref No"))
     End Sub
 
     <Fact>
@@ -138,7 +138,7 @@ Public Class ConversionTests
 
         Convert()
 
-        Assert.Equal(11S, Read("SELECT * FROM [Business Parameters]", "Version Number"))
+        Assert.Equal(11, Read("SELECT * FROM [Business Parameters]", "Version Number"))
         Assert.Equal("O'Neil Farm", Read("SELECT * FROM [Business Parameters]", "Business Name"))
     End Sub
 
@@ -159,7 +159,7 @@ Public Class ConversionTests
 
         Dim Email = "SELECT * FROM [Email Parameters] WHERE [Breed Code] = '" & Space(6) & "'"
         Assert.Equal("mail.farm", Read(Email, "SMTP Mail Server"))
-        Assert.Equal(1S, Read(Email, "Authentication Required"))
+        Assert.Equal(1, Read(Email, "Authentication Required"))
         Assert.Equal("a@farm", Read(Email, "Source Address"))
         Assert.Equal("c@farm", Read(Email, "Carbon Copy Address"))
         Assert.Equal(#12/31/2015#, Read("SELECT * FROM [BES Parameters]", "Last Calving Notified"))
@@ -202,20 +202,20 @@ Public Class ConversionTests
         Assert.Equal("123456", Read("SELECT * FROM [BCMS Parameters]", "BCMS Username"))
         Assert.Equal(#3/4/2019#, Read("SELECT * FROM [BCMS Parameters]", "Last Premium Notified"))
         Assert.Equal(#12/31/2015#, Read("SELECT * FROM [BES Parameters]", "Last Disposal Notified"))
-        Assert.Equal(0S, Read("SELECT * FROM [Calvings]", "Calf 1 Vigour"))
+        Assert.Equal(0, Read("SELECT * FROM [Calvings]", "Calf 1 Vigour"))
         Assert.Equal("UR    ", Read("SELECT * FROM [Cull Codes] WHERE [Code] = 'OLD'", "Disposal Reason"))
-        Assert.Equal(0S, Read("SELECT * FROM [Calving Codes]", "Calving Ease"))
-        Assert.Equal(2S, Read("SELECT * FROM [Recording Parameters]", "Calf Sex"))
-        Assert.Equal(1S, Read("SELECT * FROM [Premium Parameters]", "Convert Males to Bulls"))
-        Assert.Equal(1S, Read("SELECT * FROM [Misc Values]", "Enable Management Groups"))
+        Assert.Equal(0, Read("SELECT * FROM [Calving Codes]", "Calving Ease"))
+        Assert.Equal(2, Read("SELECT * FROM [Recording Parameters]", "Calf Sex"))
+        Assert.Equal(1, Read("SELECT * FROM [Premium Parameters]", "Convert Males to Bulls"))
+        Assert.Equal(1, Read("SELECT * FROM [Misc Values]", "Enable Management Groups"))
         Assert.Equal(LSet("B12", 20), Read("SELECT * FROM [Cow Records]", "Herd Book No"))
-        Assert.Equal(2S, Read("SELECT * FROM [Cow Records]", "Horn"))
+        Assert.Equal(2, Read("SELECT * FROM [Cow Records]", "Horn"))
         Assert.Equal(Space(20), Read("SELECT * FROM [Calf Records]", "Herd Book No"))
-        Assert.Equal(0S, Read("SELECT * FROM [Calf Records]", "Horn"))
+        Assert.Equal(0, Read("SELECT * FROM [Calf Records]", "Horn"))
         Assert.Equal(Space(10), Read("SELECT * FROM [Services]", "Embryo Ref No"))
         Assert.Equal(Space(20), Read("SELECT * FROM [Services]", "Donor Cow"))
         Assert.Equal(0.5F, Read("SELECT * FROM [Feed Analysis] WHERE [Feed Code] = 'HAY'", "Value"))
-        Assert.Equal(0S, Read("SELECT * FROM [Society Details]", "Horn"))
+        Assert.Equal(0, Read("SELECT * FROM [Society Details]", "Horn"))
     End Sub
 
 End Class

@@ -76,7 +76,7 @@ Public Class ConversionTests
     <Fact>
     Public Sub RenumbersAnimalsAndMapsTheirRowsToTheNewNumbers()
         Assert.Equal({"Conversion Complete."}, C.Messages)
-        Assert.Equal(10S, One("SELECT * FROM [Business Parameters]")("Version Number"))
+        Assert.Equal(10, One("SELECT * FROM [Business Parameters]")("Version Number"))
         Assert.Equal(2, One("SELECT * FROM [Business Parameters]")("Last Animal Number"))
         ' Bulls are numbered first; the old Metal Tag is the Official Tag.
         Assert.Equal(1, One("SELECT * FROM [Bull Records] WHERE [Official Tag] = 'UK100001200002'")("Animal Number"))
@@ -87,12 +87,12 @@ Public Class ConversionTests
         Assert.Equal(#4/3/2005#, Cow("Date Replaced"))
         Dim Health = Rows(Db, "SELECT * FROM [Health] ORDER BY [Sequence]")
         Assert.Equal({2, 2}, Health.Select(Function(R) R("Animal Number")))
-        Assert.Equal({1S, 2S}, Health.Select(Function(R) R("Sequence")))
-        Assert.Equal(1S, Health(0)("Batch ID"))
+        Assert.Equal({1, 2}, Health.Select(Function(R) R("Sequence")))
+        Assert.Equal(1, Health(0)("Batch ID"))
         Dim Service = One("SELECT * FROM [Services]")
-        Assert.Equal({2, 1, 0S}, {Service("Animal Number"), Service("Bull Used"), Service("Service Type")})
+        Assert.Equal({2, 1, 0}, {Service("Animal Number"), Service("Bull Used"), Service("Service Type")})
         Dim Calving = One("SELECT * FROM [Calvings]")
-        Assert.Equal({2, 2S, 1}, {Calving("Animal Number"), Calving("Sequence"), Calving("Bull Used")})
+        Assert.Equal({2, 2, 1}, {Calving("Animal Number"), Calving("Sequence"), Calving("Bull Used")})
         Assert.Equal(Space(10), Calving("Calf 1 ID"))
         ' Movement type M, or none, stays a movement; any other type is a group change.
         Assert.Equal({#2/1/2005#, #2/3/2005#}, Rows(Db, "SELECT * FROM [Movements] ORDER BY [Date]").Select(Function(R) R("Date")))
@@ -105,11 +105,11 @@ Public Class ConversionTests
     Public Sub MovesDrugDetailsToPharmacyAndRationsToFeeds()
         Dim Batch = One("SELECT * FROM [Pharmacy]")
         Assert.Equal({"PEN   ", "B1", "Vet Supplies"}, {Batch("Drug Code"), Batch("Batch Number"), Batch("Supplier")})
-        Assert.Equal({1S, 28S, 4S}, {Batch("Sequence"), Batch("Beef Withdrawal"), Batch("Milk Withdrawal")})
+        Assert.Equal({1, 28, 4}, {Batch("Sequence"), Batch("Beef Withdrawal"), Batch("Milk Withdrawal")})
         Assert.Equal("Penicillin", One("SELECT * FROM [Drug Codes]")("Desc"))
         Dim Feed = One("SELECT * FROM [Feeds]")
         Assert.Equal({"R1    ", "Cows mix", "C"}, {Feed("Code"), Feed("Desc"), Feed("Feed Type")})
-        Assert.Equal(0S, Feed("Omit from Occurrences"))
+        Assert.Equal(0, Feed("Omit from Occurrences"))
         Assert.Equal(12.5, One("SELECT * FROM [Feed Analysis]")("Value"))
     End Sub
 
@@ -118,7 +118,7 @@ Public Class ConversionTests
         Dim B = One("SELECT * FROM [BCMS Parameters]")
         Assert.Equal({"SIS123", "ID42           ", "secret         "}, {B("SIS Number"), B("BCMS ID"), B("BCMS Password")})
         Assert.Equal(#3/15/2005#, B("Last Premium Claimed"))
-        Assert.Equal({11S, 22S, 33S, 1S, 2S}, {B("Last Movement Number"), B("Last Passport Number"), B("Last Premium Number"), B("Automatically Send Valid Files"), B("Method Used")})
+        Assert.Equal({11, 22, 33, 1, 2}, {B("Last Movement Number"), B("Last Passport Number"), B("Last Premium Number"), B("Automatically Send Valid Files"), B("Method Used")})
         Assert.Equal({"C:\BCMS\", "smtp.farm", "cc@farm"}, {B("Directory for BCMS Files"), B("SMTP Mail Server"), B("SIS Carbon Copy Address")}.Select(Function(V) RTrim(CStr(V))))
     End Sub
 
@@ -150,11 +150,11 @@ Public Class ConversionTests
         Dim Messages = Run(New COW11.frmConversion11, Data, GetType(COW11.frmConversion11).Assembly.GetType("COW11.basHeader11"))
         Assert.Equal({"Conversion Complete."}, Messages)
         Dim Db11 As String = Data & "BUS1/DAIRY.MDB"
-        Assert.Equal(11S, Rows(Db11, "SELECT * FROM [Business Parameters]")(0)("Version Number"))
+        Assert.Equal(11, Rows(Db11, "SELECT * FROM [Business Parameters]")(0)("Version Number"))
         Dim Cow = Rows(Db11, "SELECT * FROM [Cow Records]").Single()
         Assert.Equal({2, 1}, {Cow("Animal Number"), Cow("Bull Used")})
         Assert.Equal("UK100001100001", Cow("Official Tag"))
-        Assert.Equal({1S, 1S}, Rows(Db11, "SELECT * FROM [Health]").Select(Function(R) R("Duration")))
+        Assert.Equal({1, 1}, Rows(Db11, "SELECT * FROM [Health]").Select(Function(R) R("Duration")))
         Assert.Equal("PEN   ", Rows(Db11, "SELECT * FROM [Pharmacy]").Single()("Drug Code"))
         Assert.Equal("Cows mix", Rows(Db11, "SELECT * FROM [Feeds]").Single()("Desc"))
         Assert.Equal({2, 1}, {Rows(Db11, "SELECT * FROM [Movements]").Count, Rows(Db11, "SELECT * FROM [Groups]").Count})
@@ -182,7 +182,7 @@ Public Class MissingFilesTests
         Version5.Create(Data & "BUS1/DAIRY.MDB")
         Assert.Equal({"Conversion Complete."}, Run(New COW6.frmConversion6, Data, GetType(COW6.basHeader10)))
         Dim B = Rows(Data & "BUS1/DAIRY.MDB", "SELECT * FROM [BCMS Parameters]").Single()
-        Assert.Equal({0S, 0S, 1S}, {B("Last Movement Number"), B("Method Used"), B("Automatically Send Valid Files")})
+        Assert.Equal({0, 0, 1}, {B("Last Movement Number"), B("Method Used"), B("Automatically Send Valid Files")})
         Assert.Equal(Today, B("Last Premium Claimed"))
         Assert.Equal(Data.TrimEnd("/"c) & "\MAIL\", RTrim(CStr(B("Directory for BCMS Files"))))
     End Sub
@@ -193,7 +193,7 @@ Public Class MissingFilesTests
         Directory.CreateDirectory(Data & "BUS1")
         Version5.Create(Data & "BUS1/DAIRY.MDB")
         Assert.Throws(Of FileNotFoundException)(Sub() Run(New COW6.frmConversion6, Data, GetType(COW6.basHeader10)))
-        Assert.Equal(5S, Rows(Data & "BUS1/DAIRY.MDB", "SELECT * FROM [Business Parameters]").Single()("Version Number"))
+        Assert.Equal(5, Rows(Data & "BUS1/DAIRY.MDB", "SELECT * FROM [Business Parameters]").Single()("Version Number"))
     End Sub
 
 End Class
