@@ -22,7 +22,7 @@ Public Class frmReaderUpload
         Else
             Message = Upload_Reader(TagFile, HistoryFile)
             If Message = "" Then
-                Message = Import_Tags(TagFile, "Anilog New Tags") & " New Tags and " & Import_History(HistoryFile) & " Histories have been uploaded."
+                Message = Import_Tags(TagFile, "Anilog New Tags", ReaderFlag = 1) & " New Tags and " & Import_History(HistoryFile) & " Histories have been uploaded."
             End If
         End If
         Cursor = Cursors.Default
@@ -119,10 +119,11 @@ Public Class frmReaderUpload
 
     ''' <summary>
     ''' Adds each tag of a tag file to Table ([Anilog New Tags] or [Anilog Tag Bucket]) that neither it nor an
-    ''' animal holds yet: Electronic Tag, Official Tag and Ear Number from the first three fields, and in
-    ''' [Anilog New Tags] the Group, counted from 1 and on at each "000" line. Returns how many were added.
+    ''' animal holds yet: Electronic Tag, Official Tag and Ear Number from the first three fields (in BioControl's
+    ''' file, as basBIOControl writes it, the tags are followed by breed, species, sex, colour and last dip date), and
+    ''' in [Anilog New Tags] the Group, counted from 1 and on at each "000" line. Returns how many were added.
     ''' </summary>
-    Friend Shared Function Import_Tags(ByVal TagFile As String, ByVal Table As String) As Integer
+    Friend Shared Function Import_Tags(ByVal TagFile As String, ByVal Table As String, Optional ByVal BioControl As Boolean = False) As Integer
         Dim Tags As New ADODB.Recordset
         Dim FileNo As Short = FreeFile()
         Dim Group As Integer = 1
@@ -131,7 +132,7 @@ Public Class frmReaderUpload
         Tags.Open("SELECT * FROM [" & Table & "]", cn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         FileOpen(FileNo, TagFile, OpenMode.Input)
         Do Until EOF(FileNo)
-            Dim Items() As String = Split(LineInput(FileNo) & ",,", ",")
+            Dim Items() As String = Split(LineInput(FileNo) & ",,,,", ",")
             Dim EID As String = Trim(Items(0))
             If EID = "000" Then
                 Group += 1
@@ -139,7 +140,12 @@ Public Class frmReaderUpload
                 Tags.AddNew()
                 Tags.Fields("Electronic Tag").Value = Strings.Left(EID, 20)
                 Tags.Fields("Official Tag").Value = Strings.Left(Trim(Items(1)), 20)
-                Tags.Fields("Ear Number").Value = Strings.Left(Trim(Items(2)), 10)
+                If BioControl Then
+                    Tags.Fields("Breed").Value = Strings.Left(Trim(Items(2)), 6)
+                    Tags.Fields("Sex").Value = Strings.Left(Trim(Items(4)), 1)
+                Else
+                    Tags.Fields("Ear Number").Value = Strings.Left(Trim(Items(2)), 10)
+                End If
                 If Table = "Anilog New Tags" Then Tags.Fields("Group").Value = Group
                 Tags.Update()
                 Count += 1

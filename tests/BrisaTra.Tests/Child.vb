@@ -117,10 +117,12 @@ Partial Module Child
                 OpenCows(Environment.GetEnvironmentVariable("BRISATRA_SCENARIO"))
             Case "reader upload", "reader download"
                 ' The reader stand-in's port, linked in the data folder, is the business's COM3; the folder "drive" in it
-                ' stands for the removable drive of a USB reader.
+                ' stands for the removable drive of a USB reader, the folder "hhr" for BioControl's reader behind HHR Manager.
                 SetUpBefore(DataDir)
                 Registry.CurrentUser.CreateSubKey(RegKey & "\\Ports").SetValue("COM3", Path.Combine(DataDir, "COM3"))
                 Registry.CurrentUser.CreateSubKey(RegKey).SetValue("Reader Drive", Path.Combine(DataDir, "drive"))
+                Registry.CurrentUser.CreateSubKey(RegKey).SetValue("HHR Manager", Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "HHRManager.exe"))
+                Environment.SetEnvironmentVariable("HHR_READER", Path.Combine(DataDir, "hhr"))
                 Started(StartMenu(warning))
                 Dim window = If(Environment.GetEnvironmentVariable("BRISATRA_SCENARIO") = "reader upload", "frmReaderUpload", "frmReaderDownload")
                 Log.AddRange(Choose("Electronic Identification", If(window = "frmReaderUpload", "Upload from Reader", "Download to Reader"),

@@ -1,6 +1,7 @@
 ' Electronic identification as the tree's Electronic Identification folder opens it, on a business of the program's
 ' own making, with the stand-in readers of stubs/: a Tru-Test on a pseudo-terminal (stubs/SerialReader) linked as the
-' business's COM3; a Datamars reader's files in the folder the registry names when no removable drive is found.
+' business's COM3; a Datamars reader's files in the folder the registry names when no removable drive is found; a
+' BioControl reader behind the HHR Manager stand-in (stubs/HHRManager).
 Partial Public Class StartTests
 
     ''' <summary>Starts stubs/SerialReader as a reader of the kind given, holding the memory lines given, linked at DataDir/COM3.</summary>
@@ -67,6 +68,18 @@ Partial Public Class StartTests
         Assert.Equal({"826000000000021 UK000000000021 00021", "826000000000022 UK000000000022 00022"},
                      Query(db, "SELECT * FROM [Anilog New Tags] ORDER BY [Electronic Tag]").Rows.Cast(Of DataRow).Select(Function(r) Trim(r("Electronic Tag")) & " " & Trim(r("Official Tag")) & " " & Trim(r("Ear Number"))))
         Assert.All(Query(db, "SELECT * FROM [Anilog History]").Rows.Cast(Of DataRow), Sub(r) Assert.Equal("Z 05/01/2024", r("Type") & " " & Format(r("Date"), "dd/MM/yyyy")))
+    End Sub
+
+    <Fact>
+    Public Sub BioControlUpload_TheTagsBreedAndSexAreBroughtIn()
+        Dim db = MakeBusiness(1, "Home Farm")
+        Execute(db, "UPDATE [Business Parameters] SET [Anilog Version] = 1")
+        Directory.CreateDirectory(Path.Combine(DataDir, "hhr"))
+        File.WriteAllLines(Path.Combine(DataDir, "hhr", "tags.txt"), {"826000000000031,HF,F,BW,01/05/2024"})
+
+        Assert.Contains("seen=1 New Tags and 0 Histories have been uploaded.", Run("reader upload"))
+        Assert.Equal({"826000000000031 UK000000000031  HF F"},
+                     Query(db, "SELECT * FROM [Anilog New Tags]").Rows.Cast(Of DataRow).Select(Function(r) Trim(r("Electronic Tag")) & " " & Trim(r("Official Tag")) & " " & Trim(r("Ear Number") & "") & " " & r("Breed") & " " & r("Sex")))
     End Sub
 
     <Fact>
