@@ -138,6 +138,10 @@ Partial Module Child
                                                           ' Written now: the program ends once the conversion closes.
                                                           Log.AddRange(Answers.Current.Seen.Select(Function(s) "seen=" & s))
                                                           Write()
+                                                          ' It then starts itself again, in this environment: that start
+                                                          ' is the plain one, logged apart.
+                                                          Environment.SetEnvironmentVariable("BRISATRA_SCENARIO", "start")
+                                                          Environment.SetEnvironmentVariable("BRISATRA_LOG", Path.Combine(DataDir, "restart.log"))
                                                       End Sub),
                           New Answer("MessageBoxForm", "OK"))
             Case "scotmoves movements"

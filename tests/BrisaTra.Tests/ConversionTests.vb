@@ -50,6 +50,8 @@ Partial Public Class StartTests
         Dim params = Query(db, "SELECT * FROM [Business Parameters]").Rows(0)
         Assert.Equal(14, params("Version Number"))
         Assert.Equal("O`Neil Farm", Trim(params("Business Name")))
+        ' The program started itself again on the converted file.
+        Assert.Contains("tree=O`Neil Farm", File.ReadAllLines(Path.Combine(DataDir, "restart.log")))
         Assert.Equal("scot1", Trim(Query(db, "SELECT * FROM [ScotEID Parameters]").Rows(0)("ScotEID Username")))
         Assert.Equal("Cross", Trim(Query(db, "SELECT * FROM [Breed Codes] WHERE [Code] = 'XX    '").Rows(0)("Desc")))
         Assert.Equal("B1", Trim(Query(db, "SELECT * FROM [Bull Records]").Rows(0)("Ear Number")))

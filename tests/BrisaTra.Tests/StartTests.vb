@@ -37,7 +37,34 @@ Public Class StartTests
             If Not ended Then child.Kill()
             Assert.True(ended)
         End Using
+        WaitForRestart()
         Return File.ReadAllLines(log)
+    End Function
+
+    ''' <summary>
+    ''' Waits for the program the child started (it starts itself again after a conversion), found by the data folder in
+    ''' its environment, to end; after three minutes it is ended.
+    ''' </summary>
+    Private Sub WaitForRestart()
+        For Each started In Directory.GetDirectories("/proc")
+            Dim waited = Stopwatch.StartNew()
+            While IsRunHere(started)
+                If waited.Elapsed.TotalMinutes > 3 Then Process.GetProcessById(CInt(Path.GetFileName(started))).Kill()
+                Threading.Thread.Sleep(100)
+            End While
+        Next
+    End Sub
+
+    ''' <summary>True while the process of this /proc folder is this assembly run with this test's data folder.</summary>
+    Private Function IsRunHere(started As String) As Boolean
+        Try
+            Return File.ReadAllText(Path.Combine(started, "cmdline")).Contains(Path.GetFileName(GetType(StartTests).Assembly.Location)) AndAlso
+                File.ReadAllText(Path.Combine(started, "environ")).Split(ChrW(0)).Contains("BRISATRA_DATA=" & DataDir)
+        Catch ex As IOException
+            Return False
+        Catch ex As UnauthorizedAccessException
+            Return False
+        End Try
     End Function
 
     ''' <summary>Makes BUSn\Dairy.MDB with the program's own builder, named, with a password if given.</summary>
