@@ -63,12 +63,17 @@ namespace VScanExample
                 VScanTable upload = null;
                 new TableFile().LoadRecordsFromText(file, false, ref upload);
                 done.Reset();
+                ProgressStatus uploaded = ProgressStatus.ERROR;
                 database.OnUlRecordsProgress += (status, error, total, current) =>
                 {
-                    if (status == ProgressStatus.FINISHED || status == ProgressStatus.ERROR) { Console.WriteLine("upload: " + status + " " + error); done.Set(); }
+                    if (status == ProgressStatus.FINISHED || status == ProgressStatus.ERROR) { Console.WriteLine("upload: " + status + " " + error); uploaded = status; done.Set(); }
                 };
                 database.UploadRecords(upload);
-                done.WaitOne(30000);
+                if (!done.WaitOne(30000) || uploaded != ProgressStatus.FINISHED)
+                {
+                    Console.WriteLine("Upload failed.");
+                    return 1;
+                }
                 Console.WriteLine("reader now holds " + ((DatabaseObject)reader.GetGallatecObject(typeof(DatabaseObject))).NumberOfRecords + " records");
                 return 0;
             }

@@ -2,6 +2,7 @@ using System;
 using System.Diagnostics;
 using System.IO;
 using System.Threading;
+using System.Threading.Tasks;
 using VScanComm.Database;
 using VScanComm.GallatecObjects;
 using VScanComm.UtilityFunctions;
@@ -95,6 +96,38 @@ namespace VScanComm.Tests
                     bool ended = program.WaitForExit(60000);
                     if (!ended) program.Kill();
                     Assert.True(ended);
+                    Assert.Equal(1, program.ExitCode);
+                }
+            }
+        }
+
+        [Fact]
+        public void AnUploadThatEndsInAnErrorIsSaidToHaveFailed()
+        {
+            using (StandInReader reader = new StandInReader())
+            {
+                // The text file is a pipe: the records saved are read off it, the reader falls silent, then they are
+                // handed back for the upload.
+                string file = Path.Combine(reader.Folder, "records.txt");
+                Process.Start(new ProcessStartInfo("mkfifo", "\"" + file + "\"") { UseShellExecute = false }).WaitForExit();
+                string example = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "VScanExample.exe");
+                ProcessStartInfo info = new ProcessStartInfo("mono", "\"" + example + "\" \"" + reader.Port + "\" \"" + file + "\"")
+                {
+                    UseShellExecute = false,
+                    RedirectStandardOutput = true,
+                };
+                using (Process program = Process.Start(info))
+                {
+                    Task<string> saved = Task.Run(() => File.ReadAllText(file));
+                    Assert.True(saved.Wait(60000));
+                    reader.Command("silent");
+                    Thread.Sleep(300);
+                    File.WriteAllText(file, saved.Result);
+
+                    string output = program.StandardOutput.ReadToEnd();
+                    Assert.True(program.WaitForExit(60000));
+                    Assert.Contains("Upload failed.", output);
+                    Assert.DoesNotContain("reader now holds", output);
                     Assert.Equal(1, program.ExitCode);
                 }
             }
