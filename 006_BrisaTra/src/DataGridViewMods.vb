@@ -52,17 +52,46 @@ Public Class classDataGridView
     End Function
 
     ' Mono's grid begins a row for new records (UserAddedRow) whenever its current cell comes to that row, also as
-    ' its rows are removed or read again, and once more as it moves to the row it has just begun: in a grid bound to
-    ' a table the first, still blank, then fails the table's required columns. There a row is begun only as the user
-    ' comes to it, and once.
+    ' its rows are removed or read again, once more as it moves to the row it has just begun, and again as an edit of
+    ' that row ends (Tab) while the row is still new, which cancels the row: in a grid bound to a table the first,
+    ' still blank, then fails the table's required columns. There a row is begun only as the user comes to it, and
+    ' once; DefaultValuesNeeded, which Mono never raises, is raised for it as its first edit begins.
     Private Adding_Row As Boolean
+    Private Defaults_Given As Boolean
+    Private Begun_Row As DataGridViewRow
 
     Protected Overrides Sub OnUserAddedRow(ByVal e As DataGridViewRowEventArgs)
-        If DataSource IsNot Nothing And (Adding_Row Or Not (ContainsFocus Or MouseButtons <> MouseButtons.None)) Then Exit Sub
+        Dim Begun As DataRowView = TryCast(TryCast(DataSource, BindingSource)?.Current, DataRowView)
+        If DataSource IsNot Nothing And (Adding_Row Or Not (ContainsFocus Or MouseButtons <> MouseButtons.None) Or (Begun IsNot Nothing AndAlso Begun.IsNew)) Then Exit Sub
         Adding_Row = True
         MyBase.OnUserAddedRow(e)
+        If Not Defaults_Given Then Begun_Row = Rows(NewRowIndex)
+        Defaults_Given = False
         Adding_Row = False
     End Sub
+
+    Protected Overrides Sub OnDefaultValuesNeeded(ByVal e As DataGridViewRowEventArgs)
+        Defaults_Given = True
+        MyBase.OnDefaultValuesNeeded(e)
+    End Sub
+
+    Protected Overrides Sub OnCellBeginEdit(ByVal e As DataGridViewCellCancelEventArgs)
+        If Begun_Row IsNot Nothing AndAlso Rows(e.RowIndex) Is Begun_Row Then
+            Begun_Row = Nothing
+            MyBase.OnDefaultValuesNeeded(New DataGridViewRowEventArgs(Rows(e.RowIndex)))
+        End If
+        MyBase.OnCellBeginEdit(e)
+    End Sub
+
+    ''' <summary>
+    ''' Mono's grid never marks its current cell dirty: the cell is dirty too while its editing box holds other text
+    ''' than the cell shows.
+    ''' </summary>
+    Public Shadows ReadOnly Property IsCurrentCellDirty As Boolean
+        Get
+            Return MyBase.IsCurrentCellDirty OrElse (IsCurrentCellInEditMode AndAlso EditingControl IsNot Nothing AndAlso EditingControl.Text <> CStr(CurrentCell.FormattedValue))
+        End Get
+    End Property
 End Class
 
 

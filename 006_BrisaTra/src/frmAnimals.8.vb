@@ -167,7 +167,7 @@ Partial Public Class frmAnimals
     ''' <summary>A date must be a date, a number a number, and a description one of its code table's.</summary>
     Private Sub History_CellValidating(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellValidatingEventArgs) Handles _
         ClassDataGridView1.CellValidating, ClassDataGridView2.CellValidating, ClassDataGridView3.CellValidating, ClassDataGridView4.CellValidating
-        Dim Grid As DataGridView = sender
+        Dim Grid As classDataGridView = sender
         Dim Name As String = Grid.Columns(e.ColumnIndex).DataPropertyName
         Dim Table As String = Grid_Adapter(Grid).Lookup_Table(Name)
 
