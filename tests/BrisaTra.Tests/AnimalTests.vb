@@ -67,4 +67,17 @@ Partial Public Class StartTests
         Assert.Equal(0, Count(db, "SELECT * FROM [Weighings] WHERE [Animal Number] = 1"))
         Assert.Equal(1, Count(db, "SELECT * FROM [Cow Records] WHERE [Animal Number] = 1"))
     End Sub
+
+    <Fact>
+    Public Sub HistoryRow_ADateTypedInTheRowForNewRecordsThenTab_IsSavedWithTheCowsNumberTheNextSequenceAndTheCodeLookedUp()
+        Dim db = MakeTwoCows()
+        AddRow(db, "Health Codes", "[Code]='MAS   '", "[Desc]='" & LSet("Mastitis", 20) & "'")
+
+        Dim seen = Run("history row")
+
+        Assert.Contains("tabbed to=Health", seen)
+        Dim health = Query(db, "SELECT * FROM [Health] WHERE [Animal Number] = 2 AND [Sequence] = 2").Rows(0)
+        Assert.Equal(#3/1/2024#, health("Date"))
+        Assert.Equal("MAS", Trim(health("Health Code")))
+    End Sub
 End Class

@@ -50,6 +50,24 @@ Partial Module Child
                                                      End Sub))
                 answers.Add(New Answer("MessageBoxForm", "Yes"))
                 answers.Add(New Answer("MessageBoxForm", "Yes"))
+            Case "history row"
+                ' The second cow's Health tab: a date typed in the row for new records, Tab (the key as the message loop hands
+                ' it to the editing box), a health's description, then Save.
+                answers.Add(New Answer("frmAnimals", Sub(f As frmAnimals)
+                                                         f.ButtonNext.PerformClick()
+                                                         f.TabControl1.SelectedTab = f.TabPage6
+                                                         Dim grid = f.ClassDataGridView3
+                                                         grid.Focus()
+                                                         grid.CurrentCell = grid.Rows(grid.NewRowIndex).Cells(1)
+                                                         grid.BeginEdit(True)
+                                                         grid.EditingControl.Text = "01/03/2024"
+                                                         grid.EditingControl.PreProcessMessage(Message.Create(grid.EditingControl.Handle, &H100, New IntPtr(Keys.Tab), IntPtr.Zero))
+                                                         Log.Add("tabbed to=" & grid.CurrentCell.OwningColumn.HeaderText)
+                                                         grid.BeginEdit(True)
+                                                         grid.EditingControl.Text = "Mastitis"
+                                                         f.ButtonSave.PerformClick()
+                                                         f.Close()
+                                                     End Sub))
         End Select
         Dim driver As New Answers(answers)
         Menu().TreeView1.SelectedNode = Menu().TreeView1.Nodes(0).Nodes("Animal Records").Nodes("Cows in Herd")
