@@ -244,13 +244,7 @@ Partial Module rptSelectiveReporting
   End Sub
 
   Private Sub Execute_Temp(ByVal SQL As String, ByVal ParamArray Values() As Object)
-    Dim Cmd As New ADODB.Command
-    Cmd.ActiveConnection = Temp
-    Cmd.CommandText = SQL
-    For Each V As Object In Values
-      Add_Parameter(Cmd, V)
-    Next
-    Cmd.Execute()
+    New_Command(Temp, SQL, Values).Execute()
   End Sub
 
 End Module
