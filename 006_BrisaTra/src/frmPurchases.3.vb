@@ -101,14 +101,6 @@ Partial Public Class frmPurchases
         Call Set_Defaults(e.Row)
     End Sub
 
-    ''' <summary>
-    ''' Mono raises no DefaultValuesNeeded but raises this on entering the new row: the row started
-    ''' gets the defaults it lacks here.
-    ''' </summary>
-    Private Sub ClassDataGridView1_UserAddedRow(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowEventArgs) Handles ClassDataGridView1.UserAddedRow
-        Call Set_Defaults(e.Row)
-    End Sub
-
     Private Sub Set_Defaults(ByVal Row As DataGridViewRow)
         Dim Values() As Object = New_Row()
         Dim Col As Short
