@@ -52,17 +52,46 @@ Public Class classDataGridView
     End Function
 
     ' Mono's grid begins a row for new records (UserAddedRow) whenever its current cell comes to that row, also as
-    ' its rows are removed or read again, once more as it moves to the row it has just begun, and again as an edit of
-    ' that row ends (Tab) while the row is still new, which cancels the row: in a grid bound to a table the first,
-    ' still blank, then fails the table's required columns. There a row is begun only as the user comes to it, and
-    ' once; DefaultValuesNeeded, which Mono never raises, is raised for it as its first edit begins.
+    ' its rows are removed or read again, and as it moves there by itself (after a row left unedited is cancelled):
+    ' in a grid bound to a table the first, still blank, then fails the table's required columns. There a row is begun
+    ' only as the user comes to it, and once; DefaultValuesNeeded, which Mono never raises, is raised for it as its
+    ' first edit begins. The row then stops being the row for new records, as in .NET: a bound one is added to its
+    ' table, and a row for new records shows below it (Mono kept the begun row the row for new records, IsNewRow, and
+    ' a row begun after it was lost).
     Private Adding_Row As Boolean
     Private Defaults_Given As Boolean
     Private Begun_Row As DataGridViewRow
+    Private Target_Row As Integer = -1
+    Private Moving As Integer
+
+    ' Mono's own members that keep the begun row the row for new records until an edit of it ends.
+    Private Shared ReadOnly New_Row_Editing As Reflection.FieldInfo = GetType(DataGridView).GetField("new_row_editing", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+    Private Shared ReadOnly Editing_Row As Reflection.FieldInfo = GetType(DataGridView).GetField("editing_row", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+    Private Shared ReadOnly Prepare_Editing_Row As Reflection.MethodInfo = GetType(DataGridView).GetMethod("PrepareEditingRow", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+
+    ''' <summary>
+    ''' Notes the row the current cell is moved to from outside the grid's own moves. A begun row left unedited for
+    ''' another row is dropped: Mono's grid kept it, and added it to its list blank as it moved on.
+    ''' </summary>
+    Protected Overrides Function SetCurrentCellAddressCore(ByVal columnIndex As Integer, ByVal rowIndex As Integer, ByVal setAnchorCellAddress As Boolean, ByVal validateCurrentCell As Boolean, ByVal throughMouseClick As Boolean) As Boolean
+        Moving += 1
+        Try
+            If Moving = 1 Then
+                Target_Row = rowIndex
+                If Begun_Row IsNot Nothing AndAlso CurrentRow Is Begun_Row AndAlso rowIndex >= 0 AndAlso rowIndex <> Begun_Row.Index Then
+                    Begun_Row = Nothing
+                    CancelEdit()
+                End If
+            End If
+            Return MyBase.SetCurrentCellAddressCore(columnIndex, rowIndex, setAnchorCellAddress, validateCurrentCell, throughMouseClick)
+        Finally
+            Moving -= 1
+        End Try
+    End Function
 
     Protected Overrides Sub OnUserAddedRow(ByVal e As DataGridViewRowEventArgs)
         Dim Begun As DataRowView = TryCast(TryCast(DataSource, BindingSource)?.Current, DataRowView)
-        If DataSource IsNot Nothing And (Adding_Row Or Not (ContainsFocus Or MouseButtons <> MouseButtons.None) Or (Begun IsNot Nothing AndAlso Begun.IsNew)) Then Exit Sub
+        If DataSource IsNot Nothing And (Adding_Row Or e.Row.Index <> Target_Row Or Not (ContainsFocus Or MouseButtons <> MouseButtons.None) Or (Begun IsNot Nothing AndAlso Begun.IsNew)) Then Exit Sub
         Adding_Row = True
         MyBase.OnUserAddedRow(e)
         If Not Defaults_Given Then Begun_Row = Rows(NewRowIndex)
@@ -79,9 +108,45 @@ Public Class classDataGridView
         If Begun_Row IsNot Nothing AndAlso Rows(e.RowIndex) Is Begun_Row Then
             Begun_Row = Nothing
             MyBase.OnDefaultValuesNeeded(New DataGridViewRowEventArgs(Rows(e.RowIndex)))
+            ' The list tells Mono's grid of the row added to it as of one more row, which becomes the row for new records.
+            Dim Spare As DataGridViewRow = Nothing
+            If DataSource IsNot Nothing Then
+                Dim List As BindingManagerBase = BindingContext(DataSource, DataMember)
+                List.EndCurrentEdit()
+                If Rows.Count > List.Count Then Spare = Rows(Rows.Count - 1)
+            End If
+            New_Row_Editing.SetValue(Me, False)
+            Editing_Row.SetValue(Me, Spare)
+            Prepare_Editing_Row.Invoke(Me, {False, False})
         End If
         MyBase.OnCellBeginEdit(e)
     End Sub
+
+    ''' <summary>
+    ''' A click on a cell takes the focus to the grid. Mono's grid took it only while its window held the focus, which
+    ''' a click elsewhere while a cell was edited (Save) left to no window: what was typed after one click went nowhere.
+    ''' </summary>
+    Protected Overrides Sub OnMouseDown(ByVal e As MouseEventArgs)
+        If Not ContainsFocus Then Focus()
+        MyBase.OnMouseDown(e)
+    End Sub
+
+    ''' <summary>
+    ''' Delete on selected rows asks each row's UserDeletingRow, as in .NET, and removes those not cancelled (Mono's grid
+    ''' removed them without asking).
+    ''' </summary>
+    Protected Overrides Function ProcessDataGridViewKey(ByVal e As KeyEventArgs) As Boolean
+        If e.KeyCode <> Keys.Delete Or Not AllowUserToDeleteRows Or SelectedRows.Count = 0 Then Return MyBase.ProcessDataGridViewKey(e)
+        For Each Row As DataGridViewRow In SelectedRows.Cast(Of DataGridViewRow).ToList()
+            If Row.IsNewRow Then Continue For
+            Dim Asked As New DataGridViewRowCancelEventArgs(Row)
+            OnUserDeletingRow(Asked)
+            If Asked.Cancel Then Continue For
+            If DataSource Is Nothing Then Rows.Remove(Row) Else BindingContext(DataSource, DataMember).RemoveAt(Row.Index)
+            OnUserDeletedRow(New DataGridViewRowEventArgs(Row))
+        Next
+        Return True
+    End Function
 
     ''' <summary>
     ''' Mono's grid never marks its current cell dirty: the cell is dirty too while its editing box holds other text
