@@ -69,15 +69,27 @@ Partial Public Class StartTests
     End Sub
 
     <Fact>
-    Public Sub HistoryRow_ADateTypedInTheRowForNewRecordsThenTab_IsSavedWithTheCowsNumberTheNextSequenceAndTheCodeLookedUp()
+    Public Sub HistoryRows_TwoTypedBeforeOneSave_AreSavedWithTheCowsNumberTheNextSequencesAndTheCode_ARowWithOnlyItsDateAsksToSave()
         Dim db = MakeTwoCows()
         AddRow(db, "Health Codes", "[Code]='MAS   '", "[Desc]='" & LSet("Mastitis", 20) & "'")
 
-        Dim seen = Run("history row")
+        Dim seen = Run("history rows")
 
-        Assert.Contains("tabbed to=Health", seen)
-        Dim health = Query(db, "SELECT * FROM [Health] WHERE [Animal Number] = 2 AND [Sequence] = 2").Rows(0)
-        Assert.Equal(#3/1/2024#, health("Date"))
-        Assert.Equal("MAS", Trim(health("Health Code")))
+        Assert.Equal({"tabbed to=Health", "tabbed to=Health"}, seen.Where(Function(s) s.StartsWith("tabbed")))
+        Assert.Contains("seen=Save Changes ?", seen)
+        Dim health = Query(db, "SELECT * FROM [Health] WHERE [Animal Number] = 2 AND [Sequence] > 1 ORDER BY [Sequence]").Rows.Cast(Of DataRow)
+        Assert.Equal({"2 01/03/2024 MAS", "3 02/03/2024 MAS"}, health.Select(Function(h) h("Sequence") & " " & Format(h("Date"), "dd/MM/yyyy") & " " & Trim(h("Health Code"))))
+    End Sub
+
+    <Fact>
+    Public Sub HistoryRow_DeleteKeyOnItsHeader_AsksFirst_NoKeepsIt_YesTakesItFromTheTable()
+        Dim db = MakeTwoCows()
+
+        Dim seen = Run("history delete")
+
+        Assert.Equal(2, seen.Count(Function(s) s = "seen=Please confirm the deletion of this Health Record ?"))
+        Assert.Equal({"kept=1", "left=0"}, seen.Where(Function(s) s.StartsWith("kept") Or s.StartsWith("left")))
+        Assert.Equal(0, Count(db, "SELECT * FROM [Health] WHERE [Animal Number] = 2"))
+        Assert.Equal(1, Count(db, "SELECT * FROM [Weighings] WHERE [Animal Number] = 2"))
     End Sub
 End Class

@@ -50,29 +50,52 @@ Partial Module Child
                                                      End Sub))
                 answers.Add(New Answer("MessageBoxForm", "Yes"))
                 answers.Add(New Answer("MessageBoxForm", "Yes"))
-            Case "history row"
-                ' The second cow's Health tab: a date typed in the row for new records, Tab (the key as the message loop hands
-                ' it to the editing box), a health's description, then Save.
+            Case "history rows"
+                ' The second cow's Health tab: two rows typed before one Save, each begun with a click in the row for new
+                ' records (a date, Tab, a health's description); after the Save a row with only its date, and the window closed.
                 answers.Add(New Answer("frmAnimals", Sub(f As frmAnimals)
                                                          f.ButtonNext.PerformClick()
                                                          f.TabControl1.SelectedTab = f.TabPage6
                                                          Dim grid = f.ClassDataGridView3
-                                                         grid.Focus()
-                                                         grid.CurrentCell = grid.Rows(grid.NewRowIndex).Cells(1)
-                                                         grid.BeginEdit(True)
-                                                         grid.EditingControl.Text = "01/03/2024"
-                                                         grid.EditingControl.PreProcessMessage(Message.Create(grid.EditingControl.Handle, &H100, New IntPtr(Keys.Tab), IntPtr.Zero))
-                                                         Log.Add("tabbed to=" & grid.CurrentCell.OwningColumn.HeaderText)
-                                                         grid.BeginEdit(True)
-                                                         grid.EditingControl.Text = "Mastitis"
+                                                         For Each day In {"01/03/2024", "02/03/2024"}
+                                                             Occurrences.Click(grid, grid.NewRowIndex, 1)
+                                                             Typed(grid, day, True)
+                                                             Log.Add("tabbed to=" & grid.CurrentCell.OwningColumn.HeaderText)
+                                                             Typed(grid, "Mastitis", False)
+                                                         Next
+                                                         f.ButtonSave.PerformClick()
+                                                         Occurrences.Click(grid, grid.NewRowIndex, 1)
+                                                         Typed(grid, "03/03/2024", True)
+                                                         f.Close()
+                                                     End Sub))
+                answers.Add(New Answer("MessageBoxForm", "No"))
+            Case "history delete"
+                ' The second cow's Health row, its header clicked and the Delete key pressed: answered No, then Yes; then Save.
+                answers.Add(New Answer("frmAnimals", Sub(f As frmAnimals)
+                                                         f.ButtonNext.PerformClick()
+                                                         f.TabControl1.SelectedTab = f.TabPage6
+                                                         Dim grid = f.ClassDataGridView3
+                                                         Occurrences.Delete_Row(grid, 0)
+                                                         Log.Add("kept=" & (grid.Rows.Count - 1))
+                                                         Occurrences.Delete_Row(grid, 0)
+                                                         Log.Add("left=" & (grid.Rows.Count - 1))
                                                          f.ButtonSave.PerformClick()
                                                          f.Close()
                                                      End Sub))
+                answers.Add(New Answer("MessageBoxForm", "No"))
+                answers.Add(New Answer("MessageBoxForm", "Yes"))
         End Select
         Dim driver As New Answers(answers)
         Menu().TreeView1.SelectedNode = Menu().TreeView1.Nodes(0).Nodes("Animal Records").Nodes("Cows in Herd")
         driver.Dispose()
         Log.AddRange(driver.Seen.Select(Function(s) "seen=" & s))
+    End Sub
+
+    ''' <summary>Types into the grid's current cell as the user does, then Tab (the key as the message loop hands it to the editing box).</summary>
+    Private Sub Typed(grid As DataGridView, text As String, tab As Boolean)
+        grid.BeginEdit(True)
+        grid.EditingControl.Text = text
+        If tab Then grid.EditingControl.PreProcessMessage(Message.Create(grid.EditingControl.Handle, &H100, New IntPtr(Keys.Tab), IntPtr.Zero))
     End Sub
 
     ''' <summary>Ear number, name, breed and the weighings of the animal shown.</summary>

@@ -111,7 +111,7 @@ Partial Module Child
             Case "calving", "calving refused", "transfer"
                 SetUpBefore(DataDir)
                 Occurrences.Run(Environment.GetEnvironmentVariable("BRISATRA_SCENARIO"), Log)
-            Case "animal record", "new animal", "delete animal", "history row"
+            Case "animal record", "new animal", "delete animal", "history rows", "history delete"
                 SetUpBefore(DataDir)
                 Started(StartMenu(warning))
                 OpenCows(Environment.GetEnvironmentVariable("BRISATRA_SCENARIO"))

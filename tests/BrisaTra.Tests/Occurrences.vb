@@ -41,6 +41,20 @@ Friend Module Occurrences
         GetType(Control).GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, {e})
     End Sub
 
+    ''' <summary>Clicks a grid's cell (column -1: the row's header) as the user's mouse does.</summary>
+    Friend Sub Click(grid As DataGridView, row As Integer, column As Integer)
+        Dim cell = grid.GetCellDisplayRectangle(column, row, False)
+        Dim e As New MouseEventArgs(MouseButtons.Left, 1, cell.X + cell.Width \ 2, cell.Y + cell.Height \ 2, 0)
+        Raise(grid, "OnMouseDown", e)
+        Raise(grid, "OnMouseUp", e)
+    End Sub
+
+    ''' <summary>Deletes a grid's row as the user does: its header clicked, then the Delete key.</summary>
+    Friend Sub Delete_Row(grid As DataGridView, row As Integer)
+        Click(grid, row, -1)
+        Raise(grid, "OnKeyDown", New KeyEventArgs(Keys.Delete))
+    End Sub
+
     ''' <summary>Heifer H5, chosen with Enter, calves a black heifer and a bull calf to the first bull, Assisted.</summary>
     Private Sub Calve(f As frmCalving, beforeBirth As Boolean, log As List(Of String))
         log.Add("dams=" & f.ListBoxAnimals.Items.Count)

@@ -18,11 +18,14 @@ Partial Public Class StartTests
     End Function
 
     <Fact>
-    Public Sub ACowAHeiferCalfAndABullTypedAndSaved_EachInItsTableWithItsMovementAndTheInvoice()
+    Public Sub ACowAHeiferCalfAndABullTypedAndSaved_EachInItsTableWithItsMovementAndTheInvoice_AFourthDeletedIsNot()
         Dim db = MakePurchasesBusiness()
 
+        Dim seen = Run("purchases typed")
+
         Assert.Equal({"seen=frmPurchases", "seen=frmCodeList", "closed, connection state=0"},
-                     Run("purchases typed").Where(Function(s) s.StartsWith("seen=frmP") Or s.StartsWith("seen=frmC") Or s.StartsWith("closed")))
+                     seen.Where(Function(s) s.StartsWith("seen=frmP") Or s.StartsWith("seen=frmC") Or s.StartsWith("closed")))
+        Assert.Equal(2, seen.Count(Function(s) s = "seen=Please confirm the deletion of this Animal ?"))
 
         Dim cow = Assert.Single(Query(db, "SELECT * FROM [Cow Records]").Rows.Cast(Of DataRow))
         Assert.Equal({"C1", "HF", "BW", "UK100001200001", "2", "HOME", "BOUGHT", "MART", "950", "INV1"},
@@ -98,6 +101,10 @@ Friend Module Purchases
                                                            Type(g, 1, 0, "H2") : Type(g, 1, 4, "AA") : Tick(g, 1, 10)
                                                            ' A bull whose colour is picked from the list.
                                                            Type(g, 2, 0, "B3") : Type(g, 2, 3, "bull") : Type(g, 2, 6, "Blk")
+                                                           ' A fourth typed, then deleted with its header and the Delete key: No, then Yes.
+                                                           Type(g, 3, 0, "C4")
+                                                           Occurrences.Delete_Row(g, 3)
+                                                           Occurrences.Delete_Row(g, 3)
                                                            f.ButtonSave.PerformClick()
                                                            f.Close()
                                                        End Sub))
@@ -105,6 +112,8 @@ Friend Module Purchases
                                                           f.ListBox1.SelectedIndex = f.ListBox1.FindString("Black ")
                                                           f.ButtonOK.PerformClick()
                                                       End Sub))
+                answers.Add(New Answer("MessageBoxForm", "No"))
+                answers.Add(New Answer("MessageBoxForm", "Yes"))
             Case "purchases imported"
                 answers.Add(New Answer("frmPurchases", Sub(f As frmPurchases)
                                                            form = f
