@@ -57,7 +57,11 @@ namespace VScanExample
                     Console.WriteLine("Download failed.");
                     return 1;
                 }
-                new TableFile().SaveRecordsToText(file, records);
+                if (!new TableFile().SaveRecordsToText(file, records))
+                {
+                    Console.WriteLine("Save failed.");
+                    return 1;
+                }
                 Console.WriteLine(records.Count + " records of template '" + records.Template.Name.Trim() + "' saved to " + file);
 
                 VScanTable upload = null;

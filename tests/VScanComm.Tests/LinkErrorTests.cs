@@ -102,6 +102,29 @@ namespace VScanComm.Tests
         }
 
         [Fact]
+        public void ARecordsFileThatCannotBeWrittenIsSaidToHaveFailed()
+        {
+            using (StandInReader reader = new StandInReader())
+            {
+                string file = Path.Combine(reader.Folder, "no such folder", "records.txt");
+                string example = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "VScanExample.exe");
+                ProcessStartInfo info = new ProcessStartInfo("mono", "\"" + example + "\" \"" + reader.Port + "\" \"" + file + "\"")
+                {
+                    UseShellExecute = false,
+                    RedirectStandardOutput = true,
+                };
+                using (Process program = Process.Start(info))
+                {
+                    string output = program.StandardOutput.ReadToEnd();
+                    Assert.True(program.WaitForExit(60000));
+                    Assert.Contains("Save failed.", output);
+                    Assert.DoesNotContain("saved to", output);
+                    Assert.Equal(1, program.ExitCode);
+                }
+            }
+        }
+
+        [Fact]
         public void AnUploadThatEndsInAnErrorIsSaidToHaveFailed()
         {
             using (StandInReader reader = new StandInReader())
