@@ -123,6 +123,19 @@ Public Class classDataGridView
     End Sub
 
     ''' <summary>
+    ''' Under Mono, the row for new records made current without being begun (New moves there, and so may the grid
+    ''' itself) is begun as its first edit begins, as if the user came to it: what was typed there was lost.
+    ''' </summary>
+    Public Overrides Function BeginEdit(ByVal selectAll As Boolean) As Boolean
+        If New_Row_Editing IsNot Nothing AndAlso CurrentRow IsNot Nothing AndAlso CurrentRow.IsNewRow AndAlso CurrentRow IsNot Begun_Row Then
+            Dim Column As Integer = CurrentCell.ColumnIndex
+            CurrentCell = Nothing
+            CurrentCell = Rows(NewRowIndex).Cells(Column)
+        End If
+        Return MyBase.BeginEdit(selectAll)
+    End Function
+
+    ''' <summary>
     ''' A click on a cell takes the focus to the grid. Mono's grid took it only while its window held the focus, which
     ''' a click elsewhere while a cell was edited (Save) left to no window: what was typed after one click went nowhere.
     ''' </summary>

@@ -69,7 +69,7 @@ Partial Public Class StartTests
     End Sub
 
     <Fact>
-    Public Sub HistoryRows_TwoTypedBeforeOneSave_AreSavedWithTheCowsNumberTheNextSequencesAndTheCode_ARowWithOnlyItsDateAsksToSave()
+    Public Sub HistoryRows_TwoTypedBeforeOneSave_AreSavedWithTheCowsNumberTheNextSequencesAndTheCode_ARowBegunWithNewWithOnlyItsDateAsksToSave()
         Dim db = MakeTwoCows()
         AddRow(db, "Health Codes", "[Code]='MAS   '", "[Desc]='" & LSet("Mastitis", 20) & "'")
 

@@ -52,7 +52,8 @@ Partial Module Child
                 answers.Add(New Answer("MessageBoxForm", "Yes"))
             Case "history rows"
                 ' The second cow's Health tab: two rows typed before one Save, each begun with a click in the row for new
-                ' records (a date, Tab, a health's description); after the Save a row with only its date, and the window closed.
+                ' records (a date, Tab, a health's description); after the Save New (clicked, it has the focus), a click on
+                ' the cell it moved to and only a date typed there, and the window closed.
                 answers.Add(New Answer("frmAnimals", Sub(f As frmAnimals)
                                                          f.ButtonNext.PerformClick()
                                                          f.TabControl1.SelectedTab = f.TabPage6
@@ -64,6 +65,8 @@ Partial Module Child
                                                              Typed(grid, "Mastitis", False)
                                                          Next
                                                          f.ButtonSave.PerformClick()
+                                                         f.ButtonNew.Focus()
+                                                         f.ButtonNew.PerformClick()
                                                          Occurrences.Click(grid, grid.NewRowIndex, 1)
                                                          Typed(grid, "03/03/2024", True)
                                                          f.Close()
