@@ -19,8 +19,8 @@ namespace COW14
                 strSql = Conversions.ToString(Operators.ConcatenateObject(strSql + ",", Table1.Fields["Sequence"].Value));
                 strSql = Conversions.ToString(Operators.ConcatenateObject(strSql + ",", Table1.Fields["Tags Lost"].Value));
                 strSql = strSql + ",#" + basHeader14.Format_Date(Conversions.ToDate(Table1.Fields["Date Replaced"].Value)) + "#";
-                strSql = strSql + ",'" + Check_String(Conversions.ToString(Table1.Fields["Previous Tag"].Value)) + "'";
-                strSql = strSql + ",'" + Check_String(Conversions.ToString(Table1.Fields["Comment"].Value)) + "')";
+                strSql = strSql + ",'" + Check_String(Conversions.ToString(Operators.ConcatenateObject("", Table1.Fields["Previous Tag"].Value))) + "'";
+                strSql = strSql + ",'" + Check_String(Conversions.ToString(Operators.ConcatenateObject("", Table1.Fields["Comment"].Value))) + "')";
                 basHeader14.cn.Execute(strSql, out _);
                 Update_ProgressBar();
                 Table1.MoveNext();
@@ -79,7 +79,7 @@ namespace COW14
                 strSql = strSql + ",#" + basHeader14.Format_Date(Conversions.ToDate(Table1.Fields["Date Out"].Value)) + "#";
                 strSql = strSql + ",#" + basHeader14.Format_Date(Conversions.ToDate(Table1.Fields["PD Date"].Value)) + "#";
                 strSql = Conversions.ToString(Operators.ConcatenateObject(strSql + ",", Table1.Fields["PD Result"].Value));
-                strSql = strSql + ",'" + Check_String(Conversions.ToString(Table1.Fields["Comment"].Value)) + "')";
+                strSql = strSql + ",'" + Check_String(Conversions.ToString(Operators.ConcatenateObject("", Table1.Fields["Comment"].Value))) + "')";
                 basHeader14.cn.Execute(strSql, out _);
                 Update_ProgressBar();
                 Table1.MoveNext();
@@ -204,7 +204,7 @@ namespace COW14
                     Table1.Fields["Weight"].Value = 0;
                 strSql = Conversions.ToString(Operators.ConcatenateObject(strSql + ",", Table1.Fields["Weight"].Value));
                 strSql = Conversions.ToString(Operators.ConcatenateObject(strSql + ",", Table1.Fields["Creep Fed"].Value));
-                strSql = strSql + ",'" + Check_String(Conversions.ToString(Table1.Fields["Comment"].Value)) + "')";
+                strSql = strSql + ",'" + Check_String(Conversions.ToString(Operators.ConcatenateObject("", Table1.Fields["Comment"].Value))) + "')";
                 Update_ProgressBar();
                 basHeader14.cn.Execute(strSql, out _);
                 Table1.MoveNext();
