@@ -108,8 +108,12 @@ namespace VScanComm
 					}// if(tmpline != null)
 				} while(tmpline != null);// do..while loop
 
-				// The last record is never merged by the loop, so it is added here on its own.
-				if(record1 != null)
+				// The line still being merged by the loop is added here; a lone record is added on its own.
+				if(line != null)
+				{
+					recordList.Add(Utils.ConvertToByteArray(line));
+				}
+				else if(record1 != null)
 				{
 					recordList.Add(Utils.ConvertToByteArray(record1));
 				}
@@ -120,6 +124,12 @@ namespace VScanComm
 				for(int i=0; i<recordList.Count; i++)
 					rl.WriteLine(Utils.ByteArrayToHexString((byte[])recordList[i]));
 				rl.Close();
+
+				if(recordList.Count == 0)
+				{
+					FireAppDowloadError(AppDownloadError.DL_FAILED);
+					return;
+				}
 
 				// we have the data now load it.
 				applicationObject = (ApplFirmwareObject)m_commHandler.GetGallatecObject(typeof(ApplFirmwareObject));
@@ -149,19 +159,20 @@ namespace VScanComm
 					// overwrites it when a load-state reply arrives.
 					m_loadState = 0xFF;
 					applicationObject.LoadState = ApplFirmwareObject.LS_EMPTY;
-					// Waits up to 10 seconds for the empty state, reading the property directly if
-					// no reply has arrived.
+					// Waits up to 10 seconds for the empty state, reading the property directly
+					// while it has not been reported.
 					for(int i=0; i<10; i++)
 					{
 						Thread.Sleep(1000);	// wait 1s, the communication is frozen in the meantime
 						
-						if(m_loadState == 0xFF)
+						if(m_loadState != ApplFirmwareObject.LS_EMPTY)
 						{
 							applicationObject = (ApplFirmwareObject)m_commHandler.GetGallatecObject(typeof(ApplFirmwareObject));
-							m_loadState = applicationObject.LoadState;
+							if(applicationObject != null)
+								m_loadState = applicationObject.LoadState;
 						}
 						
-						if(m_loadState != 0xFF)
+						if(m_loadState == ApplFirmwareObject.LS_EMPTY)
 						{
 							break;
 						}
@@ -274,14 +285,16 @@ namespace VScanComm
 			catch(FileNotFoundException)
 			{
 				FireAppDowloadError(AppDownloadError.FILE_NOT_FOUND);
-
+			}// catch FileNotFound
+			finally
+			{
 				// Unregister the events in case we have an error
 				if(dgObject != null)
 					dgObject.OnMessageRejected -= new MessageRejectedHandler(dgObject_OnMessageRejected);
-			}// catch FileNotFound
-			m_commHandler.UnFreezeConnection();
-			// need to sleep for a bit after download in order to properly start the Gallatec objects.
-			System.Threading.Thread.Sleep(1500);
+				m_commHandler.UnFreezeConnection();
+				// need to sleep for a bit after download in order to properly start the Gallatec objects.
+				System.Threading.Thread.Sleep(1500);
+			}
 
 		}// AppDownloadThreadStart
 
