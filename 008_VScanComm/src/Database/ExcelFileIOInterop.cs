@@ -99,10 +99,11 @@ namespace VScanComm.Database
         {
             // Close can run only once per instance, because it clears the application reference
             // and the constructor is the only place that creates one.
-            if (m_excelObj == null || m_workbook == null) { throw new Exception("Error occurred during closing file as Excel-format."); }
+            if (m_excelObj == null) { throw new Exception("Error occurred during closing file as Excel-format."); }
 
             // Saves to m_filename only if data was written, then releases the workbook.
-            m_workbook.Close(m_isDataWritten, m_filename, System.Type.Missing);
+            if (m_workbook != null)
+                m_workbook.Close(m_isDataWritten, m_filename, System.Type.Missing);
             m_excelObj.UserControl = false;
             // UserControl is cleared first because Excel does not quit on request while the user
             // has control of it.
