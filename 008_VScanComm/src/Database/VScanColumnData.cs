@@ -4,8 +4,8 @@ using VScanComm.Types;
 namespace VScanComm.Database
 {
     /// <summary>
-    /// Holds one column definition of a scanner table. Equality compares every field, but the hash
-    /// code does not follow it.
+    /// Holds one column definition of a scanner table. Equality compares every field, and the hash
+    /// code follows it.
     /// </summary>
     public class VScanColumnData
     {
@@ -143,11 +143,11 @@ namespace VScanComm.Database
         #region Overrides
 
         /// <summary>
-        /// Throws if obj is null. Objects of other types fall back to reference equality.
+        /// Returns false if obj is null. Objects of other types fall back to reference equality.
         /// </summary>
         public override bool Equals(object obj)
         {
-            if (obj.GetType().Equals(typeof(VScanColumnData)))
+            if (obj != null && obj.GetType().Equals(typeof(VScanColumnData)))
             {
                 VScanColumnData compare = (VScanColumnData)obj;
 
@@ -175,12 +175,22 @@ namespace VScanComm.Database
         }
 
         /// <summary>
-        /// Uses the reference hash, so two instances that are equal by Equals can hash differently
+        /// Combines fields that Equals compares, so instances that are equal by Equals hash the same
         /// in hash-based collections.
         /// </summary>
         public override int GetHashCode()
         {
-            return base.GetHashCode();
+            unchecked
+            {
+                int hash = 17;
+                hash = hash * 31 + m_Type;
+                hash = hash * 31 + (m_Name == null ? 0 : m_Name.GetHashCode());
+                hash = hash * 31 + m_Link;
+                hash = hash * 31 + m_SubLink;
+                hash = hash * 31 + m_MinimumValue;
+                hash = hash * 31 + m_MaximumValue;
+                return hash;
+            }
         }
 
         #endregion
