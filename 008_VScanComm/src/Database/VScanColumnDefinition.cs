@@ -426,6 +426,11 @@ namespace VScanComm.Database
         /// <returns>same/not same</returns>
         public bool CompareColumns(VScanColumnDefinition compare)
         {
+            if (compare.m_Columns.Count != m_Columns.Count)
+            {
+                return false;
+            }
+            bool[] used = new bool[compare.m_Columns.Count];
             VScanColumnData coldataBase;
             foreach (VScanColumnData column in m_Columns)
             {
@@ -433,12 +438,15 @@ namespace VScanComm.Database
                 coldataBase = (VScanColumnData)column;
 
                 bool exist = false;
+                int compareIndex = -1;
                 foreach (VScanColumnData compareColumn in compare.m_Columns)
                 {
-                    // This is one-way: every column here must have an Equals match somewhere in
-                    // compare. Extra columns in compare are ignored, and so is order.
-                    if (column.Equals(compareColumn))
+                    compareIndex++;
+                    // Every column here must have its own Equals match in compare, each column
+                    // in compare being matched once only. Order is ignored.
+                    if (!used[compareIndex] && column.Equals(compareColumn))
                     {
+                        used[compareIndex] = true;
                         exist = true;
                         break;
                     }
