@@ -204,7 +204,7 @@ namespace VScanComm.Database
 
         public override int GetHashCode()
         {
-            return base.GetHashCode();
+            return m_GeneralInfo.NumberOfColumns;
         }
 
         #endregion
