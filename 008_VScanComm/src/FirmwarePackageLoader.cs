@@ -78,7 +78,7 @@ namespace VScanComm
                 (m_VScanTagReaderVersion == string.Empty) ||
                 (m_VScanApplicationVersion == string.Empty) ||
                 (m_VScanApplicationName == string.Empty) ||
-                (m_PackageFile == string.Empty)
+                string.IsNullOrEmpty(m_PackageFile)
                 )
             {
                 // "?.??" as the device package version counts as valid even when other fields are
@@ -171,6 +171,10 @@ namespace VScanComm
         {
             // The search starts at index 2 so that a 'v' in the first two characters is not taken
             // as the version separator. With no separator the result is an empty name.
+            if (filename == null)
+            {
+                return "";
+            }
             int index = filename.IndexOf('v', 2);
             if (index > 0)
             {
@@ -230,10 +234,10 @@ namespace VScanComm
             if (IDObject != null)
             {
                 model = IDObject.VPackType;
-                // The device is always rewritten to this exact type string, leading spaces
-                // included, before the model check. The value is then read back, so the check
+                // A type that differs from this exact string only in padding is rewritten to it,
+                // leading spaces included, before the model check. The value is then read back, so the check
                 // reflects what the device actually stored.
-                if (!model.Equals("    VP5002"))
+                if (!model.Equals("    VP5002") && model.Trim().Equals("VP5002"))
                 {
                     IDObject.VPackType = "    VP5002";
                     model = IDObject.VPackType;
