@@ -444,7 +444,7 @@ namespace VScanComm.GallatecObjects
 							msg = new byte[size];
 	
 							msg[0] = (byte)(((int)msgid & 0xFF00) >> 8);
-							msg[1] = (byte)((int)msgid++ & 0xFF);
+							msg[1] = (byte)((int)msgid & 0xFF);
 	
 							index = 2;
 							for (int i = 0; i < nrofcoltotransfer; i++)
@@ -476,8 +476,8 @@ namespace VScanComm.GallatecObjects
 
 							Thread.Sleep(SEND_MESSAGE_DELAY);
 							
-							// Message ids advance twice per column message here, once in the id
-							// byte and once at the end of the loop.
+							// Message ids advance once per column message here, at the end of
+							// the loop.
 							msgid++;
 						}
 						
