@@ -119,20 +119,22 @@ namespace VScanComm.GallatecObjects
 		private event MessageRejectedHandler m_MessageRejected;
 
         /// <summary>
-        /// Each subscription also adds MessageReceived to DataReceived, so every subscriber is
-        /// paired with one handler and removing it unhooks one.
+        /// The first subscription adds MessageReceived to DataReceived once, and removing the
+        /// last subscriber unhooks it.
         /// </summary>
         public event MessageRejectedHandler OnMessageRejected
         {
 			add
 			{
+				if((m_MessageRejected == null) && (value != null))
+					m_commHandler.DataReceived += new P3EDriver.P3ESerialDriver.DataReceivedEventHandler(MessageReceived);
 				m_MessageRejected += value;
-				m_commHandler.DataReceived += new P3EDriver.P3ESerialDriver.DataReceivedEventHandler(MessageReceived);
 			}
 			remove
 			{
 				m_MessageRejected -= value;
-				m_commHandler.DataReceived -= new P3EDriver.P3ESerialDriver.DataReceivedEventHandler(MessageReceived);
+				if(m_MessageRejected == null)
+					m_commHandler.DataReceived -= new P3EDriver.P3ESerialDriver.DataReceivedEventHandler(MessageReceived);
 			}
         }
 
