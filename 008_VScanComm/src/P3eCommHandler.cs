@@ -415,7 +415,6 @@ namespace VScanComm
 
                     if (silabsHandlingCase != null)
                     {
-                        ret = silabsHandlingCase;
                         if (OpenConnection(silabsHandlingCase))
                         {
                             ret = silabsHandlingCase;
@@ -447,7 +446,7 @@ namespace VScanComm
 
             // A failed search leaves the status at SEARCHING so the connection thread tries again
             // on its next pass.
-            if (ret == null)
+            if (ret == null && m_connectionStatus != ConnectionStatus.CLOSED)
             {
                 UpdateConnectionStatus(ConnectionStatus.SEARCHING);
             }
