@@ -188,7 +188,7 @@ namespace VScanComm.Database
 
         public override bool Equals(object obj)
         {
-            if (obj.GetType().Equals(typeof(VScanTemplate)))
+            if (obj != null && obj.GetType().Equals(typeof(VScanTemplate)))
             {
                 VScanTemplate temp = (VScanTemplate)obj;
 
