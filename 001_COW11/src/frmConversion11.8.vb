@@ -20,8 +20,8 @@ Partial Public Class frmConversion11
             ' Dates are wrapped in # to form Jet date literals.
             SQL = SQL & ",#" & Format_Date(Table1.Fields("Date").Value) & "#"
             SQL = SQL & "," & Table1.Fields("Sequence").Value
-            SQL = SQL & ",'" & Check_String(Table1.Fields("Previous Tag").Value) & "'"
-            SQL = SQL & ",'" & Check_String(Table1.Fields("Comment").Value) & "')"
+            SQL = SQL & ",'" & Check_String(Table1.Fields("Previous Tag").Value & "") & "'"
+            SQL = SQL & ",'" & Check_String(Table1.Fields("Comment").Value & "") & "')"
             cn.Execute(SQL)
             Call Update_ProgressBar() : Table1.MoveNext()
         Loop
@@ -51,7 +51,7 @@ Partial Public Class frmConversion11
             SQL = SQL & ",#" & Format_Date(Table1.Fields("Date Out").Value) & "#"
             SQL = SQL & ",#" & Format_Date(Table1.Fields("PD Date").Value) & "#"
             SQL = SQL & "," & Table1.Fields("PD Result").Value
-            SQL = SQL & ",'" & Check_String(Table1.Fields("Comment").Value) & "')"
+            SQL = SQL & ",'" & Check_String(Table1.Fields("Comment").Value & "") & "')"
             cn.Execute(SQL)
             Call Update_ProgressBar() : Table1.MoveNext()
         Loop
@@ -130,7 +130,7 @@ Partial Public Class frmConversion11
             SQL = SQL & ",#" & Format_Date(Table1.Fields("Date").Value) & "#"
             SQL = SQL & "," & Table1.Fields("Sequence").Value
             SQL = SQL & "," & Table1.Fields("Weight").Value
-            SQL = SQL & ",'" & Check_String(Table1.Fields("Comment").Value) & "')"
+            SQL = SQL & ",'" & Check_String(Table1.Fields("Comment").Value & "") & "')"
             Call Update_ProgressBar() : cn.Execute(SQL)
             Table1.MoveNext()
         Loop

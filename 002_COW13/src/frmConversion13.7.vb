@@ -28,8 +28,8 @@ Partial Public Class frmConversion13
 			SQL = SQL & "," & Table1.Fields("Sequence").Value
 			SQL = SQL & "," & Table1.Fields("Tags Lost").Value
 			SQL = SQL & ",#" & Format_Date(Table1.Fields("Date Replaced").Value) & "#"
-			SQL = SQL & ",'" & Check_String(Table1.Fields("Previous Tag").Value) & "'"
-			SQL = SQL & ",'" & Check_String(Table1.Fields("Comment").Value) & "')"
+			SQL = SQL & ",'" & Check_String(Table1.Fields("Previous Tag").Value & "") & "'"
+			SQL = SQL & ",'" & Check_String(Table1.Fields("Comment").Value & "") & "')"
 			
 			cn.Execute(SQL)
 			
@@ -98,7 +98,7 @@ Partial Public Class frmConversion13
 			SQL = SQL & ",#" & Format_Date(Table1.Fields("PD Date").Value) & "#"
 			
 			SQL = SQL & "," & Table1.Fields("PD Result").Value
-			SQL = SQL & ",'" & Check_String(Table1.Fields("Comment").Value) & "')"
+			SQL = SQL & ",'" & Check_String(Table1.Fields("Comment").Value & "") & "')"
 			
 			cn.Execute(SQL)
 			
@@ -291,7 +291,7 @@ Partial Public Class frmConversion13
 			
 			' Creep Fed is always written as 0.
 			SQL = SQL & "," & Table1.Fields("Weight").Value & ",0"
-			SQL = SQL & ",'" & Check_String(Table1.Fields("Comment").Value) & "')"
+			SQL = SQL & ",'" & Check_String(Table1.Fields("Comment").Value & "") & "')"
 			
 			Call Update_ProgressBar()
 			

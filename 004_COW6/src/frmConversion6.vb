@@ -1683,8 +1683,8 @@ Public Class frmConversion6
             X = X & ",[Previous Tag],[Comment])"
             X = X & " VALUES (" & Animal_Number & ",#" & Format_Date(Table1.Fields("Date").Value) & "#"
             X = X & "," & Get_NextSequence("ReTaggings", Animal_Number)
-            X = X & ",'" & Check_String(Table1.Fields("Previous Tag").Value) & "'"
-            X = X & ",'" & Check_String(Table1.Fields("Comment").Value) & "')"
+            X = X & ",'" & Check_String(Table1.Fields("Previous Tag").Value & "") & "'"
+            X = X & ",'" & Check_String(Table1.Fields("Comment").Value & "") & "')"
             cn.Execute(X)
             Update_ProgressBar()
             Table1.MoveNext()
@@ -1788,7 +1788,7 @@ Public Class frmConversion6
             X = X & ",'" & LSet(Table1.Fields("Inseminator Used").Value, 6) & "',#01/01/1980#"
             X = X & ",#" & Format_Date(Table1.Fields("PD Date").Value) & "#"
             X = X & "," & Table1.Fields("PD Result").Value
-            X = X & ",'" & Check_String(Table1.Fields("Comment").Value) & "')"
+            X = X & ",'" & Check_String(Table1.Fields("Comment").Value & "") & "')"
             cn.Execute(X)
             Update_ProgressBar()
             Table1.MoveNext()
@@ -1887,7 +1887,7 @@ Public Class frmConversion6
             X = X & " VALUES (" & Animal_Number & ",#" & Format_Date(Table1.Fields("Date").Value) & "#"
             X = X & "," & Get_NextSequence("Weighings", Animal_Number)
             X = X & "," & Table1.Fields("Weight").Value & ",'"
-            X = X & Check_String(Table1.Fields("Comment").Value) & "')"
+            X = X & Check_String(Table1.Fields("Comment").Value & "") & "')"
             Update_ProgressBar()
             cn.Execute(X)
             Table1.MoveNext()

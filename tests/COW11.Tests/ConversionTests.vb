@@ -126,7 +126,8 @@ Public Class ConversionTests
     <Fact>
     Public Sub Start_CopiesANullTextFieldAsEmptyWhereTheCodeAddsEmptyText()
         Dim bus1 = MakeBusiness(1, 10)
-        Execute(bus1, "INSERT INTO [Anilog New Tags] ([Electronic Tag],[Official Tag],[Ear Number]) VALUES ('982 000000000001','UK123456700001','A''1')")
+        Execute(bus1, "INSERT INTO [Anilog New Tags] ([Electronic Tag],[Official Tag],[Ear Number]) VALUES ('982 000000000001','UK123456700001','A''1')",
+                "INSERT INTO [ReTaggings] ([Animal Number],[Date],[Sequence]) VALUES (1,#02/01/2019#,1)")
 
         RunConversion(1)
 
@@ -134,5 +135,8 @@ Public Class ConversionTests
         Assert.Equal("A`1", tags.Rows(0)("Ear Number"))
         Assert.Equal("", tags.Rows(0)("Comment"))
         Assert.Equal(#1/1/1980#, tags.Rows(0)("Date of Birth"))
+        Dim retaggings = Query(bus1, "SELECT * FROM [ReTaggings]")
+        Assert.Equal("", retaggings.Rows(0)("Previous Tag"))
+        Assert.Equal("", retaggings.Rows(0)("Comment"))
     End Sub
 End Class
