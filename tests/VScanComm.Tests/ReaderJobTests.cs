@@ -184,16 +184,7 @@ namespace VScanComm.Tests
         {
             using (Reader reader = new Reader().Connected())
             {
-                string package = Path.Combine(reader.Folder, "VP5002v142.vpp");
-                using (ZipOutputStream zip = new ZipOutputStream(File.Create(package)))
-                {
-                    foreach (string part in new[] { "VP5002v142.mhx", "MMv121.mhx", "BMv106.mhx" })
-                    {
-                        zip.PutNextEntry(new ZipEntry(part));
-                        byte[] record = System.Text.Encoding.ASCII.GetBytes("S00600004844521B\r\n");
-                        zip.Write(record, 0, record.Length);
-                    }
-                }
+                WritePackage(reader.Folder);
 
                 FirmwarePackageLoader loader = new FirmwarePackageLoader(reader.Link, reader.Folder);
                 loader.RefreshFirmwareInfo();
@@ -204,6 +195,77 @@ namespace VScanComm.Tests
                 Assert.Equal("VP5002v141", loader.VScanPackageNameAndVersion);
                 Assert.True(loader.isApplicationPresent());
                 Assert.True(loader.isUpdateAvailable());
+            }
+        }
+
+        [Fact]
+        public void APackageIsNotLoadedIntoAReaderOfAnotherModel()
+        {
+            using (Reader reader = new Reader().Connected())
+            {
+                IdentityObject identity = reader.Get<IdentityObject>();
+                identity.VPackType = "    VP5001";
+                WritePackage(reader.Folder);
+                string said = null;
+                ManualResetEvent done = new ManualResetEvent(false);
+                FirmwarePackageLoader loader = new FirmwarePackageLoader(reader.Link, reader.Folder);
+                loader.m_FirmwareUpdateEventHandler += (message, progress) =>
+                {
+                    if (progress < 100) return;
+                    said = message;
+                    done.Set();
+                };
+
+                Assert.Equal(0, loader.DownloadPackage());
+                Assert.True(done.WaitOne(30000));
+                Assert.Equal("Download application not started, Vpack is invalid vpack type:     VP5001", said);
+                Assert.Equal("    VP5001", identity.VPackType);
+            }
+        }
+
+        [Fact]
+        public void AnApplicationFileIsLoadedWithEveryRecordOfARunOfConsecutiveAddresses()
+        {
+            string folder = Path.Combine(Path.GetTempPath(), "vscan-appl-" + Guid.NewGuid().ToString("N"));
+            string before = Environment.CurrentDirectory;
+            Directory.CreateDirectory(folder);
+            try
+            {
+                // The loader keeps the records it will send in VP5001appl.ahx in the current folder.
+                Environment.CurrentDirectory = folder;
+                string data = "000102030405060708090A0B0C0D0E0F";
+                File.WriteAllLines("VP5002v142.mhx", new[]
+                {
+                    "S00600004844521B", "S214000100" + data + "00", "S214000200" + data + "00", "S214000210" + data + "00", "S214000220" + data + "00",
+                });
+                AppDownloadError error = AppDownloadError.NO_ERROR;
+                ApplicationLoader loader = new ApplicationLoader(new P3eCommHandler());
+                loader.OnAppDownloadProgress += (status, err, total, current) => { if (status == ProgressStatus.ERROR) error = err; };
+
+                loader.DownloadApplication("VP5002v142.mhx");
+
+                Assert.Equal(AppDownloadError.GALLATEC_NOTFOUND, error);
+                string[] records = File.ReadAllLines("VP5001appl.ahx");
+                Assert.Equal(new[] { "000100" + data, "000200" + data + data + data }, Array.ConvertAll(records, r => r.Replace(" ", "")));
+            }
+            finally
+            {
+                Environment.CurrentDirectory = before;
+                Directory.Delete(folder, true);
+            }
+        }
+
+        /// <summary>A package VP5002v142.vpp of an application, a tag reader and a battery manager file, each a header record only.</summary>
+        private static void WritePackage(string folder)
+        {
+            using (ZipOutputStream zip = new ZipOutputStream(File.Create(Path.Combine(folder, "VP5002v142.vpp"))))
+            {
+                foreach (string part in new[] { "VP5002v142.mhx", "MMv121.mhx", "BMv106.mhx" })
+                {
+                    zip.PutNextEntry(new ZipEntry(part));
+                    byte[] record = System.Text.Encoding.ASCII.GetBytes("S00600004844521B\r\n");
+                    zip.Write(record, 0, record.Length);
+                }
             }
         }
     }
