@@ -219,8 +219,7 @@ namespace VScanComm
 							break;
 						}
 					}
-					// 1 is the being-loaded state.
-					if(m_loadState != 1)	// being loaded
+					if(m_loadState != ApplFirmwareObject.LS_BEINGLOADED)
 					{
 						FireAppDowloadError(AppDownloadError.PREPARE_FAILED);
 					}
