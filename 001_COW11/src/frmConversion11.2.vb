@@ -114,11 +114,9 @@ Partial Public Class frmConversion11
                 ' A null calf ID or tag is replaced in the source row by 10 or 20 spaces. This
                 ' means Check_String always receives a string, and a blank value is inserted
                 ' rather than a null.
-                Dim TempX As Boolean = IsDBNull(Table1.Fields(CalfX & " ID").Value)
-                If TempX Then Table1.Fields(CalfX & " ID").Value = Space(10)
+                If IsDBNull(Table1.Fields(CalfX & " ID").Value) Then Table1.Fields(CalfX & " ID").Value = Space(10)
                 SQLstmt = SQLstmt & ",'" & Check_String(Table1.Fields(CalfX & " ID").Value) & "'"
-                TempX = IsDBNull(Table1.Fields(CalfX & " Tag").Value)
-                If TempX Then Table1.Fields(CalfX & " Tag").Value = Space(20)
+                If IsDBNull(Table1.Fields(CalfX & " Tag").Value) Then Table1.Fields(CalfX & " Tag").Value = Space(20)
                 SQLstmt = SQLstmt & ",'" & Check_String(Table1.Fields(CalfX & " Tag").Value) & "'"
                 SQLstmt = SQLstmt & "," & Table1.Fields(CalfX & " Sex").Value
                 SQLstmt = SQLstmt & ",'" & SQL_Text(Table1.Fields(CalfX & " Colour").Value) & "'"
@@ -229,11 +227,9 @@ Partial Public Class frmConversion11
                 Case 5 '	unit code
                     SQLstmt = SQLstmt & ",'" & SQL_Text(Table1.Fields("Units").Value) & "'"
                 Case 6 '	SPS eligibility
-                    Dim TempX As Boolean
-                    TempX = IsDBNull(Table1.Fields("Eligible for SPS").Value)
                     ' A null eligibility flag is stored as 0. This keeps the unquoted value from
                     ' being empty.
-                    If TempX Then Table1.Fields("Eligible for SPS").Value = 0
+                    If IsDBNull(Table1.Fields("Eligible for SPS").Value) Then Table1.Fields("Eligible for SPS").Value = 0
                     SQLstmt = SQLstmt & "," & Table1.Fields("Eligible for SPS").Value
                 Case 7
                     SQLstmt = SQLstmt & ",'" & SQL_Text(Table1.Fields("Vehicle Number").Value) & "'"

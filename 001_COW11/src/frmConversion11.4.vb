@@ -5,8 +5,7 @@ Partial Public Class frmConversion11
 
         Dim SQL As String
 
-        ' Only this table is checked for presence in TEMP_FILE before reading. The other routines
-        ' open their tables without this check.
+        ' Older databases may lack this table, so its presence in TEMP_FILE is checked first.
         If IsTable_Present("Health Plan Details", TEMP_FILE) Then
 
             ' Rows are copied in [Plan Code] order.

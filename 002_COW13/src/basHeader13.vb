@@ -1335,7 +1335,7 @@ Module basHeader13
     ''' Seeds four startup checks with codes 1 to 4, each active for males, females and bulls.
     ''' </summary>
     Public Sub Create_StartupChecks()
-        Dim Dummy As String = "", I As Short, Period, Sex As Short, SQLstr As String
+        Dim Description As String = "", I As Short, Period, Sex As Short, SQLstr As String
 
         SQLstr = "CREATE TABLE [Startup Checks] ([Code] INTEGER"
         SQLstr = SQLstr & ",[Desc] TEXT (32), [Limit] INTEGER"
@@ -1351,23 +1351,23 @@ Module basHeader13
             SQLstr = SQLstr & " VALUES (" & I
             Select Case I
                 Case 1
-                    Dummy = "Registration"
+                    Description = "Registration"
                     Period = 0
                     Sex = 1
                 Case 2
-                    Dummy = "Beef Calf Premium"
+                    Description = "Beef Calf Premium"
                     Period = 1
                     Sex = 1
                 Case 3
-                    Dummy = "16 Months"
+                    Description = "16 Months"
                     Period = 16
                     Sex = 1
                 Case 4
-                    Dummy = "30 Months"
+                    Description = "30 Months"
                     Period = 30
                     Sex = 2
             End Select
-            SQLstr = SQLstr & ",'" & LSet(Dummy, 32) & "'," & Period & "," & Sex
+            SQLstr = SQLstr & ",'" & LSet(Description, 32) & "'," & Period & "," & Sex
             SQLstr = SQLstr & ",1,1,1,1)"
             NewBusiness.Execute(SQLstr)
         Next
@@ -1573,13 +1573,13 @@ Module basHeader13
         Dim DT As DataTable
         ' The Tables schema takes its restrictions in the order catalog, schema, table name, table
         ' type. Only slot 2, the table name, is set, so a table of any type with that name counts.
-        Dim Constraints(3) As String
+        Dim Restrictions(3) As String
 
-        Constraints(2) = Table1
+        Restrictions(2) = Table1
         Con = New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & DB_FILE)
         Con.Open()
 
-        DT = Con.GetSchema("Tables", Constraints)
+        DT = Con.GetSchema("Tables", Restrictions)
         IsTable_Present = DT.Rows.Count > 0
         DT.Dispose()
         Con.Close()

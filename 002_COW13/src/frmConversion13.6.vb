@@ -15,14 +15,14 @@ Partial Public Class frmConversion13
         Dim Counter As Short
         Dim FieldX As String
 
-        Dim ColumnTest1 As Boolean
-        Dim ColumnTest2 As Boolean
+        Dim Has_Herd_Book_No As Boolean
+        Dim Has_Year_Letter_Sequence As Boolean
 
         ' Checked once per table rather than per row, because every row of a table has the same
         ' columns. Herd Book No is used first, and Year Letter Sequence only when Herd Book No is
         ' missing.
-        ColumnTest1 = IsColumn_Present(TableX, "Herd Book No", TEMP_FILE)
-        ColumnTest2 = IsColumn_Present(TableX, "Year Letter Sequence", TEMP_FILE)
+        Has_Herd_Book_No = IsColumn_Present(TableX, "Herd Book No", TEMP_FILE)
+        Has_Year_Letter_Sequence = IsColumn_Present(TableX, "Year Letter Sequence", TEMP_FILE)
 
         ' A static cursor reads from cn2; the new rows go through cn, so this loop never reads
         ' back the rows it inserts.
@@ -174,11 +174,11 @@ Partial Public Class frmConversion13
 
             ' Herd Book No and Horn are read from the source only when one of the two columns
             ' exists. When neither exists, the new database gets 20 spaces and a Horn of 0.
-            If ColumnTest1 Or ColumnTest2 Then
+            If Has_Herd_Book_No Or Has_Year_Letter_Sequence Then
 
                 ' fields present - use contents
 
-                If ColumnTest1 Then
+                If Has_Herd_Book_No Then
 
                     strSQL = strSQL & ",'" & Check_String(Table1.Fields("Herd Book No").Value) & "'"
 

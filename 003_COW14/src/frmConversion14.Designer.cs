@@ -172,10 +172,10 @@ namespace COW14
                 string strSql = "INSERT INTO [Weekly Statistics] ([Date]";
                 checked
                 {
-                    for (short vbCnt = 1, loopTo = 56; vbCnt <= loopTo; vbCnt = (short)(vbCnt + 1))
+                    for (short vbCnt = 1; vbCnt <= 56; vbCnt = (short)(vbCnt + 1))
                         strSql = strSql + ",[Value" + Conversion.Str(vbCnt) + "]";
                     strSql = strSql + ") VALUES (#" + basHeader14.Format_Date(Conversions.ToDate(Table1.Fields["Date"].Value)) + "#";
-                    for (short vbCnt = 1, loopTo1 = 56; vbCnt <= loopTo1; vbCnt = (short)(vbCnt + 1))
+                    for (short vbCnt = 1; vbCnt <= 56; vbCnt = (short)(vbCnt + 1))
                         strSql = Conversions.ToString(Operators.ConcatenateObject(strSql + ",", Table1.Fields["Value" + Conversion.Str(vbCnt)].Value));
                 }
 
@@ -223,12 +223,12 @@ namespace COW14
                 string strSql = "INSERT INTO [Yield Breakdowns] ([Set Number],[Type],[Sequence]";
                 checked
                 {
-                    for (short vbCnt = 1, loopTo = 12; vbCnt <= loopTo; vbCnt = (short)(vbCnt + 1))
+                    for (short vbCnt = 1; vbCnt <= 12; vbCnt = (short)(vbCnt + 1))
                         strSql = strSql + ",[Value" + Conversion.Str(vbCnt) + "]";
                     strSql += ",[Total Value])";
                     strSql = Conversions.ToString(Operators.ConcatenateObject(strSql + " VALUES ('" + Check_String(Conversions.ToString(Operators.ConcatenateObject("", Table1.Fields["Set Number"].Value))) + "',", Table1.Fields["Type"].Value));
                     strSql = Conversions.ToString(Operators.ConcatenateObject(strSql + ",", Table1.Fields["Sequence"].Value));
-                    for (short vbCnt = 1, loopTo1 = 12; vbCnt <= loopTo1; vbCnt = (short)(vbCnt + 1))
+                    for (short vbCnt = 1; vbCnt <= 12; vbCnt = (short)(vbCnt + 1))
                     {
                         strSql = Conversions.ToString(Operators.ConcatenateObject(strSql + ",", Table1.Fields["Value" + Conversion.Str(vbCnt)].Value));
                         total = Conversions.ToSingle(Operators.AddObject(total, Table1.Fields["Value" + Conversion.Str(vbCnt)].Value));
@@ -282,14 +282,12 @@ namespace COW14
             while ((Table1.EOF == false))
             {
                 string strSql = "INSERT INTO [" + TableX + "] ([Type],[Sequence]";
-                short loopTo = Mx;
                 checked
                 {
-                    for (short vbCnt = 1; vbCnt <= loopTo; vbCnt = (short)(vbCnt + 1))
+                    for (short vbCnt = 1; vbCnt <= Mx; vbCnt = (short)(vbCnt + 1))
                         strSql = strSql + ",[Value" + Conversion.Str(vbCnt) + "]";
                     strSql = Conversions.ToString(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(strSql + ") VALUES (", Table1.Fields["Type"].Value), ","), Table1.Fields["Sequence"].Value));
-                    short loopTo1 = Mx;
-                    for (short vbCnt = 1; vbCnt <= loopTo1; vbCnt = (short)(vbCnt + 1))
+                    for (short vbCnt = 1; vbCnt <= Mx; vbCnt = (short)(vbCnt + 1))
                         strSql = Conversions.ToString(Operators.ConcatenateObject(strSql + ",", Table1.Fields["Value" + Conversion.Str(vbCnt)].Value));
                 }
 

@@ -166,7 +166,7 @@ Module basHeader10
 
     Public Sub Create_BusDb()
 
-        Dim CAT As ADOX.Catalog : CAT = CType(New ADOX.Catalog, ADOX.Catalog)
+        Dim CAT As New ADOX.Catalog
         ' Engine Type 5 makes a Jet 4.0 format file. Catalog.Create fails if BUS_FILE already
         ' exists, so the path must be new.
         CAT.Create("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & BUS_FILE & ";Jet OLEDB:Engine Type=5")

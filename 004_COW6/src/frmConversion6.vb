@@ -60,9 +60,7 @@ Public Class frmConversion6
             ' IsVersion_OK opens cn on BUS_FILE, so it must run while BUS_FILE still names the
             ' business's own database. Databases at any other version are skipped unchanged.
             If IsVersion_OK() Then
-                ' This local T hides the form-level table-name array only inside this block.
-                ' Get_AnimalNumber is a separate method and still sees the array.
-                Dim T As String = BUS_FILE
+                Dim Old_File As String = BUS_FILE
                 ' From here on BUS_FILE names the temporary database that Create_BusDb builds and
                 ' cn writes to. The original database stays untouched until the copy at the end of
                 ' the block.
@@ -74,7 +72,7 @@ Public Class frmConversion6
                 ' cn is the new database and cn2 the old one. Every Update_ routine reads from cn2
                 ' and writes to cn, so swapping these breaks every step.
                 cn.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & BUS_FILE, "", "", -1)
-                cn2.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & T, "", "", -1)
+                cn2.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Old_File, "", "", -1)
                 ' Animal records are converted before everything else because they are where new
                 ' Animal Numbers are issued, and every later step turns a Metal Tag into an Animal
                 ' Number by searching these tables in the new database. Bulls go first so that the
@@ -144,7 +142,7 @@ Public Class frmConversion6
                 cn2.Close()
                 ' Both connections are closed first so Jet has released both files. The converted
                 ' copy then overwrites the original version-5 database in place.
-                My.Computer.FileSystem.CopyFile(BUS_FILE, T, True)
+                My.Computer.FileSystem.CopyFile(BUS_FILE, Old_File, True)
             End If
         Next I
 
@@ -353,12 +351,10 @@ Public Class frmConversion6
         ' shared DAT folder, so every business converted in this run gets the same three numbers.
         ' If the file is absent, those columns are left alone.
         If My.Computer.FileSystem.FileExists(DATA_PATH & "DAT\COWSIS.DAT") Then
-            Dim I_ As Short
             FileOpen(F, DATA_PATH & "DAT\COWSIS.DAT", OpenMode.Input)
             For I = 1 To 3
                 Input(F, SCE)
-                I_ = I - 1
-                Select Case I_
+                Select Case I - 1
                     Case 0 : X = X & ",[Last Movement Number] = " & SCE
                     Case 1 : X = X & ",[Last Passport Number] = " & SCE
                     Case 2 : X = X & ",[Last Premium Number] = " & SCE
@@ -372,8 +368,7 @@ Public Class frmConversion6
             FileOpen(F, DATA_PATH & "DAT\COWMAIL.DAT", OpenMode.Input)
             Do While Not EOF(F)
                 Input(F, Y)
-                Dim J_ As Short = I - 1
-                Select Case J_
+                Select Case I - 1
                     Case 0 : X = X & ",[Directory for BCMS Files] = '" & LSet(Y, 50) & "'"
                     ' These two values go into the SQL unquoted, so the file must hold numeric or
                     ' boolean text at positions 1 and 9.

@@ -82,13 +82,13 @@ namespace COW7
 				// A missing or non-numeric tag part gives Val of 0, so numbering starts at 00001;
 				// 99999 becomes 100000, six digits.
 				Tag_Number = Strings.Format((Conversion.Val(Strings.Mid(Conversions.ToString(Current.Fields["Desc"].Value), 10, 5)) + 1d), "00000");
+				// When either part is not numeric, the bare five-digit number is returned
+				// without prefix or check digit.
 				if ((Microsoft.VisualBasic.CompilerServices.Versioned.IsNumeric(Country_Code) & Microsoft.VisualBasic.CompilerServices.Versioned.IsNumeric(Tag_Number)))
 				{
 					// The check digit is the number modulo 7 plus 1, giving 1 to 7; for country
-					// code 123456 and tag 00043, 12345600043 mod 7 is 1, so the digit is 2.
+					// code 123456 and tag 00043, 12345600043 mod 7 is 0, so the digit is 1.
 					Check_Sum = checked((short)Math.Round(Conversions.ToDouble(Country_Code + Tag_Number) - Conversion.Int(Conversions.ToDouble(Country_Code + Tag_Number) / 7d) * 7d + 1d));
-					// When either part is not numeric, the bare five-digit number is returned
-					// without prefix or check digit.
 					Tag_Number = "UK" + Country_Code + Check_Sum + Tag_Number;
 				}
 			}
