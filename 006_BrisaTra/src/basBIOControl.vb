@@ -166,7 +166,7 @@ Module basBIOControl
     Public Function UploadHHRNewTagsHistory(ByVal TagFile As String, ByVal HistoryFile As String) As Short
         'this function retrieves ALL tags and history from the Reader and creates an output file that is compatible with the standard Alphamans import file
         'note that all tags are imported as History
-        Dim tmpCommPort As Short = FreeFile()    'as integer - new version is 32 bit
+        Dim InFile As Short = FreeFile()
         ' Only slots 1 to 6 are used. If the input ends mid-record, the unread slots keep the
         ' previous record's values.
         Dim tmpInputBuffer(10) As String
@@ -196,7 +196,7 @@ Module basBIOControl
                 'code is not present there are two commas straight away to denote the missing column (these are not present if the action is present)
                 'both the tags file and the history file needs to be read and parsed to create a compatible history file
                 'retrieve the new tags
-                FileOpen(tmpCommPort, TEMP_PATH & "tags.txt", OpenMode.Input)
+                FileOpen(InFile, TEMP_PATH & "tags.txt", OpenMode.Input)
 
                 'open a temporary output file for processing the data through to the tags table
                 Dim OutFile As Short = FreeFile()
@@ -204,7 +204,7 @@ Module basBIOControl
                 FileOpen(OutFile, TagFile, OpenMode.Output)
 
                 'parse the tags input file and create a CSV (comma seperated value) file compatible with the tags table
-                While Not EOF(tmpCommPort)
+                While Not EOF(InFile)
                     'read each element of data in the line into an array, parse it and put into an output fileas
                     For j = 1 To 6
                         ' Input reads one comma-separated field per call, whatever the line
@@ -212,9 +212,9 @@ Module basBIOControl
                         ' sixth is read but not written. Field 1 then keeps up to 20 characters
                         ' from position 9, so "12345678" followed by a 15-digit tag leaves the 15
                         ' digits, and a value of 8 characters or fewer becomes empty.
-                        If Not EOF(tmpCommPort) Then
+                        If Not EOF(InFile) Then
                             'parse comma seperated elements into an array
-                            Input(tmpCommPort, tmpInputBuffer(j))
+                            Input(InFile, tmpInputBuffer(j))
                         End If
                     Next j
 
@@ -232,7 +232,7 @@ Module basBIOControl
 
                 End While
 
-                FileClose(tmpCommPort)
+                FileClose(InFile)
                 FileClose(OutFile)
 
                 'retrieve the new history
@@ -242,18 +242,18 @@ Module basBIOControl
                 ' OutFile number was freed by FileClose above and is reused here.
                 If My.Computer.FileSystem.FileExists(TEMP_PATH & "tags log.txt") Then
 
-                    FileOpen(tmpCommPort, TEMP_PATH & "tags log.txt", OpenMode.Input)
+                    FileOpen(InFile, TEMP_PATH & "tags log.txt", OpenMode.Input)
 
                     'read the history, converting it into a format useable by the History table
-                    While Not EOF(tmpCommPort)
+                    While Not EOF(InFile)
                         'read each element of data in the line into an array, parse it and put into an output file
                         For j = 1 To 5
                             ' Each record has five fields. Field 2 is the tag, trimmed like field
                             ' 1 above, field 3 is the event name, and field 4 is written only for
                             ' Weighing.
-                            If Not EOF(tmpCommPort) Then
+                            If Not EOF(InFile) Then
                                 'parse comma seperated elements into an array
-                                Input(tmpCommPort, tmpInputBuffer(j))
+                                Input(InFile, tmpInputBuffer(j))
                             End If
                         Next j
 
@@ -274,7 +274,7 @@ Module basBIOControl
                         End Select
                     End While
 
-                    FileClose(tmpCommPort)
+                    FileClose(InFile)
                 End If
 
                 FileClose(OutFile)

@@ -316,7 +316,7 @@ Partial Module basHeader
         '*
         Dim i As Short
         Dim Description As String = ""
-        Dim Period, Male As Short
+        Dim Limit, Period As Short
         Dim SQL1 As String
 
         Update_Status(5700)
@@ -335,25 +335,23 @@ Partial Module basHeader
             Select Case i
                 Case 1
                     Description = "Registration"
-                    Period = 0
-                    Male = 1
+                    Limit = 0
+                    Period = 1
                 Case 2
                     Description = "Beef Calf Premium"
+                    Limit = 1
                     Period = 1
-                    Male = 1
                 Case 3
                     Description = "16 Months"
-                    Period = 16
-                    Male = 1
+                    Limit = 16
+                    Period = 1
                 Case 4
                     Description = "30 Months"
-                    Period = 30
-                    Male = 2
+                    Limit = 30
+                    Period = 2
             End Select
-            ' Values go in by position. The variable Period lands in [Limit] and Male lands in
-            ' [Period], then [Male], [Female], [Bull] and [Active] each get 1. For example, code 3
-            ' stores Limit 16 and Period 1.
-            SQL1 = SQL1 & ",'" & LSet(Description, 32) & "'," & CStr(Period) & "," & CStr(Male)
+            ' Values go in by position; [Male], [Female], [Bull] and [Active] each get 1.
+            SQL1 = SQL1 & ",'" & LSet(Description, 32) & "'," & CStr(Limit) & "," & CStr(Period)
             SQL1 = SQL1 & ",1,1,1,1)"
             NewBusiness.Execute(SQL1)
         Next i

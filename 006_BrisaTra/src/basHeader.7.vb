@@ -15,7 +15,7 @@ Partial Module basHeader
     Public Sub validate_table(ByVal DBase As String, ByVal TName As String, Optional add_an_s As Boolean = True, Optional TnClass As String = "")
         Dim prop, temp, DBConnection, TbType, DefaultStr As String
         Dim DBCatalogue As Database, PK_Index As Index, Colx As Column
-        Dim iX, cSize As Integer, Dbltgt As DataType
+        Dim iX, cSize As Integer, ColType As DataType
 
 
         If TnClass = "" Then TnClass = TName
@@ -28,7 +28,7 @@ Partial Module basHeader
         ' Swaps the type name inside the assembly-qualified name, so the data class is looked up
         ' in the same assembly as AdministrationWay.
         qualName = Replace(qualName, "AdministrationWay", TnClass)
-        Dbltgt = Nothing
+        ColType = Nothing
         Dim t As Object = Activator.CreateInstance(Type.GetType(qualName))
         Dim prec_f As Integer = 0
         ' TbName keeps the singular name because create_table is passed add_an_s and adds the "s"
@@ -112,34 +112,34 @@ Partial Module basHeader
                 DefaultStr = "0"
                 Select Case TbType
                     Case "Bit"
-                        Dbltgt = DataType.Bit
+                        ColType = DataType.Bit
                     Case "Char"
-                        Dbltgt = DataType.Char(cSize)
+                        ColType = DataType.Char(cSize)
                         DefaultStr = "''"
                     Case "Date"
-                        Dbltgt = DataType.Date
+                        ColType = DataType.Date
                         DefaultStr = "'1901-01-01'"
                     Case "DateTime"
-                        Dbltgt = DataType.DateTime
+                        ColType = DataType.DateTime
                         DefaultStr = "'1901-01-01'"
                     Case "Decimal"
                         ' SMO takes scale first, so "Decimal(9,2)" becomes DataType.Decimal(2, 9):
                         ' scale 2, precision 9.
-                        Dbltgt = DataType.Decimal(prec_f, cSize)
+                        ColType = DataType.Decimal(prec_f, cSize)
                     Case "Int"
-                        Dbltgt = DataType.Int
+                        ColType = DataType.Int
                     Case "Money"
-                        Dbltgt = DataType.Money
+                        ColType = DataType.Money
                     Case "NChar"
-                        Dbltgt = DataType.NChar(cSize)
+                        ColType = DataType.NChar(cSize)
                         DefaultStr = "''"
                     Case "Numeric"
-                        Dbltgt = DataType.Numeric(prec_f, cSize)
+                        ColType = DataType.Numeric(prec_f, cSize)
                     Case "NVarChar"
-                        Dbltgt = DataType.NVarChar(cSize)
+                        ColType = DataType.NVarChar(cSize)
                         DefaultStr = "''"
                     Case "NVarCharMax"
-                        Dbltgt = DataType.NVarCharMax
+                        ColType = DataType.NVarCharMax
                         DefaultStr = "''"
                     ' Any DbType not listed here has to be added before a class that uses it is
                     ' validated.
@@ -159,7 +159,7 @@ Partial Module basHeader
                         End If
                     End If
                 Else
-                    Colx = New Column(tb, pr.Name, Dbltgt)
+                    Colx = New Column(tb, pr.Name, ColType)
                     Colx.Nullable = False
                     Colx.AddDefaultConstraint()
                     Colx.DefaultConstraint.Text = DefaultStr
@@ -287,7 +287,7 @@ Partial Module basHeader
 
         Dim serviceExecPath As String = servicePath & "BrisatraSyncService.exe"
         Dim i As Short = 0, s2 As Short
-        Dim need_service As Boolean = True, s As String, integratedLogin As Boolean = IsAdministrator()
+        Dim need_service As Boolean = True, s As String, isAdmin As Boolean = IsAdministrator()
         Dim serviceName(,) As String = {{"", "SQL Server"}, {"Brisatra Sync", "Brisatra Sync"}, {"mpssvc", "Windows Firewall"}}
         Dim maxService As Integer
         ' Unless the sync service executable is present, only the SQL Server entry is checked.
@@ -329,7 +329,7 @@ Partial Module basHeader
                                     ' A non-administrator cannot start services, so the program
                                     ' relaunches itself elevated through "runas", and End stops
                                     ' this instance.
-                                    If integratedLogin = True Then
+                                    If isAdmin = True Then
                                         MyService.Start()
                                         ' WaitForStatus has no timeout here, so it waits until the
                                         ' service reports Running.
@@ -346,7 +346,7 @@ Partial Module basHeader
                                     ' Any failure ends the program, including a refused elevation
                                     ' prompt. The message is shown only when running as
                                     ' administrator.
-                                    If integratedLogin = True Then
+                                    If isAdmin = True Then
                                         MessageBox.Show("Error in starting the service (" & serviceName(i, 1) & ") : " & ex.Message, APP_NAME, MessageBoxButtons.OK, MessageBoxIcon.Error)
                                     End If
                                     End
@@ -360,7 +360,7 @@ Partial Module basHeader
                                 ' create the inbound firewall rule if not already done
                                 If Get_RegistryKey("Firewall Port", "") = "" Then
                                     Try
-                                        If integratedLogin = True Then
+                                        If isAdmin = True Then
 
                                             Dim fwPolicy2 As INetFwPolicy2 = CType(Activator.CreateInstance(Type.GetTypeFromProgID("HNetCfg.FwPolicy2")), INetFwPolicy2)
 
@@ -394,7 +394,7 @@ Partial Module basHeader
                                             End
                                         End If
                                     Catch ex As Exception
-                                        If integratedLogin = True Then
+                                        If isAdmin = True Then
 
                                             MessageBox.Show("Error in creating firewall rule (" & serviceName(1, 0) & ") : " & ex.Message, APP_NAME, MessageBoxButtons.OK, MessageBoxIcon.Error)
                                         End If
@@ -452,25 +452,25 @@ Partial Module basHeader
         Dim ThDb As Boolean
         Dim ThDbList As tpoHerdList = Nothing
 
-        Dim Dbmux As New dbmlCattleDATDataContext(DatDBConnection)
+        Dim datDB As New dbmlCattleDATDataContext(DatDBConnection)
 
-        If Not Dbmux.DatabaseExists Then
-            Dbmux.CreateDatabase()
+        If Not datDB.DatabaseExists Then
+            datDB.CreateDatabase()
         End If
-        Dim qrytpList = From hl In Dbmux.tpoHerdLists Order By hl.cdHerdNo Select hl
+        Dim qrytpList = From hl In datDB.tpoHerdLists Order By hl.cdHerdNo Select hl
         'first check for removed Business Databases
         For Each ThDbList In qrytpList
             busDB = DATA_PATH & "BUS" & ThDbList.cdHerdNo & "\" & PRODUCT & ".MDB"
             If Not My.Computer.FileSystem.FileExists(busDB) Then
                 'busDb does not exist
-                Dbmux.tpoHerdLists.DeleteOnSubmit(ThDbList)
+                datDB.tpoHerdLists.DeleteOnSubmit(ThDbList)
             End If
         Next
-        Dbmux.SubmitChanges()
+        datDB.SubmitChanges()
 
         ' Covers herds 1 to mxBusNo. Zero or less skips the sync.
         For ndx = 1 To mxBusNo
-            Dim qryHlist = From hl In Dbmux.tpoHerdLists Where hl.cdHerdNo = ndx Select hl
+            Dim qryHlist = From hl In datDB.tpoHerdLists Where hl.cdHerdNo = ndx Select hl
             ThDb = (qryHlist.Count = 0)
             If Not ThDb Then
                 ThDbList = qryHlist.First
@@ -483,7 +483,7 @@ Partial Module basHeader
                 If ThDb Then
                     ' A new row uses the herd number as both DomainName and cdHerdNo.
                     ThDbList = New tpoHerdList With {.Id = Guid.NewGuid, .Radical = "PR", .DBVersion = "4.00", .DomainName = ndx, .Species = 1, .Organism = False, .cdHerdNo = ndx}
-                    Dbmux.tpoHerdLists.InsertOnSubmit(ThDbList)
+                    datDB.tpoHerdLists.InsertOnSubmit(ThDbList)
                 End If
                 ' Only the first row of Business Parameters is read, and a null Business Name
                 ' cannot be assigned to a String.
@@ -498,14 +498,14 @@ Partial Module basHeader
             Else
                 'busDB does not exist
                 If Not ThDb Then
-                    Dbmux.tpoHerdLists.DeleteOnSubmit(ThDbList)
+                    datDB.tpoHerdLists.DeleteOnSubmit(ThDbList)
                 End If
             End If
             ' Changes are submitted per herd, so herds already done stay saved if a later Access
             ' file fails to open.
-            Dbmux.SubmitChanges()
+            datDB.SubmitChanges()
         Next
-        Dbmux.Connection.Close()
+        datDB.Connection.Close()
     End Sub
 
 End Module

@@ -20,7 +20,7 @@ Partial Module basTPOImpExp
         Dim whichTag As String = ""
         Dim anParent(3) As Integer
         Dim anParGUID(3) As Guid
-        Dim matchingAnimals, isNewAnimal As Boolean
+        Dim insertAnimal, isNewAnimal As Boolean
         Dim selAnimal As Animal = Nothing
         Dim anAxr As Integer
         Dim birthDate As Date
@@ -30,7 +30,7 @@ Partial Module basTPOImpExp
         Dim secondParent As Integer
         Dim anAnGrpGUID As Guid
 
-        Dim addOneMonth As Date
+        Dim sixMonthsAfterBirth As Date
 
         Dim bullType As Integer = 0
         Dim emptyBreeding As Boolean = False
@@ -101,9 +101,8 @@ Partial Module basTPOImpExp
 
             anAnGrpGUID = getAnimalGuidfromAnNo(anAxr, anType)
             isNewAnimal = (anAnGrpGUID = Guid.Empty)
-            ' Despite its name, matchingAnimals means the Animal row must be inserted. It is true
-            ' for a new animal, or when the cross-reference exists but no Animal row has its GUID.
-            matchingAnimals = isNewAnimal
+            ' True for a new animal, or when the cross-reference exists but no Animal row has its GUID.
+            insertAnimal = isNewAnimal
 
             If isNewAnimal Then
                 'Creation of the GUID the animal
@@ -116,13 +115,13 @@ Partial Module basTPOImpExp
 
                 ' In that second case the existing GUID is reused for the new row, and the
                 ' cross-reference is left as it is.
-                matchingAnimals = (selectedAnimals.Count = 0)
-                If Not matchingAnimals Then
+                insertAnimal = (selectedAnimals.Count = 0)
+                If Not insertAnimal Then
                     selAnimal = selectedAnimals.First()
                 End If
             End If
 
-            If matchingAnimals Then
+            If insertAnimal Then
                 selAnimal = New Animal()
             End If
 
@@ -238,7 +237,7 @@ Partial Module basTPOImpExp
                 .Visible = 1
             End With
 
-            If matchingAnimals Then
+            If insertAnimal Then
                 cSyncdb.Animals.InsertOnSubmit(selAnimal)
             End If
 
@@ -300,17 +299,16 @@ Partial Module basTPOImpExp
                 'Earring Losses
                 import_EarringLoss(cSyncdb, anAxr, anAnGrpGUID)
 
-                ' Despite its name, this date is six months after birth: born on the 15th of
-                ' January gives the 15th of July. For births, the movement is added only once that
-                ' date has passed.
-                addOneMonth = birthDate.AddMonths(6)
+                ' Born on the 15th of January gives the 15th of July. For births, the movement is
+                ' added only once that date has passed.
+                sixMonthsAfterBirth = birthDate.AddMonths(6)
                 If anType < 3 OrElse
-                   (anType = 3 AndAlso addOneMonth < Today()) Then
+                   (anType = 3 AndAlso sixMonthsAfterBirth < Today()) Then
                     Dim movementObj = New Movement With {
                         .Id = Guid.NewGuid(),
                         .AnimalId = anAnGrpGUID,
                         .BreedingSpeciesId = defBrSpecGUID,
-                        .MovDate = addOneMonth,
+                        .MovDate = sixMonthsAfterBirth,
                         .Kind = 3,
                         .OrderNum = 1
                     }

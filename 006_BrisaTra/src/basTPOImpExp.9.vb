@@ -432,13 +432,13 @@ Partial Module basTPOImpExp
         Dim cRecord As String()
         ' The join drops births with no matching animal, and the Order By means new animal numbers
         ' are handed out in work-number order.
-        Dim qastb2r = _
+        Dim birthRows = _
             From br In cSyncdb.impBirths, ar In cSyncdb.impAnimals _
             Where ar.Id = br.AnimalId _
             Order By ar.WorkNumber _
             Select ar, br
 
-        eCount = qastb2r.Count
+        eCount = birthRows.Count
         If eCount > 0 Then
             ' Reading codes in descending order makes the first row the highest code, which sizes
             ' defNo so every code can be used directly as its row index.
@@ -468,7 +468,7 @@ Partial Module basTPOImpExp
                 defNo(jp, 1) = ""
             Next
         End If
-        For Each r In qastb2r
+        For Each r In birthRows
             Dim stillBorn As Boolean = Trim(r.ar.Name) = "STILLBORN"
             bnano = getAnimalNofromGUID(r.ar.Id, cIndex)
             ' A calf already known by its GUID is skipped and counted as an error; a stillborn is

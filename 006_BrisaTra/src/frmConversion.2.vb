@@ -47,7 +47,7 @@ Partial Public Class frmConversion
 
             ' Holds the prefix "Total " or "Current ". The trailing space gives column names such
             ' as "Total Services".
-            Dim Age As String
+            Dim CountPrefix As String
 
             Select Case TableX
                 Case "Cow Records"
@@ -65,14 +65,14 @@ Partial Public Class frmConversion
                     ' in the VALUES part must keep the same order.
                     For I As Short = 1 To 2
                         If I = 1 Then
-                            Age = "Total "
+                            CountPrefix = "Total "
                         Else
-                            Age = "Current "
+                            CountPrefix = "Current "
                         End If
-                        SQL1 &= ",[" & Age & "Services],[" & Age & "Positives],[" & Age & "Negatives]"
-                        SQL1 &= ",[" & Age & "Wastes],[" & Age & "Males],[" & Age & "Females]"
-                        SQL1 &= ",[" & Age & "Male Twins],[" & Age & "Female Twins]"
-                        SQL1 &= ",[" & Age & "Other Twins],[" & Age & "Stillborns]"
+                        SQL1 &= ",[" & CountPrefix & "Services],[" & CountPrefix & "Positives],[" & CountPrefix & "Negatives]"
+                        SQL1 &= ",[" & CountPrefix & "Wastes],[" & CountPrefix & "Males],[" & CountPrefix & "Females]"
+                        SQL1 &= ",[" & CountPrefix & "Male Twins],[" & CountPrefix & "Female Twins]"
+                        SQL1 &= ",[" & CountPrefix & "Other Twins],[" & CountPrefix & "Stillborns]"
                     Next
                     SQL1 &= ",[Omit from Occurrences]"
             End Select
@@ -320,20 +320,20 @@ Partial Public Class frmConversion
                         SQL1 &= "," & Table1.Fields("Stock Price").Value
                         For I As Short = 1 To 2
                             If I = 1 Then
-                                Age = "Total "
+                                CountPrefix = "Total "
                             Else
-                                Age = "Current "
+                                CountPrefix = "Current "
                             End If
-                            SQL1 &= "," & Table1.Fields(Age & "Services").Value
-                            SQL1 &= "," & Table1.Fields(Age & "Positives").Value
-                            SQL1 &= "," & Table1.Fields(Age & "Negatives").Value
-                            SQL1 &= "," & Table1.Fields(Age & "Wastes").Value
-                            SQL1 &= "," & Table1.Fields(Age & "Males").Value
-                            SQL1 &= "," & Table1.Fields(Age & "Females").Value
-                            SQL1 &= "," & Table1.Fields(Age & "Male Twins").Value
-                            SQL1 &= "," & Table1.Fields(Age & "Female Twins").Value
-                            SQL1 &= "," & Table1.Fields(Age & "Other Twins").Value
-                            SQL1 &= "," & Table1.Fields(Age & "Stillborns").Value
+                            SQL1 &= "," & Table1.Fields(CountPrefix & "Services").Value
+                            SQL1 &= "," & Table1.Fields(CountPrefix & "Positives").Value
+                            SQL1 &= "," & Table1.Fields(CountPrefix & "Negatives").Value
+                            SQL1 &= "," & Table1.Fields(CountPrefix & "Wastes").Value
+                            SQL1 &= "," & Table1.Fields(CountPrefix & "Males").Value
+                            SQL1 &= "," & Table1.Fields(CountPrefix & "Females").Value
+                            SQL1 &= "," & Table1.Fields(CountPrefix & "Male Twins").Value
+                            SQL1 &= "," & Table1.Fields(CountPrefix & "Female Twins").Value
+                            SQL1 &= "," & Table1.Fields(CountPrefix & "Other Twins").Value
+                            SQL1 &= "," & Table1.Fields(CountPrefix & "Stillborns").Value
                         Next
                     Else
                         ' Older bull tables have no Current Stock or Stock Price, so both are 0.

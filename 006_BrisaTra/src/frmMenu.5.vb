@@ -12,7 +12,7 @@ Partial Public Class frmMenu
 	Private Sub ViewAnimals(ByVal strNodeKey As String)
 		Dim rsMenu As ADODB.Recordset
 		Dim strTables() As String
-		Dim bytGoDirect As Boolean
+		Dim ListOnly As Boolean
 
 		rsMenu = New ADODB.Recordset
 
@@ -25,10 +25,10 @@ Partial Public Class frmMenu
 		rsMenu.Open("SELECT * FROM [Misc Values]", cn, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockOptimistic)
 		' When this setting is 0, the animals are listed in the list view and frmAnimals is not
 		' opened.
-		bytGoDirect = (rsMenu.Fields("Go Direct to Animal Records").Value = 0)
+		ListOnly = (rsMenu.Fields("Go Direct to Animal Records").Value = 0)
 		rsMenu.Close()
 
-		If bytGoDirect = True Then
+		If ListOnly = True Then
 			Call ViewListView(strNodeKey)
 			Exit Sub
 		End If

@@ -437,7 +437,7 @@ Partial Public Class frmMenu
                 End If
 
                 ' Titles come out as e.g. "Cows in Herd" or "Ex Herd Cows".
-                Print_File("Animals", Foutput, " " & H_Line, 0)     ' Pass 0 for Landscape printing
+                Print_File("Animals", Foutput, " " & H_Line, 0)     ' 0 = portrait
                 ' A file that cannot be deleted is left behind silently, and error trapping stays
                 ' off until the procedure ends.
                 On Error Resume Next

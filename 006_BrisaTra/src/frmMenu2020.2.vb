@@ -4,7 +4,6 @@ Imports ADODB
 Partial Public Class frmMenu2020
     Inherits System.Windows.Forms.Form
 
-    'Required by the Windows Form Designer
     Private formList As List(Of String) = New List(Of String)
     Private formlistUC As List(Of String) = New List(Of String)
     ''' <summary>

@@ -4,7 +4,7 @@ Partial Public Class frmParameters
     Private Sub ButtonSave_Click(sender As System.Object, e As System.EventArgs) Handles ButtonSave.Click
 
         Dim Code As Short
-        Dim Text As Short
+        Dim NamesFileNo As Short
 
         'update parameters file
         Dim SQLCommand As String
@@ -178,10 +178,10 @@ Partial Public Class frmParameters
         Call Set_Flags(10, CheckBoxTraditionalListsInSalesReturns.CheckState)
 
         'update Names file
-        Text = FreeFile()
-        FileOpen(Text, NAMES_FILE, OpenMode.Random, , , 32)
-        FilePut(Text, BusName, BusNum, True)
-        FileClose(Text)
+        NamesFileNo = FreeFile()
+        FileOpen(NamesFileNo, NAMES_FILE, OpenMode.Random, , , 32)
+        FilePut(NamesFileNo, BusName, BusNum, True)
+        FileClose(NamesFileNo)
 
         'update Menu Screen
         frmMenu.Text = APP_STRING & " : " & BusName

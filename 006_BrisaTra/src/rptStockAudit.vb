@@ -378,7 +378,7 @@ Module rptStockAudit
         Dim X As Integer
         Dim Y As Short
         Dim qryString As String
-        Dim Movements As New ADODB.Recordset
+        Dim Calvings As New ADODB.Recordset
         ' Category: cows are 4 on or after first calving, otherwise 2. Calves take the Sex field.
         ' Bulls are 5 for Bull Type 1, otherwise 3. A result of 0 becomes 1.
         Select Case I
@@ -441,13 +441,13 @@ Module rptStockAudit
                 qryString = "SELECT * FROM [Calvings] WHERE [Animal Number] = " & Animals.Fields("Animal Number").Value
                 qryString = qryString & " AND [Date] <= #" & Format_Date(EndDate) & "#"
                 qryString = qryString & " ORDER BY [Date] DESC"
-                Movements.Open(qryString, cn, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockOptimistic)
-                If Movements.EOF = False Then
-                    If EndDate <= CDate(Movements.Fields("Dried Off").Value) Or CDate(Movements.Fields("Dried Off").Value) = CDate("01/01/1980") Then
+                Calvings.Open(qryString, cn, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockOptimistic)
+                If Calvings.EOF = False Then
+                    If EndDate <= CDate(Calvings.Fields("Dried Off").Value) Or CDate(Calvings.Fields("Dried Off").Value) = CDate("01/01/1980") Then
                         Y = 8
                     End If
                 End If
-                Movements.Close()
+                Calvings.Close()
         End Select
         Set_Age = Y
     End Function
