@@ -8,7 +8,7 @@ namespace VScanComm.Types
             m_Content = DBTypeContent.BOOLEAN;
             m_DataLength = 1;
 
-            m_Index = 0x01;
+            m_Index = DBTypes.UTYPE_BOOLEAN;
             m_StdHeader = "Boolean";
             // Held as a short rather than bool. Any positive value counts as true, and zero or
             // negative as false.

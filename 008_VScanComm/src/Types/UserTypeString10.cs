@@ -9,7 +9,7 @@ namespace VScanComm.Types
 			// Fixed 10-byte field; longer text is cut to 10 characters.
 			m_Content = DBTypeContent.STRING;
 			m_DataLength = 10;
-			m_Index = 6;
+			m_Index = DBTypes.UTYPE_STRING10;
 			m_StdHeader = "Text10";
 			m_Type = typeof(String);
 			m_FileType = "s10";

@@ -8,7 +8,7 @@ namespace VScanComm.Types
     public class VScanType2HActivity11 : DBType
     {
         /// <summary>
-        /// Maps the two-byte little-endian activity value stored at column index 28 of a record,
+        /// Maps the two-byte little-endian activity value (type index 28) of a record,
         /// exported under header "2Hrs Act11".
         /// </summary>
         public VScanType2HActivity11()
@@ -16,7 +16,7 @@ namespace VScanComm.Types
         {
             m_Content = DBTypeContent.SHORT;
             m_DataLength = 2;
-            m_Index = 28;
+            m_Index = DBTypes.VTYPE_2H_ACT11;
             m_StdHeader = "2Hrs Act11";
             m_Type = typeof(Int16);
             m_FileType = "vsact11";

@@ -8,7 +8,7 @@ namespace VScanComm.Types
     public class VScanType2HActivity12 : DBType
     {
         /// <summary>
-        /// Maps the two-byte little-endian activity value stored at column index 29 of a record,
+        /// Maps the two-byte little-endian activity value (type index 29) of a record,
         /// exported under header "2Hrs Act12".
         /// </summary>
         public VScanType2HActivity12()
@@ -16,7 +16,7 @@ namespace VScanComm.Types
         {
             m_Content = DBTypeContent.SHORT;
             m_DataLength = 2;
-            m_Index = 29;
+            m_Index = DBTypes.VTYPE_2H_ACT12;
             m_StdHeader = "2Hrs Act12";
             m_Type = typeof(Int16);
             m_FileType = "vsact12";

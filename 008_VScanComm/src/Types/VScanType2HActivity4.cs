@@ -3,7 +3,7 @@ using System;
 namespace VScanComm.Types
 {
 	/// <summary>
-	/// Two-byte little-endian activity value for column index 21, stored as Int16.
+	/// Two-byte little-endian activity value for type index 21, stored as Int16.
 	/// </summary>
 	public class VScanType2HActivity4 : DBType
 	{
@@ -12,7 +12,7 @@ namespace VScanComm.Types
 		{
 			this.m_Content = DBTypeContent.SHORT;
 			m_DataLength=2;
-			m_Index = 21;
+			m_Index = DBTypes.VTYPE_2H_ACT4;
 			m_StdHeader="2Hrs Act4";
 			m_Type = typeof(System.Int16);
 			m_FileType = "vsact4";

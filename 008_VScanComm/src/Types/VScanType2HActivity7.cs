@@ -3,7 +3,7 @@ using System;
 namespace VScanComm.Types
 {
     /// <summary>
-    /// Two-byte little-endian activity count at record index 24; the same layout as Act8.
+    /// Two-byte little-endian activity count with type index 24; the same layout as Act8.
     /// </summary>
     public class VScanType2HActivity7 : DBType
     {
@@ -11,7 +11,7 @@ namespace VScanComm.Types
         {
             m_Content = DBTypeContent.SHORT;
             m_DataLength = 2;
-            m_Index = 24;
+            m_Index = DBTypes.VTYPE_2H_ACT7;
             m_StdHeader = "2Hrs Act7";
             m_Type = typeof(short);
             m_FileType = "vsact7";

@@ -3,7 +3,7 @@ using System;
 namespace VScanComm.Types
 {
     /// <summary>
-    /// Two-byte little-endian activity count at record index 25.
+    /// Two-byte little-endian activity count with type index 25.
     /// </summary>
     public class VScanType2HActivity8 : DBType
     {
@@ -11,7 +11,7 @@ namespace VScanComm.Types
         {
             m_Content = DBTypeContent.SHORT;
             m_DataLength = 2;
-            m_Index = 25;
+            m_Index = DBTypes.VTYPE_2H_ACT8;
             m_StdHeader = "2Hrs Act8";
             m_Type = typeof(short);
             m_FileType = "vsact8";

@@ -8,7 +8,7 @@ namespace VScanComm.Types
     public class VScanType2HActivityA : DBType
     {
         /// <summary>
-        /// Maps the two-byte little-endian activity value stored at column index 16 of a record,
+        /// Maps the two-byte little-endian activity value (type index 16) of a record,
         /// exported under header "2Hrs ActA".
         /// </summary>
         public VScanType2HActivityA()
@@ -16,7 +16,7 @@ namespace VScanComm.Types
         {
             m_Content = DBTypeContent.SHORT;
             m_DataLength = 2;
-            m_Index = 16;
+            m_Index = DBTypes.VTYPE_2H_ACTA;
             m_StdHeader = "2Hrs ActA";
             m_Type = typeof(Int16);
             m_FileType = "vsactA";

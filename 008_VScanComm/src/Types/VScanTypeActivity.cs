@@ -8,7 +8,7 @@ namespace VScanComm.Types
     public class VScanTypeActivity : DBType
     {
         /// <summary>
-        /// Maps the two-byte little-endian activity value stored at column index 15 of a record,
+        /// Maps the two-byte little-endian activity value (type index 15) of a record,
         /// exported under header "Activity".
         /// </summary>
         public VScanTypeActivity()
@@ -16,7 +16,7 @@ namespace VScanComm.Types
         {
             m_Content = DBTypeContent.SHORT;
             m_DataLength = 2;
-            m_Index = 15;
+            m_Index = DBTypes.VTYPE_CLAS_ACT;
             m_StdHeader = "Activity";
             m_Type = typeof(Int16);
             m_FileType = "vsact";

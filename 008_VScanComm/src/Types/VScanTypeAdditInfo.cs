@@ -8,7 +8,7 @@ namespace VScanComm.Types
             m_Content = DBTypeContent.BYTE;
             m_DataLength = 1;
 
-            m_Index = 0x23;
+            m_Index = DBTypes.VTYPE_ADDIT_INFO;
             m_StdHeader = "Addit info";
             m_Type = typeof(Byte);
             m_FileType = "vsadditinfo";

@@ -13,7 +13,7 @@ namespace VScanComm.Types
             m_Content = DBTypeContent.DATE;
             m_DataLength = 2;
 
-            m_Index = 0x0D;
+            m_Index = DBTypes.VTYPE_DATE;
             m_StdHeader = "Scan date";
             m_Type = typeof(VScanDate);
             m_FileType = "vsd";

@@ -3,7 +3,7 @@ using System;
 namespace VScanComm.Types
 {
     /// <summary>
-    /// One-byte modification flags at record index 37.
+    /// One-byte modification flags with type index 37.
     /// </summary>
     public class VScanTypeModFlags : DBType
     {
@@ -11,7 +11,7 @@ namespace VScanComm.Types
         {
             m_Content = DBTypeContent.BYTE;
             m_DataLength = 1;
-            m_Index = 37;
+            m_Index = DBTypes.VTYPE_MODFLAGS;
             m_StdHeader = "ModFlag";
             m_Type = typeof(byte);
             m_FileType = "vsmf";

@@ -12,7 +12,7 @@ namespace VScanComm.Types
 		{
 			this.m_Content = DBTypeContent.SHORT;
 			m_DataLength=2;
-			m_Index = 10;
+			m_Index = DBTypes.VTYPE_RECORD_COUNTER;
 			m_StdHeader="Record Nr";
 			m_Type = typeof(System.Int16);
 			m_FileType = "vsrn";

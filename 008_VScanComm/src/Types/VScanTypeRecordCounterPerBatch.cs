@@ -12,7 +12,7 @@ namespace VScanComm.Types
 		{
 			this.m_Content = DBTypeContent.SHORT;
 			m_DataLength=2;
-			m_Index = 12;
+			m_Index = DBTypes.VTYPE_REC_CR_PR_BATCH;
 			m_StdHeader="Recnr Batch";
 			m_Type = typeof(System.Int16);
 			m_FileType = "vsrnb";

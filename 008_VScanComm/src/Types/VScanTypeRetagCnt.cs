@@ -11,7 +11,7 @@ namespace VScanComm.Types
         {
             m_Content = DBTypeContent.BYTE;
             m_DataLength = 1;
-            m_Index = 33;
+            m_Index = DBTypes.VTYPE_RETAG_CNT;
             m_StdHeader = "Retag cnt";
             m_Type = typeof(Byte);
             m_FileType = "vsretagcnt";

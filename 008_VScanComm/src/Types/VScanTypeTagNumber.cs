@@ -12,7 +12,7 @@ namespace VScanComm.Types
         {
             m_Content = DBTypeContent.BCD;
             m_DataLength = 8;
-            m_Index = 9;
+            m_Index = DBTypes.VTYPE_TAG_NUMBER;
             m_StdHeader = "Tag Nr";
             m_Type = typeof(long);
             m_FileType = "vsid";

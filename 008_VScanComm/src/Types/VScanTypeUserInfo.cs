@@ -3,7 +3,7 @@ using System;
 namespace VScanComm.Types
 {
     /// <summary>
-    /// One-byte user info field at record index 34.
+    /// One-byte user info field with type index 34.
     /// </summary>
     public class VScanTypeUserInfo : DBType
     {
@@ -11,7 +11,7 @@ namespace VScanComm.Types
         {
             m_Content = DBTypeContent.BYTE;
             m_DataLength = 1;
-            m_Index = 34;
+            m_Index = DBTypes.VTYPE_USER_INFO;
             m_StdHeader = "User info";
             m_Type = typeof(byte);
             m_FileType = "vsuserinfo";
