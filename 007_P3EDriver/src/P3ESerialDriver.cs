@@ -803,10 +803,10 @@ namespace P3EDriver
             {
                 //Setting the first 3 bytes of the Raw data
                 buffer1[0] = (byte)0x5c;
-                buffer1[1] = (byte)0x31;
+                buffer1[1] = (byte)P3EMsgType.MasterMsg;
                 // The length byte carries payload length minus one, so a 4-byte payload sends 3;
                 // the receiver adds the one back. A 257-byte payload would wrap this byte to 0.
-                buffer1[2] = (byte)(char)(msgdata.Length - 1);
+                buffer1[2] = (byte)(msgdata.Length - 1);
 
                 //Createing copy byte array for checksum creation
                 Array.Copy(msgdata, 0, buffer1, 3, msgdata.Length);

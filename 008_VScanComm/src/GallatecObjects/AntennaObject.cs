@@ -34,9 +34,8 @@ namespace VScanComm.GallatecObjects
                 if (value)
                     val = 1;
 
-                int id = PROP_HF_ON_OFF;
                 byte[] cmd = new byte[] { val };
-                SetProperty((byte)id, cmd);
+                SetProperty(PROP_HF_ON_OFF, cmd);
             }
         }
 

@@ -46,11 +46,10 @@ public class ApplFirmwareObject : GallatecObject
     }
     set
     {
-      int index=0;
       byte[] buf = new byte[1];
-      buf[0]=(byte)value;
+      buf[0]=value;
       // do not retry 3 times on failure !!!
-      SetProperty((byte)index,buf);
+      SetProperty(PROP_LOADSTATE,buf);
     }
   }
 

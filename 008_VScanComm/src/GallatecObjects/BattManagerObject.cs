@@ -182,7 +182,7 @@ namespace VScanComm.GallatecObjects
         /// <param name="address">The object address</param>
         /// <param name="commHandler">The comm handler associated with this object</param>
         public BattManagerObject(Byte address, P3eCommHandler commHandler)
-            : base(0x271A, address, commHandler)
+            : base(GallatecObject.OBJECTID_BATTERY_MANAGER, address, commHandler)
         {
         }
 

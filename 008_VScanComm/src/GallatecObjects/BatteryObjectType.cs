@@ -23,7 +23,7 @@ namespace VScanComm.GallatecObjects
     public short      icharge;
 
     /// <summary>
-    /// Expects at least 30 bytes in little-endian order as BitConverter reads it on this platform;
+    /// Expects at least 28 bytes in little-endian order as BitConverter reads it on this platform;
     /// a shorter buffer throws.
     /// </summary>
     public void SetValues(byte[] value)
@@ -55,7 +55,7 @@ namespace VScanComm.GallatecObjects
 		  voltdrop = BitConverter.ToSingle(value,index);
 		  index+=4;
 
-      // The status byte takes two bytes of room, so the charge value starts at offset 28.
+      // The status byte takes two bytes of room, so the charge value starts at offset 26.
       status = (ChargeState)value[index];
 		  index +=2;
  

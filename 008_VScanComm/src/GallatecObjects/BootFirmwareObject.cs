@@ -25,11 +25,8 @@ namespace VScanComm.GallatecObjects
 
         #region Constructor
         
-		/// <summary>
-		/// The 3 passed to the base constructor is not explained here; keep it as it stands.
-		/// </summary>
 		public BootFirmwareObject(byte address, P3eCommHandler commHandler)
-            : base(3, address, commHandler)
+            : base(GallatecObject.OBJECTID_BOOT_FIRMWARE, address, commHandler)
         {
         }
 

@@ -7,7 +7,7 @@ namespace VScanComm.GallatecObjects
 	{
 
 		public ClockObject(byte address, P3eCommHandler commHandler) :
-			base(10011, address, commHandler)
+			base(GallatecObject.OBJECTID_CLOCK, address, commHandler)
 		{
 		}
 

@@ -185,10 +185,10 @@ namespace VScanComm.GallatecObjects
 				int msgid = 0;
 
 				byte[] msg = new byte[4];
-				msg[0] = (byte)(((int)msgid & 0xFF00) >> 8);
-				msg[1] = (byte)((int)msgid & 0xFF);
-				msg[2] = (byte)(((int)value.Count & 0xFF00) >> 8);
-				msg[3] = (byte)((int)value.Count & 0xFF);
+				msg[0] = (byte)((msgid & 0xFF00) >> 8);
+				msg[1] = (byte)(msgid & 0xFF);
+				msg[2] = (byte)((value.Count & 0xFF00) >> 8);
+				msg[3] = (byte)(value.Count & 0xFF);
 					
 				if ( !SetProperty(PROP_ALLRECORDS, msg) )
 					return;
@@ -226,8 +226,8 @@ namespace VScanComm.GallatecObjects
 							else
 								msg = new byte[r.Length-index+2];
 							
-							msg[0] = (byte)(((int)msgid & 0xFF00) >> 8);
-							msg[1] = (byte)((int)msgid++ & 0xFF);
+							msg[0] = (byte)((msgid & 0xFF00) >> 8);
+							msg[1] = (byte)(msgid++ & 0xFF);
 							
 							Array.Copy(r, index, msg, 2, msg.Length -2);
 							index += msg.Length -2;
@@ -257,8 +257,8 @@ namespace VScanComm.GallatecObjects
 						
 						msg = new byte[size];
 
-						msg[0] = (byte)(((int)msgid & 0xFF00) >> 8);
-						msg[1] = (byte)((int)msgid & 0xFF);
+						msg[0] = (byte)((msgid & 0xFF00) >> 8);
+						msg[1] = (byte)(msgid & 0xFF);
 
 						for (int i = 0; i < nrofrecordstotransfer; i++)
 						{
@@ -325,15 +325,15 @@ namespace VScanComm.GallatecObjects
 				// first send template info
 				int msgid = 0;
 				
-				msg[0] = (byte)(((int)msgid & 0xFF00) >> 8);
-				msg[1] = (byte)((int)msgid & 0xFF);
+				msg[0] = (byte)((msgid & 0xFF00) >> 8);
+				msg[1] = (byte)(msgid & 0xFF);
 
 				index = 2;
 
 				byte[] name = Utils.ConvertStringToASCIIBytes(value[0].Name);
 				// Copies exactly 10 bytes, so the converted name must be at least 10 bytes long or
 				// Array.Copy throws.
-				Array.Copy(name, 0, msg, index, 10);
+				Array.Copy(name, 0, msg, index, TEMPLATE_NAME_SIZE);
 				index += TEMPLATE_NAME_SIZE;
 				
 				msg[index++] = (byte)nrprop;
@@ -357,8 +357,8 @@ namespace VScanComm.GallatecObjects
 					byte[] actionbytes = value[0].GetAction(i).GetActionAsByteArray();
 					msg = new byte[actionbytes.Length + 2];
 					msgid++;
-					msg[0] = (byte)(((int)msgid & 0xFF00) >> 8);
-					msg[1] = (byte)((int)msgid & 0xFF);
+					msg[0] = (byte)((msgid & 0xFF00) >> 8);
+					msg[1] = (byte)(msgid & 0xFF);
 					Array.Copy(actionbytes, 0, msg, 2, actionbytes.Length);
 
 					if ( !SetProperty(PROP_TEMPLATES, msg) )
@@ -412,8 +412,8 @@ namespace VScanComm.GallatecObjects
 							else
 								msg = new byte[c.Length - index2 + 2];
 							
-							msg[0] = (byte)(((int)msgid & 0xFF00) >> 8);
-							msg[1] = (byte)((int)msgid++ & 0xFF);
+							msg[0] = (byte)((msgid & 0xFF00) >> 8);
+							msg[1] = (byte)(msgid++ & 0xFF);
 							
 							Array.Copy(c, index2, msg, 2, msg.Length - 2);
 							index2 += msg.Length -2;
@@ -443,8 +443,8 @@ namespace VScanComm.GallatecObjects
 							
 							msg = new byte[size];
 	
-							msg[0] = (byte)(((int)msgid & 0xFF00) >> 8);
-							msg[1] = (byte)((int)msgid & 0xFF);
+							msg[0] = (byte)((msgid & 0xFF00) >> 8);
+							msg[1] = (byte)(msgid & 0xFF);
 	
 							index = 2;
 							for (int i = 0; i < nrofcoltotransfer; i++)
@@ -548,8 +548,8 @@ namespace VScanComm.GallatecObjects
 				m_Table = new VScanTable();
                 m_Table.Template = new VScanTemplate();
 
-				byte[] c = new byte[10];
-				Array.Copy(value, 4, c, 0, 10);
+				byte[] c = new byte[TEMPLATE_NAME_SIZE];
+				Array.Copy(value, 4, c, 0, TEMPLATE_NAME_SIZE);
 				m_Table.Template.Name = Utils.ByteArrayToString(c);
 
 				byte nrofcolumns = value[14];
@@ -619,8 +619,8 @@ namespace VScanComm.GallatecObjects
 				if (msg.Length - index - ACTION_NAME_SIZE - 1 < msg[index + ACTION_NAME_SIZE])
 					break;
 
-				byte[] name = new byte[10];
-				Array.Copy(msg, index, name, 0, 10);
+				byte[] name = new byte[ACTION_NAME_SIZE];
+				Array.Copy(msg, index, name, 0, ACTION_NAME_SIZE);
 				int actionnr = m_Table.Template.AddAction(Utils.ByteArrayToString(name));
 				index += ACTION_NAME_SIZE;
 				

@@ -147,15 +147,14 @@ namespace VScanComm.GallatecObjects
 		{
 			set
 			{
-				int property = PROP_RESET;
 				byte[] state = new byte[1];
 				state[0] = value;
-				SetProperty(( byte ) property, state);
+				SetProperty(PROP_RESET, state);
 			}
 		}
 		public bool RamTest()
 		{
-			byte[] data = GetProperty((byte)PROP_RAMTEST);
+			byte[] data = GetProperty(PROP_RAMTEST);
 
 			if((data != null) && (data.Length == 3) && (data[2] > 0))
 			{
@@ -167,10 +166,9 @@ namespace VScanComm.GallatecObjects
 		{
 			set
 			{
-				int property = PROP_DISPAY_TEST;
 				byte[] state = new byte[1];
 				state[0] = value;
-				SetProperty(( byte ) property, state);
+				SetProperty(PROP_DISPAY_TEST, state);
 			}
 		}
 		private void MessageReceived(byte[] msg)

@@ -16,7 +16,7 @@ namespace VScanComm.GallatecObjects
         private const byte PROP_VPACK_TYPE = 5;
 
         public IdentityObject(P3eCommHandler commHandler)
-            : base(0x0000, 0x00, commHandler)
+            : base(GallatecObject.OBJECTID_IDENTITY, 0x00, commHandler)
         {
         }
 

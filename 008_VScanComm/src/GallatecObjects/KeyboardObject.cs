@@ -37,7 +37,7 @@ namespace VScanComm.GallatecObjects
 
 
 		public KeyboardObject(byte address, P3eCommHandler commHandler) :
-			base(10017, address, commHandler)
+			base(GallatecObject.OBJECTID_KEYBOARD, address, commHandler)
 		{
 		}
 		

@@ -17,7 +17,7 @@ namespace VScanComm.GallatecObjects
         /// </summary>
         /// <param name="address">The Object address</param>
         /// <param name="commHandler"></param>
-        public LcdDisplayObject(Byte address, P3eCommHandler commHandler) : base(0x00002720, address, commHandler) { }
+        public LcdDisplayObject(Byte address, P3eCommHandler commHandler) : base(GallatecObject.OBJECTID_LCDDISPLAY, address, commHandler) { }
 
         /// <summary>
         /// Turn the backlight on/off

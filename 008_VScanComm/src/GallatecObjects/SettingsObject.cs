@@ -95,8 +95,7 @@ namespace VScanComm.GallatecObjects
                 {
                     val = 0x01;
                 }
-                // Same number as PROP_AUTOCREATE.
-                byte propertyNumber = (byte)0x01;
+                byte propertyNumber = PROP_AUTOCREATE;
                 byte[] v = new byte[1];
                 v[0] = val;
                 SetProperty(propertyNumber, v);
@@ -130,8 +129,7 @@ namespace VScanComm.GallatecObjects
                 {
                     val = 0x01;
                 }
-                // Same number as PROP_SOUNDON.
-                byte propertyNumber = (byte)0x02;
+                byte propertyNumber = PROP_SOUNDON;
                 byte[] v = new byte[1];
                 v[0] = val;
                 SetProperty(propertyNumber, v);
@@ -161,14 +159,14 @@ namespace VScanComm.GallatecObjects
             {
                 if (value)
                 {
-                    byte propertyNumber = (byte)0x06;
+                    byte propertyNumber = PROP_BLUETOOTH;
                     byte[] v = new byte[1];
                     v[0] = 0x01;
                     SetProperty(propertyNumber, v);
                 }
                 else
                 {
-                    byte propertyNumber = (byte)0x06;
+                    byte propertyNumber = PROP_BLUETOOTH;
                     byte[] v = new byte[1];
                     // A new byte array is zeroed, so this sends the value 0 for off.
                     SetProperty(propertyNumber, v);
@@ -220,8 +218,7 @@ namespace VScanComm.GallatecObjects
                 {
                     val = 0x01;
                 }
-                // Same number as PROP_STARTATLASTSCREEN.
-                byte propertyNumber = (byte)0x04;
+                byte propertyNumber = PROP_STARTATLASTSCREEN;
                 byte[] v = new byte[1];
                 v[0] = val;
                 SetProperty(propertyNumber, v);
