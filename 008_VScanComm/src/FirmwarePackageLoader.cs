@@ -186,10 +186,10 @@ namespace VScanComm
         // when the Battery is critical the Manager will switch off charging
         private bool? isChargerOn()
         {
-            // Returns true when the battery voltage reading is above 500 and the state is not
-            // NOBATTERY, DEFECT or CRITICAL. Returns false only when the reading is 500 or less
-            // and no battery is present. In every other case, including a missing object, it
-            // returns null.
+            // Returns true when the input (charger) voltage reading is above 500 and the state
+            // is not NOBATTERY, DEFECT or CRITICAL. Returns false only when the reading is 500
+            // or less and no battery is present. In every other case, including a missing
+            // object, it returns null.
             BattManagerObject bo = m_commHandler.GetGallatecObject(typeof(BattManagerObject)) as BattManagerObject;
             
             if (bo != null)

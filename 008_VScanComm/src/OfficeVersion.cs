@@ -181,12 +181,12 @@ class OfficeVersion
         {
             // A missing key gives null here and the next call throws. The catch turns that, and
             // any registry error, into Unknown.
-            RegistryKey forWordApp = Registry.ClassesRoot.OpenSubKey(ProgID, false);
+            RegistryKey appKey = Registry.ClassesRoot.OpenSubKey(ProgID, false);
             /*
              * This key has string value that defines current version of the app,
              * like 'Word.Application.12' - Current version of Word app installed on system.
              */
-            RegistryKey CurrentVer = forWordApp.OpenSubKey("CurVer", false);
+            RegistryKey CurrentVer = appKey.OpenSubKey("CurVer", false);
             Object verSupported = CurrentVer.GetValue(null);
             if (verSupported == null)
             {

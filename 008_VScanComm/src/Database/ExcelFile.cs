@@ -676,7 +676,7 @@ namespace VScanComm.Database
                         {
                             column_header_line = 1;
                         }
-                        else if (props[i] == 0)
+                        else if (props[i] == VScanColumnProperties.Number.CP_TYPE)
                         {
                             column_header_line = 2;
                         }
@@ -830,9 +830,9 @@ namespace VScanComm.Database
                             {
                                 if (j > 0) flags += ",";
                                 flags += (modrecords[j] + 1);
-                                // Move forward 2 lines, one for the direction line and one for the row header
-                                int row = modrecords[j] + 2;
-                                excel.SetModStyle(parametercount + i + 1, row);
+                                // Add 2 to the column: one for the flags column and one to make it 1-based
+                                int col = modrecords[j] + 2;
+                                excel.SetModStyle(parametercount + i + 1, col);
                             }
                         }
                         else

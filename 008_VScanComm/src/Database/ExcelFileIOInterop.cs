@@ -565,7 +565,7 @@ namespace VScanComm.Database
             currentFind = m_worksheet.get_Range(m_worksheet.Cells[startrow, 2], m_worksheet.Cells[startrow, 2]);
             currentFind.Select();
             currentFind.Style = GetColumnLTlineStyle();
-            // Middle top cells exist only when there are at least two columns between column 2 and
+            // Middle top cells exist only when there is at least one column between column 2 and
             // the last column.
             if (this.ColCount > 3)
             {

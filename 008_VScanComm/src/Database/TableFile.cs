@@ -53,7 +53,7 @@ namespace VScanComm.Database
                 StreamWriter w = new StreamWriter(fout);
 
                 // Number of records
-                int numRecords = (int)table.Count;
+                int numRecords = table.Count;
 
                 // *****************************************
                 // Write the header info                   *
@@ -99,7 +99,7 @@ namespace VScanComm.Database
                                     tableProperties[i], j, false).ToString();
 
                             // Check for end of line
-                            if (j < (int)(numCols - 1))
+                            if (j < numCols - 1)
                             {
                                 // add separator
                                 strLine += SEPARATOR;
@@ -145,7 +145,7 @@ namespace VScanComm.Database
                                     actionPropertiesNumbers[j], k, false).ToString();
 
                             // Check for end of line
-                            if (k < (int)(numCols - 1))
+                            if (k < numCols - 1)
                             {
                                 // add separator
                                 strLine += SEPARATOR;
@@ -239,7 +239,7 @@ namespace VScanComm.Database
                         strLine += table.GetFieldAsString(i, j);
 
                         // Check for end of line
-                        if (j < (int)(numCols - 1))
+                        if (j < numCols - 1)
                         {
                             // add separator
                             strLine += SEPARATOR;
@@ -346,7 +346,7 @@ namespace VScanComm.Database
 
                 try
                 {
-                    int colIdx = 0;
+                    int actionIdx = 0;
                     int recordNo = 1;
                     int numColumns = 0;
                     // Record type 1 means each record line has a state and flag prefix ending at
@@ -490,7 +490,7 @@ namespace VScanComm.Database
                                         if (items.Length >= 2)
                                         {
                                             // Reference to current action
-                                            colIdx = tab.Template.AddAction(items[1]);
+                                            actionIdx = tab.Template.AddAction(items[1]);
                                         }
                                     }
                                 }
@@ -526,7 +526,7 @@ namespace VScanComm.Database
                                     {
                                         for (int k = 1; k < items.Length; ++k)
                                         {
-                                            tab.Template.AddColumn(colIdx);
+                                            tab.Template.AddColumn(actionIdx);
                                             ++numColumns;
                                         }
                                     }
@@ -540,7 +540,7 @@ namespace VScanComm.Database
 
                                     for (colNo = 0; colNo < numColumns; colNo++)
                                     {
-                                        tab.Template.SetColumnPropertyValue(colIdx, prop, colNo, items[(colNo + 1)]);
+                                        tab.Template.SetColumnPropertyValue(actionIdx, prop, colNo, items[(colNo + 1)]);
                                     }
                                 }
                                 else if (linebuf.StartsWith("a"))
@@ -737,7 +737,7 @@ namespace VScanComm.Database
             XmlElement recs = xmlDoc.CreateElement("records");
 
             // Iterate over the vector of VScan records in table and write them to xml file
-            for (i = 0; i < (int)table.Count; i++)
+            for (i = 0; i < table.Count; i++)
             {
                 XmlElement rec = xmlDoc.CreateElement("record");
 

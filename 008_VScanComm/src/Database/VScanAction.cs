@@ -76,7 +76,7 @@ namespace VScanComm.Database
 		{
 			// Property numbers of 12 or above have size 0, and negative values index the table
 			// directly.
-			if((int)propertynr >= 12)
+			if(propertynr >= VScanColumnProperties.Number.CP_NR_OF_PROPERTIES)
 				return 0;
 			return VScanColumnProperties.Size[(int)propertynr];
 		}

@@ -49,9 +49,9 @@ namespace VScanComm.Database
         public VScanColumnData(string id, byte type, string name)
         {
             m_Type = type;
-            if (name.Length > 14)
+            if (name.Length > VScanColumnProperties.MAX_NR_OF_COLUMN_NAME_CHARS)
             {
-                m_Name = name.Substring(0, 14);
+                m_Name = name.Substring(0, VScanColumnProperties.MAX_NR_OF_COLUMN_NAME_CHARS);
             }
             else
             {

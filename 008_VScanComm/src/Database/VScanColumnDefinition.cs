@@ -165,7 +165,7 @@ namespace VScanComm.Database
                         string columnname = "";
                         // The name is at most 14 bytes and stops at the first 0 byte. Each byte is
                         // mapped directly to a char.
-                        for (int i = 0; i < 14; i++)
+                        for (int i = 0; i < VScanColumnProperties.MAX_NR_OF_COLUMN_NAME_CHARS; i++)
                         {
                             if (coldata[index + i] == 0)		//end of string?
                             {
@@ -431,12 +431,8 @@ namespace VScanComm.Database
                 return false;
             }
             bool[] used = new bool[compare.m_Columns.Count];
-            VScanColumnData coldataBase;
             foreach (VScanColumnData column in m_Columns)
             {
-
-                coldataBase = (VScanColumnData)column;
-
                 bool exist = false;
                 int compareIndex = -1;
                 foreach (VScanColumnData compareColumn in compare.m_Columns)
