@@ -235,8 +235,8 @@ namespace VScanComm
             {
                 model = IDObject.VPackType;
                 // A type that differs from this exact string only in padding is rewritten to it,
-                // leading spaces included, before the model check. The value is then read back, so the check
-                // reflects what the device actually stored.
+                // leading spaces included, before the model check. The value is then read back, so
+                // the check reflects what the device actually stored.
                 if (!model.Equals("    VP5002") && model.Trim().Equals("VP5002"))
                 {
                     IDObject.VPackType = "    VP5002";
