@@ -226,6 +226,7 @@ Module basHeader11
         ' Engine Type 5 makes a Jet 4.0 format file. Catalog.Create fails if BUS_FILE already
         ' exists, so the path must be new.
         CAT.Create("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & BUS_FILE & ";Jet OLEDB:Engine Type=5")
+        CType(CAT.ActiveConnection, ADODB.Connection).Close()
         ' Every Create_* helper below runs on NewBusiness, so it must stay open until the last
         ' one. No table has a foreign key, so the helpers do not depend on each other's order.
         NewBusiness.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & BUS_FILE, "", "")
@@ -1346,7 +1347,7 @@ Module basHeader11
         ' Jet reads a #...# date literal month first, so every date spliced into SQL here goes
         ' through this pattern. A day-first string would swap day and month whenever the day is 12
         ' or less.
-        Return Format$(Date1, "MM/dd/yyyy")
+        Return Format$(Date1, "MM\/dd\/yyyy")
     End Function
 
     Public Sub Get_Config()
@@ -1438,7 +1439,13 @@ Module basHeader11
         Dim Adp As OleDbDataAdapter
         Dim DT As DataTable = New DataTable
         Adp = New OleDbDataAdapter("SELECT * FROM [" & Table1 & "]", CN)
-        Adp.Fill(DT)
+        Try
+            Adp.Fill(DT)
+        Catch
+            CN.Close()
+            CN.Dispose()
+            Throw
+        End Try
         Dim I As Short = DT.Columns.IndexOf(Field1)
         DT.Dispose()
         CN.Close()
