@@ -118,9 +118,9 @@ Partial Public Class frmConversion11
                 SQLstmt = SQLstmt & ",'" & Check_String(Table1.Fields(CalfX & " ID").Value) & "'"
                 If IsDBNull(Table1.Fields(CalfX & " Tag").Value) Then Table1.Fields(CalfX & " Tag").Value = Space(20)
                 SQLstmt = SQLstmt & ",'" & Check_String(Table1.Fields(CalfX & " Tag").Value) & "'"
-                SQLstmt = SQLstmt & "," & Table1.Fields(CalfX & " Sex").Value
+                SQLstmt = SQLstmt & "," & If(IsDBNull(Table1.Fields(CalfX & " Sex").Value), "Null", Table1.Fields(CalfX & " Sex").Value)
                 SQLstmt = SQLstmt & ",'" & SQL_Text(Table1.Fields(CalfX & " Colour").Value) & "'"
-                SQLstmt = SQLstmt & "," & Table1.Fields(CalfX & " Status").Value
+                SQLstmt = SQLstmt & "," & If(IsDBNull(Table1.Fields(CalfX & " Status").Value), "Null", Table1.Fields(CalfX & " Status").Value)
             Next Counter
             SQLstmt = SQLstmt & "," & Table1.Fields("Peak Yield").Value & "," & Table1.Fields("Total Yield").Value
             SQLstmt = SQLstmt & "," & Table1.Fields("305 Day Yield").Value & "," & Table1.Fields("Butterfat").Value
