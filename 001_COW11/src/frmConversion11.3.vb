@@ -123,12 +123,14 @@ Partial Public Class frmConversion11
     Private Sub Update_ForageParameters()
         Table1.Open("SELECT * FROM [Forage Parameters]", cn2, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
 
+        If Not Table1.EOF Then
         Dim Sql As String = "UPDATE [Forage Parameters] SET "
         For I As Short = 1 To 12
             Sql &= "[Month" & Str(I) & "] = " & Table1.Fields("Month" & Str(I)).Value
             If I < 12 Then Sql &= ","
         Next
         cn.Execute(Sql)
+        End If
 
         Table1.Close()
     End Sub
@@ -178,9 +180,9 @@ Partial Public Class frmConversion11
         If Not Table1.EOF Then
             Dim Sql As String = "UPDATE [Headings] SET "
             For I As Short = 1 To 5
-                Sql &= "[Heading" & Str(I) & "] = '" & Table1.Fields("Heading" & Str(I)).Value & "',"
+                Sql &= "[Heading" & Str(I) & "] = '" & SQL_Text(Table1.Fields("Heading" & Str(I)).Value) & "',"
             Next
-            Sql &= "[Copyright] = '" & Table1.Fields("Copyright").Value & "'"
+            Sql &= "[Copyright] = '" & SQL_Text(Table1.Fields("Copyright").Value) & "'"
             cn.Execute(Sql)
         End If
         Table1.Close()
@@ -228,7 +230,7 @@ Partial Public Class frmConversion11
                 Sql = "INSERT INTO [Health Plan] ([Code],[Desc],[Occurrence],[Cows],[Calfs]"
                 Sql &= ",[Bulls],[Start Date],[End Date],[Omit from Occurrences])"
                 Sql &= " VALUES ('" & Table1.Fields("Code").Value & "'"
-                Sql &= ",'" & Table1.Fields("Desc").Value & "'"
+                Sql &= ",'" & SQL_Text(Table1.Fields("Desc").Value) & "'"
                 Sql &= "," & Table1.Fields("Occurrence").Value
                 Sql &= "," & Table1.Fields("Cows").Value
                 Sql &= "," & Table1.Fields("Calfs").Value
