@@ -84,6 +84,7 @@ Partial Public Class frmConversion11
 
         ' Only the first source row is read. The UPDATE has no WHERE clause, so every row in the
         ' new [IACS Parameters] table receives these values.
+        If Not Table1.EOF Then
         SQL = "UPDATE [IACS Parameters] SET [Density Limit] = " & Table1.Fields("Density Limit").Value
         SQL = SQL & ",[LUs for Cows] = " & Table1.Fields("LUs for Cows").Value
         SQL = SQL & ",[LUs for Males under 2] = " & Table1.Fields("LUs for Males under 2").Value
@@ -96,6 +97,7 @@ Partial Public Class frmConversion11
         SQL = SQL & ",[Dairy Cows Claimed] = " & Table1.Fields("Dairy Cows Claimed").Value
         SQL = SQL & ",[Forage Area] = " & Table1.Fields("Forage Area").Value
         cn.Execute(SQL)
+        End If
 
         Table1.Close()
 
