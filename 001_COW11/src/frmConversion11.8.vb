@@ -44,13 +44,13 @@ Partial Public Class frmConversion11
             ' between two commas.
             If IsDBNull(Table1.Fields("Service Type").Value) Then Table1.Fields("Service Type").Value = 0
             SQL = SQL & "," & Table1.Fields("Service Type").Value
-            SQL = SQL & "," & Table1.Fields("Bull Used").Value
+            SQL = SQL & "," & IIf(IsDBNull(Table1.Fields("Bull Used").Value), "Null", Table1.Fields("Bull Used").Value)
             ' Convert.ToString turns a null into an empty string. Doubling single quotes keeps the
             ' Jet literal intact, so it's becomes it''s.
             SQL = SQL & ",'" & Replace(Convert.ToString(Table1.Fields("Inseminator Used").Value), "'", "''") & "'"
             SQL = SQL & ",#" & Format_Date(Table1.Fields("Date Out").Value) & "#"
             SQL = SQL & ",#" & Format_Date(Table1.Fields("PD Date").Value) & "#"
-            SQL = SQL & "," & Table1.Fields("PD Result").Value
+            SQL = SQL & "," & IIf(IsDBNull(Table1.Fields("PD Result").Value), "Null", Table1.Fields("PD Result").Value)
             SQL = SQL & ",'" & Check_String(Table1.Fields("Comment").Value & "") & "')"
             cn.Execute(SQL)
             Call Update_ProgressBar() : Table1.MoveNext()
