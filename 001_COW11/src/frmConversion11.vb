@@ -59,6 +59,7 @@ Partial Public Class frmConversion11
                 Create_BusDb()
                 ' cn is the new database and cn2 the old one; every Update routine reads from cn2
                 ' through Table1 and inserts through cn.
+                Try
                 cn.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & BUS_FILE)
                 cn2.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TEMP_FILE)
 
@@ -124,6 +125,12 @@ Partial Public Class frmConversion11
                 Update_Yields("Yield 305", 12, 0)
                 Update_Yields("Yield Totals", 12, 0)
                 Update_Yields("Yield Values", 30, 0)
+                Catch
+                    If Table1.State <> ADODB.ObjectStateEnum.adStateClosed Then Table1.Close()
+                    If cn.State <> ADODB.ObjectStateEnum.adStateClosed Then cn.Close()
+                    If cn2.State <> ADODB.ObjectStateEnum.adStateClosed Then cn2.Close()
+                    Throw
+                End Try
 
                 cn.Close()
                 cn2.Close()
