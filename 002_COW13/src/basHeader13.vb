@@ -222,7 +222,7 @@ Module basHeader13
         QueryX = QueryX & " VALUES (0,'" & Space(50) & "','" & Space(15) & "'"
         For I = 0 To UBound(Notifications)
             ' Every notification date starts at one fixed day rather than today.
-            QueryX = QueryX & ",#" & Format_Date(CDate("31/12/2015")) & "#,0"
+            QueryX = QueryX & ",#" & Format_Date(DateSerial(2015, 12, 31)) & "#,0"
         Next
         QueryX = QueryX & ",'" & Replace(LSet(DATA_PATH & "MAIL\", 50), "'", "''") & "',1)"
         NewBusiness.Execute(QueryX)
@@ -248,9 +248,11 @@ Module basHeader13
         ' Engine Type 5 produces a Jet 4.0 format file. Create makes the file itself, so BUS_FILE
         ' must not exist yet.
         CATALOG.Create("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & BUS_FILE & ";Jet OLEDB:Engine Type=5")
+        CType(CATALOG.ActiveConnection, ADODB.Connection).Close()
         ' The catalog only creates the empty file. All tables and rows go in through this separate
         ' connection.
         NewBusiness.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & BUS_FILE, "", "")
+        Try
 
         Create_ActionList()
         Create_AgeBands()
@@ -333,7 +335,9 @@ Module basHeader13
         Create_Yields("Yield Totals", 12, 0)
         Create_Yields("Yield Values", 30, 0)
 
-        NewBusiness.Close()
+        Finally
+            NewBusiness.Close()
+        End Try
         CATALOG = Nothing
     End Sub
     Public Sub Create_Calvings()
@@ -459,6 +463,7 @@ Module basHeader13
         CODE_FILE = PROG_PATH & "DAT\CATCODE.DAT"
         FileNo = FreeFile()
         FileOpen(FileNo, CODE_FILE, OpenMode.Input, , )
+        Try
 
         ' CATCODE.DAT is read strictly in sequence with Input, so these Set_Code calls must stay
         ' in the same order as the sections in the file. Adding, removing or reordering a call
@@ -494,7 +499,9 @@ Module basHeader13
         Set_Code(FileNo, "Weight Type", 1, 0)
         Set_Code(FileNo, "Disposal Reasons", 0, 9)
 
-        FileClose(FileNo)
+        Finally
+            FileClose(FileNo)
+        End Try
     End Sub
     Public Sub Create_DailyMilk()
         Dim SQLStr As String
@@ -1467,7 +1474,7 @@ Module basHeader13
     ''' becomes #03/05/yyyy#, not day first.
     ''' </summary>
     Public Function Format_Date(ByVal Date1 As Date) As String
-        Format_Date = Format(Date1, "MM/dd/yyyy")
+        Format_Date = Date1.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture)
     End Function
     ''' <summary>
     ''' PRODUCT must be set before this runs, because the help file name and the registry key are
@@ -1552,6 +1559,7 @@ Module basHeader13
 
         Con = New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & DB_FILE)
         Con.Open()
+        Try
 
         DT = New DataTable()
         ' Every "]" is removed from the table name, so it cannot end the bracketed name early.
@@ -1562,8 +1570,10 @@ Module basHeader13
         '-1 if column doesn't exist
 
         DT.Dispose()
-        Con.Close()
-        Con.Dispose()
+        Finally
+            Con.Close()
+            Con.Dispose()
+        End Try
         Return Position > -1
     End Function
     Public Function IsTable_Present(ByVal Table1 As String, ByVal DB_FILE As String) As Boolean
