@@ -16,6 +16,7 @@ Partial Public Class frmConversion13
         ' Every routine here shares Table1, so each one must close it before it returns. ADO will
         ' not open a recordset that is already open.
         Table1.Open(Source:=sSQL, ActiveConnection:=cn2, CursorType:=CursorTypeEnum.adOpenStatic, LockType:=LockTypeEnum.adLockOptimistic)
+        Try
         Call Show_ProgressBar("Premiums")
         Do While Not Table1.EOF		'Write the selected Active records
             sSQL = "INSERT INTO [Premiums] ([Animal Number],[Date],[Sequence]"
@@ -36,7 +37,9 @@ Partial Public Class frmConversion13
             Call Update_ProgressBar()
             Table1.MoveNext()
         Loop
+        Finally
         Table1.Close()
+        End Try
     End Sub
 
     Public Sub Update_ProgressBar()
