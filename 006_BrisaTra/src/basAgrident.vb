@@ -292,6 +292,7 @@ Module basAgrident
                 cp.FilePath = TEMP_PATH
                 cp.FileName = "History.txt"
                 ErrorType = cp.aprDataRequest()
+                cp.Portopen = False
                 If ErrorType = 0 Then
                     FileOpen(Fileno, TEMP_PATH & "History.txt", OpenMode.Input)
 
@@ -386,9 +387,11 @@ Module basAgrident
                     Return 1
                 End If
             Else
+                cp.Portopen = False
                 Return 3
             End If
         Else
+            cp.Portopen = False
             Return 1
         End If
 
