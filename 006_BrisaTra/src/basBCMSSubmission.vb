@@ -121,10 +121,13 @@ Module basBCMSSubmission
 
         'Call the web service
         datatransferservice.Url = endPointURL
-        ' The reply is decoded from Base64 even when encodeData is False.
+        ' The reply is decoded from Base64 only when encodeData is True.
         result = datatransferservice.TransferData(userName, password, serviceName, data, messageType)
         'v3.02 Overwritten with Base64 encoding/decoding
-        Return Base64UnEncode(result)
+        If encodeData Then
+            Return Base64UnEncode(result)
+        End If
+        Return result
 
 LocalError:
         SendSOAPMessage = Err.Description
