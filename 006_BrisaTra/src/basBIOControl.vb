@@ -172,6 +172,7 @@ Module basBIOControl
         Dim tmpInputBuffer(10) As String
         Dim HHRSilentProcess As System.Diagnostics.Process
         Dim j As Short
+        Dim OutFile As Short
 
         If My.Computer.FileSystem.FileExists(HHRManager) Then
 
@@ -199,7 +200,7 @@ Module basBIOControl
                 FileOpen(InFile, TEMP_PATH & "tags.txt", OpenMode.Input)
 
                 'open a temporary output file for processing the data through to the tags table
-                Dim OutFile As Short = FreeFile()
+                OutFile = FreeFile()
                 ' TagFile is overwritten on each call.
                 FileOpen(OutFile, TagFile, OpenMode.Output)
 
@@ -283,6 +284,8 @@ Module basBIOControl
                 Return 0
 
             Catch ex As System.Exception
+                FileClose(InFile)
+                If OutFile <> 0 Then FileClose(OutFile)
                 Return 4
             End Try
         End If
