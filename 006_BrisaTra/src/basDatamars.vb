@@ -63,11 +63,11 @@ Module basDatamars
 
                         'get the free file numbers
                         FNum = FreeFile()
-                        ' Output mode truncates both files before writing, and they stay open
-                        ' until every session file on this drive has been read.
-                        FileOpen(FNum, TagFile, OpenMode.Output)
+                        ' The first drive with session files truncates both files (Output mode); later
+                        ' drives append to them. They stay open until every session file on this drive has been read.
+                        FileOpen(FNum, TagFile, If(FoundFlag, OpenMode.Append, OpenMode.Output))
                         FHist = FreeFile()
-                        FileOpen(FHist, HistoryFile, OpenMode.Output)
+                        FileOpen(FHist, HistoryFile, If(FoundFlag, OpenMode.Append, OpenMode.Output))
                         'write the electronic tag records to Editor with
 
                         While getFile <> ""
