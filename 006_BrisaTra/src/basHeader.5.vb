@@ -210,6 +210,7 @@ Partial Module basHeader
         Dim N As Short
         Dim cnMdb As New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & DB_FILE)
         cnMdb.Open()
+        Try
         '
         Dim dt As New DataTable()
         Dim da As New OleDb.OleDbDataAdapter("SELECT * FROM [" & Table1 & "]", cnMdb)
@@ -219,9 +220,11 @@ Partial Module basHeader
         N = dt.Columns.IndexOf(Field1)
         '
         dt.Dispose()
+        Finally
         cnMdb.Close()
         cnMdb.Dispose()
-        IsColumn_Present = (N > 0)
+        End Try
+        IsColumn_Present = (N >= 0)
     End Function
 
     Public Function IsTable_Present(Table1 As String, DB_FILE As String) As Boolean
