@@ -294,11 +294,19 @@ GetOut:
             ' viewer is cleaned up at once. If Load_Report fails, nothing is shown.
             Select Case Destination
                 Case 0 : frmView.Text = Title
-                    If ShowAsDialog Then frmView.ShowDialog() Else frmView.Show()
+                    If ShowAsDialog Then
+                        frmView.ShowDialog()
+                        frmView.CleanUp_Report()
+                        frmView.Dispose()
+                    Else
+                        frmView.Show()
+                    End If
                 Case 1, 2                         'Printer
                     frmView.CleanUp_Report()
                     frmView.Dispose()
             End Select
+        Else
+            frmView.Dispose()
         End If
 
     End Sub
@@ -336,6 +344,7 @@ GetOut:
         ' An existing table is never altered here. It is only passed to validate_table once the
         ' connection is closed.
         Dim tExists As Boolean = db.Tables.Contains(TName)        'Flag is used partly because we create the table in SMO after it may exist from the Validate_
+        Try
         If Not tExists Then
 
             Dim tbl As New Table(db, TName)
@@ -366,6 +375,7 @@ GetOut:
                     X += 1
                 Next
 
+                dVal2 = 0
                 FirstWord = ""                      'this is the longer version
                 SecondWord = FirstWord              'this is just the primary key flag
                 For Each cd As String In Cdef
@@ -440,9 +450,9 @@ GetOut:
             tbl.Create()
 
         End If
-
-
-        conn.Close()
+        Finally
+            conn.Close()
+        End Try
         If tExists Then
             validate_table(DBase, RetName, add_an_s, TnClass)
         End If
