@@ -640,7 +640,7 @@ Partial Module basHeader
         Next dirIdx
         ' LSet pads or truncates to 50 characters to fit the column. "MAIL\" takes 5 of them, so a
         ' DATA_PATH longer than 45 characters is cut short.
-        sqlCmdStr &= ",'" & LSet(DATA_PATH & "MAIL\", 50) & "',1)"
+        sqlCmdStr &= ",'" & Replace(LSet(DATA_PATH & "MAIL\", 50), "'", "''") & "',1)"
         NewBusiness.Execute(sqlCmdStr, Zero)
     End Sub
 
