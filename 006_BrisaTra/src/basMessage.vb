@@ -29,7 +29,7 @@ Module basMessage
             BodyBuilder.Attachments.Add(FileName)
             Mess.Body = BodyBuilder.ToMessageBody()
 
-            Dim Smtp As New MailKit.Net.Smtp.SmtpClient
+            Using Smtp As New MailKit.Net.Smtp.SmtpClient
             With Smtp
                 ' The connection goes ahead only when the certificate has no policy errors.
                 .ServerCertificateValidationCallback = Function(sender, certificate, chain, errors) errors = SslPolicyErrors.None
@@ -40,6 +40,7 @@ Module basMessage
             Smtp.Send(Mess)
             ' Passing True sends QUIT before the connection closes.
             Smtp.Disconnect(True)
+            End Using
             MessageBox.Show("Your " & Title & " were successfully sent.", "Mail", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Catch ex As Exception
             MessageBox.Show("The following problem occurred when attempting to send your email: " & ex.Message, "Send Mail", MessageBoxButtons.OK, MessageBoxIcon.Error)
