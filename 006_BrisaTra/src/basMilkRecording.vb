@@ -369,7 +369,11 @@ Module basMilkRecording
             ST(25 + OLN) = ST(25 + OLN) + Y
         End If
 
-        If Update_Milk = True Then Animals.Update()
+        If Update_Milk = True Then
+            Animals.Update()
+        ElseIf Animals.EditMode <> ADODB.EditModeEnum.adEditNone Then
+            Animals.CancelUpdate()
+        End If
     End Sub
     Sub Get_Statistics()
         Dim C, E As Short
@@ -679,9 +683,10 @@ Module basMilkRecording
             ' the animal counts, and LDAT's month gets the remainder. Yield values in YT(.,1) are
             ' added in full on each call. Example: ET 7 with 4 days to month end gives Round(4/7)
             ' = 1, so the old month takes the counts and the new month takes 0.
+            YDAT = Recording.Fields("Previous Recording Date").Value
             If C <> Month(YDAT) Then
-                C = Year(LDAT)
-                Dim CM As Short = Month(LDAT)
+                C = Year(YDAT)
+                Dim CM As Short = Month(YDAT)
                 CM = CM + 1
                 If CM > 12 Then
                     CM = 1
@@ -689,7 +694,7 @@ Module basMilkRecording
                 End If
                 Dim LastDay As Date = DateAdd(DateInterval.Day, -1, DateSerial(C, CM, 1))
                 If ET <> 0 Then
-                    Multiplier = Round(DateDiff(DateInterval.Day, Recording.Fields("Last Recording Date").Value, LastDay) / ET)
+                    Multiplier = Round(DateDiff(DateInterval.Day, YDAT, LastDay) / ET)
                 Else
                     Multiplier = 0
                 End If
@@ -783,7 +788,7 @@ Module basMilkRecording
                     Animals.Fields("Live Flag").Value = "D"
                     Animals.Update()
                     ST(43) = ST(43) + 1
-                    YT(26, 2) = YT(26, 2) + 1
+                    YT(26, 1) = YT(26, 1) + 1
                 End If
             End If
             Call Update_Status(I)

@@ -16,6 +16,7 @@ namespace ADODB
     public enum CommandTypeEnum { adCmdUnspecified = -1, adCmdText = 1, adCmdTable = 2, adCmdStoredProc = 4, adCmdUnknown = 8 }
     public enum ObjectStateEnum { adStateClosed = 0, adStateOpen = 1 }
     public enum AffectEnum { adAffectCurrent = 1, adAffectGroup = 2, adAffectAll = 3 }
+    public enum EditModeEnum { adEditNone = 0, adEditInProgress = 1, adEditAdd = 2 }
     public enum ParameterDirectionEnum { adParamUnknown = 0, adParamInput = 1, adParamOutput = 2, adParamInputOutput = 3 }
     public enum DataTypeEnum { adEmpty = 0, adSmallInt = 2, adInteger = 3, adSingle = 4, adDouble = 5, adCurrency = 6, adDate = 7, adBoolean = 11, adUnsignedTinyInt = 17, adVarWChar = 202 }
 
@@ -234,6 +235,8 @@ namespace ADODB
         public Fields Fields { get { Opened(); return new Fields(this); } }
 
         public bool EOF { get { return pos >= Opened().Rows.Count; } }
+
+        public EditModeEnum EditMode { get { Opened(); return adding ? EditModeEnum.adEditAdd : dirty.Count > 0 ? EditModeEnum.adEditInProgress : EditModeEnum.adEditNone; } }
 
         public int RecordCount
         {
