@@ -45,6 +45,7 @@ Module basNedap
         ' FreeFile must follow the previous FileOpen, or both handles would get the same number.
         HistoryNo = FreeFile()
         FileOpen(HistoryNo, HistoryFile, OpenMode.Output)
+        Try
         Do Until EOF(FileNo)
 
             FileData = LineInput(FileNo)
@@ -79,9 +80,11 @@ Module basNedap
 
         Loop
 
+        Finally
         FileClose(FileNo)
         FileClose(TagNo)
         FileClose(HistoryNo)
+        End Try
 
 
     End Sub
