@@ -32,6 +32,8 @@ Module basPrintTextFile
                 PrintDoc.Print()
             Finally
                 streamToPrint.Close()
+                If printFont IsNot Nothing Then printFont.Dispose()
+                If printFontBold IsNot Nothing Then printFontBold.Dispose()
             End Try
         Catch e As Exception
             MessageBox.Show(e.Message, "Printing", MessageBoxButtons.OK)
