@@ -51,10 +51,9 @@ Module basRoyalTag
                         DriveFound = True
                         FileNo = FreeFile()
                         FileOpen(FileNo, Root & "Code.txt", OpenMode.Input)
-                        If Not EOF(FileNo) Then TagData = LineInput(FileNo)
-
                         'Read the data into the list
                         While Not EOF(FileNo)
+                            TagData = LineInput(FileNo)
                             If Trim(TagData) <> "" Then
                                 If Left(TagData, 3) <> "LOT" Then
                                     ' Item is the 6-character lot, a space and 15 tag characters,
@@ -77,7 +76,6 @@ Module basRoyalTag
                                     End If
                                 End If
                             End If
-                            TagData = LineInput(FileNo)
                         End While
                         FileClose(FileNo)
                     End If 'FileCheck
@@ -97,9 +95,11 @@ Module basRoyalTag
 
                 ID = Mid(lstTagResult.Items(J).ToString, 8, 15)
 
-                ' Characters 11 to 15 of the tag, e.g. "56789" from "826000123456789".
-                PrintLine(TagNo, ID & "," & ConvertEIDToUKNumber(ID, ReaderFlag) & "," & Mid(ID, 11, 5) & ",,,,")
-                PrintLine(HistoryNo, "A," & Format(Today, "dd/MM/yyyy") & "," & ID & ",Z-,,,")
+                If ID <> "G" Then
+                    ' Characters 11 to 15 of the tag, e.g. "56789" from "826000123456789".
+                    PrintLine(TagNo, ID & "," & ConvertEIDToUKNumber(ID, ReaderFlag) & "," & Mid(ID, 11, 5) & ",,,,")
+                    PrintLine(HistoryNo, "A," & Format(Today, "dd/MM/yyyy") & "," & ID & ",Z-,,,")
+                End If
 
             Next
 
