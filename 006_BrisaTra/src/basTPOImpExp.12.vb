@@ -246,6 +246,7 @@ Partial Module basTPOImpExp
                     If Codes.EOF Then
                         'the stock record does not exist, so create a new one
                         Codes.Close()
+                        _evrec(hp("Expiry")) = emptyHealthRec()(hp("Expiry"))
                         ' With no matching batch, a new stock row is created with the drug's
                         ' highest sequence plus one and a negative stock equal to the amount used.
                         currency = 0
