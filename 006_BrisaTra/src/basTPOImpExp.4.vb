@@ -64,6 +64,7 @@ Partial Module basTPOImpExp
 
     Private Sub import_EarringStock(ByVal cSyncdb As dbmlCattleSyncDataContext)
         Dim myDBC As New dbmlCattleSyncDataContext(cSyncDBConnection) With {.ObjectTrackingEnabled = False}
+        Try
 
         Codes.Open("SELECT * FROM [Herd Numbers] ORDER BY [Code] ASC", cn, ADODB.CursorTypeEnum.adOpenForwardOnly, _
                     ADODB.LockTypeEnum.adLockOptimistic)
@@ -113,7 +114,10 @@ Partial Module basTPOImpExp
         ' saves none of it.
         cSyncdb.SubmitChanges()
 
-        myDBC.Connection.Close()
+        Finally
+            myDBC.Connection.Close()
+            myDBC.Dispose()
+        End Try
     End Sub
 
     Private Sub import_EventKinds(ByVal cSyncdb As dbmlCattleSyncDataContext)
