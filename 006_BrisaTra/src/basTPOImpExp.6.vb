@@ -123,6 +123,7 @@ Partial Module basTPOImpExp
             ' the same cow are her older calvings. Only cows with Live Flag 'L' are imported.
             .Open("SELECT * FROM [Calvings] INNER JOIN [Cow Records] ON [Calvings].[Animal Number]=[Cow Records].[Animal Number] WHERE [Cow Records].[Live Flag] = 'L' ORDER BY [Ear Number] ASC, [Sequence] DESC", cn, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockOptimistic)
 
+            Try
             sb = ""
 
             While Not .EOF
@@ -333,7 +334,10 @@ Partial Module basTPOImpExp
                 End If
                 .MoveNext()
             End While
-            .Close()
+            Finally
+                If (Codes.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then Codes.Close()
+                .Close()
+            End Try
         End With
 
     End Sub
