@@ -291,7 +291,7 @@ Partial Module basTPOImpExp
                 'Add the health check to the database
                 Dim evObj As New [Event] With {.Id = Guid.NewGuid, .AffectedAnimalId = anGuid,
                    .EventKindId = EventKinds.SanitaryEvent, .BreedingSpeciesId = defBrSpecGUID,
-                   .EventDate = dateEvent, .OrderNum = 0, .Comment = Trim(rsthev.Fields("Comment").Value)}
+                   .EventDate = dateEvent, .OrderNum = 0, .Comment = Trim(rsthev.Fields("Comment").Value & "")}
                 cSyncdb.Events.InsertOnSubmit(evObj)
                 Dim hlthObj As New HealthEvent With {.EventsId = evObj.Id, .HealthId = thGuid,
                                                     .Severity = SeverityLevels.Lieve, .Relapse = 0,
