@@ -15,9 +15,13 @@ Partial Module basTPOImpExp
     Private Function load_SyncDB(ByVal cSyncdb As dbmlCattleSyncDataContext) As Integer
         Dim vCount As Integer = 0
         Dim importFile As StreamReader = My.Computer.FileSystem.OpenTextFileReader(jsonImportFile, System.Text.Encoding.UTF8)
-        Dim iObj As importDetail = JsonConvert.DeserializeObject(Of importDetail)(importFile.ReadToEnd)
-        importFile.Close()
-        importFile.Dispose()
+        Dim iObj As importDetail = Nothing
+        Try
+            iObj = JsonConvert.DeserializeObject(Of importDetail)(importFile.ReadToEnd)
+        Finally
+            importFile.Close()
+            importFile.Dispose()
+        End Try
 
         Dim impBreed As Guid
         impBreed = iObj.BreedingId
