@@ -20,7 +20,9 @@ Public Class classAllflex
     Private Sub AddToList(ByVal S As String)
         ' Selecting the new item keeps the last received line as SelectedItem, which SendCommand
         ' compares with the expected reply.
-        ListBox1.SelectedIndex = ListBox1.Items.Add(S)
+        SyncLock ListBox1
+            ListBox1.SelectedIndex = ListBox1.Items.Add(S)
+        End SyncLock
     End Sub
     Private Function Check_String(ByVal S As String) As String
         Dim I As Short
@@ -123,19 +125,23 @@ Public Class classAllflex
     ''' </summary>
     Private Function SendCommand(ByVal MsgSent As String, ByVal MsgExpected As String) As Boolean
         Dim RetVal As Boolean
-        Dim S1 As Integer
+        Dim S1 As System.Diagnostics.Stopwatch
         RetVal = False
 
-        S1 = CInt(DateAndTime.Timer + 40)
+        S1 = System.Diagnostics.Stopwatch.StartNew()
 
         ' Cleared so the list holds only this command's reply lines, which the upload indexes.
-        ListBox1.Items.Clear()
+        SyncLock ListBox1
+            ListBox1.Items.Clear()
+        End SyncLock
         SerialPort1.Write(MsgSent & vbCr)
         System.Threading.Thread.Sleep(200)
-        Do While DateAndTime.Timer < S1 And RetVal = False
+        Do While S1.ElapsedMilliseconds < 40000 And RetVal = False
             System.Windows.Forms.Application.DoEvents()
 
-            If ListBox1.SelectedItems.Count > 0 And MsgExpected <> "" Then RetVal = (ListBox1.SelectedItem = MsgExpected)
+            SyncLock ListBox1
+                If ListBox1.SelectedItems.Count > 0 And MsgExpected <> "" Then RetVal = (ListBox1.SelectedItem = MsgExpected)
+            End SyncLock
         Loop
 
         Return RetVal
@@ -176,7 +182,9 @@ Public Class classAllflex
                 Start = 1
             End If
             If RetVal Then
-                FromTag = Val(Mid(ListBox1.Items(ListBox1.Items.Count - 3 + Start).ToString, 4, 4))
+                If ListBox1.Items.Count - 3 + Start >= 0 Then
+                    FromTag = Val(Mid(ListBox1.Items(ListBox1.Items.Count - 3 + Start).ToString, 4, 4))
+                End If
                 RetVal = SendCommand("G", "*E01")
                 If ReaderFlag = 24 Then
                     RetVal = (ListBox1.SelectedItem <> "")
