@@ -35,10 +35,12 @@ Public Class classTruTest
     Dim OK As Boolean
 
     If OpenSerialPort(PortNumber) Then
+      OK = True
       If ReaderFlag = 31 Then OK = SendCommand("FGLD", "^")
-      OK = SendCommand("CRV", "^") : If OK Then
+      If OK Then OK = SendCommand("CRV", "^")
+      If OK Then
         If ReaderFlag = 31 Then OK = SendCommand("FGDD", "^")
-        OK = SendCommand("CL", "^")
+        If OK Then OK = SendCommand("CL", "^")
       End If
       ' Not OK converts to Short as -1 on failure and 0 on success. GetTruTestErrorMessage takes
       ' Abs, so -1 reads the same as 1.
@@ -59,6 +61,7 @@ Public Class classTruTest
     Dim HexChar As String
 
     C = SerialPort1.ReadExisting()
+    SyncLock ListBox1
     For I = 1 To Len(C)
       HexChar = Mid(C, I, 1)
       ' Replies are cut into frames here. An opening bracket or parenthesis flushes any
@@ -78,6 +81,7 @@ Public Class classTruTest
           rxBuffer = rxBuffer + HexChar
       End Select
     Next I
+    End SyncLock
   End Sub
 
   Public Function DownloadActionsToTruTest(ByVal ActionsFile As String, ByVal PortNumber As Short) As Short
@@ -113,7 +117,7 @@ Public Class classTruTest
 
           If ReaderStatus = 0 Then
             OK = False
-            Do While (ListBox1.SelectedItem <> "[]") And (Not OK)
+            Do While (ListBox1.SelectedItem <> "[]") And (ListBox1.SelectedItem <> "") And (Not OK)
               SendCommand("FH", "", 0)
               If Mid(ListBox1.SelectedItem, 2, 1) = "C" Then
                 ' InStr returns a position, and any nonzero value becomes True.
@@ -182,7 +186,7 @@ NextRecord:
       OK = SendCommand("FGDD", "^")
       If OK Then
         SendCommand("FF0", "^")
-        Do While ListBox1.SelectedItem <> "[]"
+        Do While ListBox1.SelectedItem <> "[]" And ListBox1.SelectedItem <> ""
           SendCommand("FH", "", 0)
         Loop
 
@@ -253,7 +257,7 @@ NextRecord:
 
         If ReaderFlag = 31 Then
           SendCommand("FF0", "^")
-          Do While ListBox1.SelectedItem <> "[]"
+          Do While ListBox1.SelectedItem <> "[]" And ListBox1.SelectedItem <> ""
             SendCommand("FH", "", 0)
           Loop
         End If
@@ -420,13 +424,17 @@ NextRecord:
 
     ' After clearing, SelectedItem is Nothing until a reply arrives. Nothing compares equal to "",
     ' which the callers' <> "" checks treat as no reply.
-    ListBox1.Items.Clear()
+    SyncLock ListBox1
+      ListBox1.Items.Clear()
+    End SyncLock
 
     SerialPort1.Write("{" & MsgSent & "}" & vbCr)
     System.Threading.Thread.Sleep(200)
     Do While DateAndTime.Timer < Stop1 And Not SendCommand
       Application.DoEvents()
-      If MsgExpected <> "" Then SendCommand = (ListBox1.SelectedItem = MsgExpected)
+      SyncLock ListBox1
+        If MsgExpected <> "" Then SendCommand = (ListBox1.SelectedItem = MsgExpected)
+      End SyncLock
     Loop
   End Function
 
@@ -455,7 +463,7 @@ NextRecord:
         If OK Then
           SendCommand("FLN", "", 0)
           If ListBox1.SelectedItem <> "" Then NumberofItems = Val(RemoveBrackets(ListBox1.SelectedItem))
-          Do While ListBox1.SelectedItem <> "[]"
+          Do While ListBox1.SelectedItem <> "[]" And ListBox1.SelectedItem <> ""
             SendCommand("FL", "", 0)
           Loop
         End If
@@ -479,7 +487,7 @@ NextRecord:
           If ListBox1.SelectedItem <> "" Then RecordCount = Val(RemoveBrackets(ListBox1.SelectedItem)) - 1
           If ReaderFlag = 31 Then
             SendCommand("FD", "^")
-            Do While ListBox1.SelectedItem <> "[]"
+            Do While ListBox1.SelectedItem <> "[]" And ListBox1.SelectedItem <> ""
               SendCommand("FH", "", 0)
             Loop
           End If
