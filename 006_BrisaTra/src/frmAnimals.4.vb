@@ -370,6 +370,7 @@ Partial Public Class frmAnimals
     Private Sub ClassDataGridView9_CellValidating(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellValidatingEventArgs) Handles ClassDataGridView9.CellValidating
         Dim SQL As String
 
+        Selected_Code = ""
         If ClassDataGridView9.Rows(e.RowIndex).IsNewRow Then Exit Sub
         If ClassDataGridView9.IsCurrentCellDirty = False Then Exit Sub
         Select Case e.ColumnIndex
