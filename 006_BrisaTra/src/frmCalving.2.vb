@@ -85,6 +85,7 @@ Partial Public Class frmCalving
         File_Name = TEMP_PATH & "Calving.txt"
         ' OpenMode.Output replaces any earlier Calving.txt on each print.
         FileOpen(FileNumber, File_Name, OpenMode.Output)
+        Try
 
         PrintLine(FileNumber, "Dam:")
         PrintLine(FileNumber, "")
@@ -100,6 +101,7 @@ Partial Public Class frmCalving
         PrintLine(FileNumber, LSet("Ear Number", 12) & LSet("Sex", 10) & LSet("Colour", 20) & LSet("Official Tag", 20) & "Stillborn")
 
         For I = 0 To ClassDataGridView1.Rows.Count - 1
+            If ClassDataGridView1.Rows(I).IsNewRow Then Continue For
             For J = 0 To ClassDataGridView1.Columns.Count - 1
                 Values(J) = ClassDataGridView1.Rows(I).Cells(J).Value
             Next J
@@ -111,7 +113,9 @@ Partial Public Class frmCalving
             End If
             PrintLine(FileNumber, LSet(Values(0), 12) & LSet(Values(2), 10) & LSet(Values(4), 20) & Values(5) & Values(10))
         Next I
-        FileClose(FileNumber)
+        Finally
+            FileClose(FileNumber)
+        End Try
 
         Call Print_File(Me.Text, File_Name, LSet("Occurrence: " & Me.Text, 34) & "Date: " & DateTimePickerDate.Value, 0)
     End Sub
