@@ -141,6 +141,7 @@ Public Class frmCodeList
         ' The forward-only cursor is read once, top to bottom, by the loop below.
         Codes.Open(sqlstring, cn, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockOptimistic, -1)
 
+        Try
         While Not Codes.EOF
             ' following for selecting a particular key field length, based on the entity really
             ' depening whether look up or key field is ear number look up on ear number (breed types or others)
@@ -161,7 +162,9 @@ Public Class frmCodeList
             Codes.MoveNext()
 
         End While
+        Finally
         Codes.Close()
+        End Try
 
         List_Seek(ComboBox1, SelectionString, True, True)
         ' The index is copied straight across, so every row must add exactly one item to each
