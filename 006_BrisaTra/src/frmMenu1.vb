@@ -137,7 +137,7 @@ Partial Public Class frmMenu
 
         ' Gives "Dairydata" or "Brisatra". APP_STRING then reads e.g. "Dairydata. Dairy
         ' Management System".
-        APP_NAME = PRODUCT + "data"
+        APP_NAME = If(MilkFlag, PRODUCT + "data", "Brisatra")
 
     End Sub
 
