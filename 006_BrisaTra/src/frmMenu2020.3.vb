@@ -267,6 +267,7 @@ Partial Public Class frmMenu2020
         Animals.Open("SELECT * FROM [" & animalType & " Records] " & QASBoolString & QASQueryString & "ORDER BY [Ear Number] ASC",
                      cn, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
         With Animals
+            Try
             Do While Not .EOF
 
                 AnimalNo = CInt(.Fields("Animal Number").Value)
@@ -293,7 +294,7 @@ Partial Public Class frmMenu2020
                     '   sex 3               -Cow
                     '   served > 0 then     -Cow
                     '       Else            -Caf
-                    Gender = CInt(.Fields("Sex").Value)
+                    Gender = If(IsDBNull(.Fields("Sex").Value), 0, CInt(.Fields("Sex").Value))
                     If Gender = 3 Then
                         extGender = 2
                         xType = 6 'Cow
@@ -323,7 +324,7 @@ Partial Public Class frmMenu2020
                     Else
                         ' Bull Type 0 marks a purchased bull. Any value other than 0 or 1 is typed
                         ' like a cow, with extGender 2.
-                        bullType = CInt(.Fields("Bull Type").Value)
+                        bullType = If(IsDBNull(.Fields("Bull Type").Value), 1, CInt(.Fields("Bull Type").Value))
                         extPurch = (bullType = 0)
                         If extPurch Then
                             xType = 11
@@ -401,7 +402,9 @@ Partial Public Class frmMenu2020
                 animalList.Add(extRecord)
                 .MoveNext()
             Loop
-            .Close()
+            Finally
+                .Close()
+            End Try
         End With
     End Sub
 #End Region
