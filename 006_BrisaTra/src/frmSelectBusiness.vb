@@ -32,6 +32,7 @@ Public Class frmSelectBusiness
         FlNum = FreeFile()
         busList.Clear()
         FileOpen(FlNum, NAMES_FILE, OpenMode.Random, OpenAccess.Default, OpenShare.Default, 32)
+        Try
 
         ' Each slot from 1 to mxBusNo is listed only if its database file exists, so the numbers
         ' can have gaps.
@@ -52,7 +53,11 @@ Public Class frmSelectBusiness
             End If
         Next
         BS_Herds.DataSource = busList
-        FileClose(FlNum)
+        Finally
+            If Params.State <> ADODB.ObjectStateEnum.adStateClosed Then Params.Close()
+            If cn2.State <> ADODB.ObjectStateEnum.adStateClosed Then cn2.Close()
+            FileClose(FlNum)
+        End Try
 
         ' Check licence usage...
         If busList.Count > App_MxBusU Then
