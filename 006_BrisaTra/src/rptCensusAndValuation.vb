@@ -101,6 +101,7 @@ Module rptCensusAndValuation
         End If
 
         ' Only the first Misc Values row is read, because the recordset is never moved.
+        Try
         MiscSet.Open("SELECT * FROM [Misc Values]", cn, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockOptimistic)
         Temp.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & DB_FILE)
 
@@ -272,7 +273,13 @@ Module rptCensusAndValuation
             End If
         Next i
         Temp.Close()
-        MiscSet.Close()
+        Finally
+            If MiscSet.State = ADODB.ObjectStateEnum.adStateOpen Then MiscSet.Close()
+            If CowSet.State = ADODB.ObjectStateEnum.adStateOpen Then CowSet.Close()
+            If CalfSet.State = ADODB.ObjectStateEnum.adStateOpen Then CalfSet.Close()
+            If ServSet.State = ADODB.ObjectStateEnum.adStateOpen Then ServSet.Close()
+            If GrpSet.State = ADODB.ObjectStateEnum.adStateOpen Then GrpSet.Close()
+        End Try
 
     End Sub
 
