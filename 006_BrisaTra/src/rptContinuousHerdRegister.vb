@@ -18,6 +18,7 @@ Module rptContinuousHerdRegister
 
     Public Sub Clear_ContinuousHerdRegister()
 
+        If Animals.State = ObjectStateEnum.adStateOpen Then Animals.Close()
         If Temp.State = ObjectStateEnum.adStateOpen Then Temp.Close()
 
     End Sub
@@ -29,6 +30,7 @@ Module rptContinuousHerdRegister
 
         DB_FILE = Get_TempFile("CONTINUOUS")
         Catalog1.Create("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & DB_FILE & ";Jet OLEDB:Engine Type=5")
+        CType(Catalog1.ActiveConnection, ADODB.Connection).Close()
 
         Temp.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & DB_FILE)
 
