@@ -72,6 +72,7 @@ Module rptSelectiveReporting
     ' The layout file is read with Input, one comma- or line-separated field at a time, so the
     ' field order below must match how it was written.
     FileOpen(F, SourceFile, OpenMode.Input)
+    Try
 
     Limits.Clear()
 
@@ -114,7 +115,9 @@ Module rptSelectiveReporting
       If Trim(Data_Type) <> "" Then Col_Names = Col_Names & "," & Title & " " & Data_Type
 
     Next i
-    FileClose(F)
+    Finally
+      FileClose(F)
+    End Try
 
     Col_Names = Col_Names & ")"
     Temp.Execute(Col_Names)
@@ -123,8 +126,9 @@ Module rptSelectiveReporting
     ' fixed tag columns.
     If SortKey = "" Then SortKey = "[Ear Number],[Official Tag]"
 
+    ' Jet allows at most ten fields in an index, so only the first ten columns are indexed.
     Col_Names = "CREATE INDEX [Sort Index] ON [Sort Table] (" _
-                    & SortKey & ")"
+                    & String.Join(",", Split(SortKey, ",").Take(10)) & ")"
     Temp.Execute(Col_Names)
 
     Col_Names = "CREATE TABLE [Report Table] ([Line Number] INTEGER, [Content] TEXT (255)"
