@@ -17,6 +17,7 @@ Module rptStockAudit
     ' Purpose   : CLEAR Temporary File
     '---------------------------------------------------------------------------------------
     Public Sub Clear_StockAudit()
+        If Animals.State = ADODB.ObjectStateEnum.adStateOpen Then Animals.Close()
         If Temp.State = ADODB.ObjectStateEnum.adStateOpen Then Temp.Close()
     End Sub
     '---------------------------------------------------------------------------------------
