@@ -260,7 +260,7 @@ Partial Public Class frmConversion13
           Table1.Fields(Prefix & " Tag").Value = Space(20)
         End If
         Command1 = Command1 + ",'" & Check_String(Table1.Fields(Prefix & " Tag").Value) & "'"
-        Command1 = Command1 + "," & Table1.Fields(Prefix & " Sex").Value
+        Command1 = Command1 + "," & If(IsDBNull(Table1.Fields(Prefix & " Sex").Value), "Null", Table1.Fields(Prefix & " Sex").Value)
         Command1 = Command1 + ",'" & SQL_Text(Table1.Fields(Prefix & " Colour").Value) & "'"
         If HERD_RECORDING Then
           Command1 = Command1 + "," & Table1.Fields(Prefix & " Vigour").Value
@@ -270,7 +270,7 @@ Partial Public Class frmConversion13
           Command1 = Command1 + ",0,0"
         End If
 
-        Command1 = Command1 + "," & Table1.Fields(Prefix & " Status").Value
+        Command1 = Command1 + "," & If(IsDBNull(Table1.Fields(Prefix & " Status").Value), "Null", Table1.Fields(Prefix & " Status").Value)
       Next COUNTER
 
       Command1 = Command1 + "," & Table1.Fields("Peak Yield").Value & "," & Table1.Fields("Total Yield").Value

@@ -465,9 +465,9 @@ Public Class frmConversion6
                 If IsDBNull(Table1.Fields(CT & " Tag").Value) Then Table1.Fields(CT & " Tag").Value = Space(20)
                 X = X & ",'" & Check_String(Table1.Fields(CT & " Tag").Value) & "'"
 
-                X = X & "," & Table1.Fields(CT & " Sex").Value
+                X = X & "," & If(IsDBNull(Table1.Fields(CT & " Sex").Value), "Null", Table1.Fields(CT & " Sex").Value)
                 X = X & ",'" & Table1.Fields(CT & " Colour").Value & "'"
-                X = X & "," & Table1.Fields(CT & " Status").Value
+                X = X & "," & If(IsDBNull(Table1.Fields(CT & " Status").Value), "Null", Table1.Fields(CT & " Status").Value)
             Next I
 
             X = X & "," & Table1.Fields("Peak Yield").Value
