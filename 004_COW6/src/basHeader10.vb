@@ -1243,7 +1243,7 @@ Module basHeader10
         ' Jet reads a #...# date literal month first, so every date spliced into SQL here goes
         ' through this pattern. A day-first string would swap day and month whenever the day is 12
         ' or less.
-        Return Format$(Date1, "MM/dd/yyyy")
+        Return Format$(Date1, "MM\/dd\/yyyy")
     End Function
 
     Public Sub Get_Config()

@@ -555,7 +555,7 @@ Partial Module basHeader
         '*
         '* Convert a date to mm/dd/yyyy format
         '*
-        Format_Date = Format(Date1, "MM/dd/yyyy")
+        Format_Date = Format(Date1, "MM\/dd\/yyyy")
     End Function
 
 End Module
