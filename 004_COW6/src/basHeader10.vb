@@ -170,6 +170,7 @@ Module basHeader10
         ' Engine Type 5 makes a Jet 4.0 format file. Catalog.Create fails if BUS_FILE already
         ' exists, so the path must be new.
         CAT.Create("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & BUS_FILE & ";Jet OLEDB:Engine Type=5")
+        CType(CAT.ActiveConnection, ADODB.Connection).Close()
         ' Every Create_* helper below runs on NewBusiness, so it must stay open until the last
         ' one. No table has a foreign key, so the helpers do not depend on each other's order.
         NewBusiness.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & BUS_FILE, "", "")

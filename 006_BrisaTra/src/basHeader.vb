@@ -673,6 +673,7 @@ Partial Module basHeader
         Show_Status("Creating Database", APP_NAME, 6400, False)
         ' Engine Type 5 creates a Jet 4.0 (Access 2000 format) database at BUS_FILE.
         cat.Create("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & BUS_FILE & ";Jet OLEDB:Engine Type=5")
+        CType(cat.ActiveConnection, ADODB.Connection).Close()
 
         ' Every Create_ sub writes through NewBusiness, so it must be open before the first of
         ' them runs.

@@ -14,6 +14,7 @@ Module rptCensusAndValuation
         ' Each run builds a fresh Jet database file holding only the report table.
         DB_FILE = Get_TempFile("CENSUS")
 		Cat.Create("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & DB_FILE & ";Jet OLEDB:Engine Type=5")
+		CType(Cat.ActiveConnection, ADODB.Connection).Close()
 		Temp.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & DB_FILE)
 
 		SQL = "CREATE TABLE [Report Table] ([Ear Number] TEXT (10)"

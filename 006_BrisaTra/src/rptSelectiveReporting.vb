@@ -56,6 +56,7 @@ Module rptSelectiveReporting
     ' Engine Type 5 makes Jet 4.0 create the empty database file before Temp opens it.
     CatX.Create("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" _
             & DB_FILE & ";Jet OLEDB:Engine Type=5")
+    CType(CatX.ActiveConnection, ADODB.Connection).Close()
     Temp.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & DB_FILE)
 
     '=== Create Tables ===

@@ -45,6 +45,7 @@ Module rptStartUpChecks
 
         DB_FILE = Get_TempFile("STARTUP")
         CatX.Create("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & DB_FILE & ";Jet OLEDB:Engine Type=5")
+        CType(CatX.ActiveConnection, ADODB.Connection).Close()
         Temp.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & DB_FILE)
         Temp.Execute("CREATE TABLE [Report Table] ([Line Number] INTEGER, [Content] TEXT (255),CONSTRAINT [Main Index] PRIMARY KEY ([Line Number]))")
         Temp.Execute("CREATE TABLE [Report Titles] ([Heading 1] TEXT (255),[Heading 2] TEXT (255))")

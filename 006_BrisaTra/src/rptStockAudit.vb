@@ -33,6 +33,7 @@ Module rptStockAudit
         ' Engine Type 5 makes a Jet 4.0 format file. The table is created and filled in this file,
         ' and View_Report reads it by path.
         catADOX.Create("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & DB_FILE & ";Jet OLEDB:Engine Type=5")
+        CType(catADOX.ActiveConnection, ADODB.Connection).Close()
         Temp.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & DB_FILE)
         S = "CREATE TABLE [Report Table] ([Ear Number] TEXT (10)"
         S = S & ",[Date of Birth] DATETIME, [Sex] INTEGER"
