@@ -246,7 +246,7 @@ Partial Module basHeader
         SQL1 = SQL1 & " VALUES (0,'" & Space(50) & "','" & Space(15) & "'"
         For i = 0 To UBound(Codes)
             ' Each code gets the same fixed starting date and a number of 0.
-            SQL1 = SQL1 & ",#" & Format_Date("31/12/2016") & "#,0"
+            SQL1 = SQL1 & ",#" & Format_Date(DateSerial(2016, 12, 31)) & "#,0"
         Next
         ' LSet pads or cuts to exactly 50 characters to fit TEXT (50). A longer DATA_PATH loses
         ' its tail.
