@@ -250,7 +250,7 @@ Partial Module basHeader
         Next
         ' LSet pads or cuts to exactly 50 characters to fit TEXT (50). A longer DATA_PATH loses
         ' its tail.
-        SQL1 = SQL1 & ",'" & LSet(DATA_PATH & "MAIL\", 50) & "',1)"
+        SQL1 = SQL1 & ",'" & Replace(LSet(DATA_PATH & "MAIL\", 50), "'", "''") & "',1)"
         NewBusiness.Execute(SQL1)
     End Sub
 
