@@ -36,7 +36,7 @@ ByVal ReturnLength As Short) As String
 
         rs.Open(SQLString, cn, CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockOptimistic)
 
-        If Not rs.EOF Then
+        If Not rs.EOF AndAlso Not IsDBNull(rs.Fields(ReturnItem).Value) Then
             Get_NumericDescription = rs.Fields(ReturnItem).Value
         Else
             Get_NumericDescription = ""
