@@ -38,8 +38,14 @@ Public Class ConversionTests
         cn.Close()
     End Sub
 
-    ''' <summary>Adds an animal with its other columns filled as the program fills them: spaces, 01/01/1980, 0.</summary>
+    ''' <summary>Adds an animal with its other columns filled as AddRow fills them.</summary>
     Private Sub AddAnimal(db As String, table As String, number As Integer, earNumber As String, born As Date)
+        AddRow(db, table, "[Animal Number] = " & number, "[Ear Number] = '" & Replace(earNumber, "'", "''") & "'",
+               "[Date of Birth] = #" & Format(born, "MM/dd/yyyy") & "#")
+    End Sub
+
+    ''' <summary>Adds a row with its columns filled as the program fills them (spaces, 01/01/1980, 0), then sets the given "[Column]=value" pairs on it.</summary>
+    Private Sub AddRow(db As String, table As String, ParamArray settings() As String)
         Dim columns = Query(db, "SELECT * FROM [" & table & "]")
         Dim names = "", values = ""
         For Each col As DataColumn In columns.Columns
@@ -47,8 +53,7 @@ Public Class ConversionTests
             values &= "," & If(col.DataType Is GetType(String), "' '", If(col.DataType Is GetType(Date), "#01/01/1980#", "0"))
         Next
         Execute(db, "INSERT INTO [" & table & "] (" & Mid(names, 2) & ") VALUES (" & Mid(values, 2) & ")",
-                "UPDATE [" & table & "] SET [Animal Number] = " & number & ", [Ear Number] = '" & Replace(earNumber, "'", "''") &
-                "', [Date of Birth] = #" & Format(born, "MM/dd/yyyy") & "# WHERE [Animal Number] = 0")
+                "UPDATE [" & table & "] SET " & String.Join(",", settings) & " WHERE [Animal Number] = 0")
     End Sub
 
     ''' <summary>Starts the program's form on the data folder, presses Start and closes the closing message.</summary>
@@ -138,5 +143,23 @@ Public Class ConversionTests
         Dim retaggings = Query(bus1, "SELECT * FROM [ReTaggings]")
         Assert.Equal("", retaggings.Rows(0)("Previous Tag"))
         Assert.Equal("", retaggings.Rows(0)("Comment"))
+    End Sub
+
+    <Fact>
+    Public Sub Start_ConvertsASingleCalfCalvingAServiceAwaitingItsPDAndAHeadingWithAnApostrophe()
+        Dim bus1 = MakeBusiness(1, 10)
+        AddRow(bus1, "Calvings", "[Animal Number]=1", "[Sequence]=1", "[No of Calves]=1", "[Calf 1 Sex]=2",
+               "[Calf 2 Sex]=Null", "[Calf 2 Status]=Null", "[Calf 3 Sex]=Null", "[Calf 3 Status]=Null")
+        AddRow(bus1, "Services", "[Animal Number]=1", "[Sequence]=1", "[Bull Used]=Null", "[PD Result]=Null")
+        Execute(bus1, "UPDATE [Headings] SET [Heading 1] = 'O''Neil''s herd'")
+
+        RunConversion(1)
+
+        Dim calving = Query(bus1, "SELECT * FROM [Calvings]").Rows(0)
+        Assert.Equal(2, calving("Calf 1 Sex"))
+        Assert.Equal({DBNull.Value, DBNull.Value}, {calving("Calf 2 Sex"), calving("Calf 3 Status")})
+        Dim service = Query(bus1, "SELECT * FROM [Services]").Rows(0)
+        Assert.Equal({DBNull.Value, DBNull.Value}, {service("Bull Used"), service("PD Result")})
+        Assert.Equal("O'Neil's herd", Query(bus1, "SELECT * FROM [Headings]").Rows(0)("Heading 1"))
     End Sub
 End Class
