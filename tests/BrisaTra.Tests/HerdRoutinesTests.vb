@@ -24,6 +24,9 @@ Partial Public Class StartTests
         Dim cow = Query(db, "SELECT * FROM [Cow Records] WHERE [Ear Number] = 'C1'").Rows(0)
         Assert.Equal({30.0F, 210.0F, 0.0F}, {cow("Current Recording"), cow("Total Yield"), cow("Milk Input")})
         Assert.Equal("50", CStr(Query(db, "SELECT * FROM [Group Statistics] WHERE [Group Code] = 'G1'").Rows(0)("Total Milk")))
+        ' Both cows calved in January in their first lactation: the month's yields count them once, in March 2024.
+        Dim yields = Assert.Single(Query(db, "SELECT * FROM [Monthly Yields]").Rows.Cast(Of DataRow))
+        Assert.Equal({"2024", "3", "2"}, {"Year", "Month", "Quantity 1"}.Select(Function(c) CStr(yields(c))))
         ' Feed is not budgeted: no feed statistics.
         Assert.Empty(Query(db, "SELECT * FROM [Feed Statistics]").Rows)
     End Sub
@@ -50,6 +53,8 @@ Partial Public Class StartTests
 
         Assert.Equal({"1", "2"}, Query(db, "SELECT * FROM [Action List]").Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Animal Number"))).Distinct())
         Assert.Single(Query(db, "SELECT * FROM [Fertility Statistics]").Rows)
+        ' Only Period End takes the recorded milk in.
+        Assert.Equal(30.0F, Query(db, "SELECT * FROM [Cow Records] WHERE [Ear Number] = 'C1'").Rows(0)("Milk Input"))
     End Sub
 
     <Fact>
