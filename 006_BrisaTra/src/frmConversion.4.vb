@@ -122,7 +122,7 @@ Partial Public Class frmConversion
                     Table1.Fields(Prefix & " Tag").Value = Space(20)
                 End If
                 Command1 = Command1 + ",'" & Check_String(Table1.Fields(Prefix & " Tag").Value) & "'"
-                Command1 = Command1 + "," & Table1.Fields(Prefix & " Sex").Value
+                Command1 = Command1 + "," & If(IsDBNull(Table1.Fields(Prefix & " Sex").Value), "Null", Table1.Fields(Prefix & " Sex").Value)
                 Command1 = Command1 + ",'" & Check_String(Table1.Fields(Prefix & " Colour").Value & "") & "'"
                 If HERD_RECORDING Then
                     Command1 = Command1 + "," & Table1.Fields(Prefix & " Vigour").Value
@@ -132,7 +132,7 @@ Partial Public Class frmConversion
                     Command1 = Command1 + ",0,0"
                 End If
 
-                Command1 = Command1 + "," & Table1.Fields(Prefix & " Status").Value
+                Command1 = Command1 + "," & If(IsDBNull(Table1.Fields(Prefix & " Status").Value), "Null", Table1.Fields(Prefix & " Status").Value)
             Next COUNTER
 
             Command1 = Command1 + "," & Table1.Fields("Peak Yield").Value & "," & Table1.Fields("Total Yield").Value
@@ -364,7 +364,7 @@ Partial Public Class frmConversion
             If Version_Number < 10 Then
                 strSql = strSql & "," & Get_AnimalNumber("Bull Used")
             Else
-                strSql = strSql & "," & Table1.Fields("Bull Used").Value
+                strSql = strSql & "," & IIf(IsDBNull(Table1.Fields("Bull Used").Value), "Null", Table1.Fields("Bull Used").Value)
             End If
             strSql = strSql & ",'" & Check_String("" & Table1.Fields("Inseminator Used").Value) & "'"
             If Has_Embryo_Ref_No Then
@@ -379,7 +379,7 @@ Partial Public Class frmConversion
             End If
             strSql = strSql & ",#" & Format_Date(Table1.Fields("Date Out").Value) & "#"
             strSql = strSql & ",#" & Format_Date(Table1.Fields("PD Date").Value) & "#"
-            strSql = strSql & "," & Table1.Fields("PD Result").Value
+            strSql = strSql & "," & IIf(IsDBNull(Table1.Fields("PD Result").Value), "Null", Table1.Fields("PD Result").Value)
             strSql = strSql & ",'" & Check_String(Table1.Fields("Comment").Value & "") & "')"
             cn.Execute(strSql)
             Update_ProgressBar()
