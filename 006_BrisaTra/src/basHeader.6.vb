@@ -296,7 +296,6 @@ GetOut:
                 Case 0 : frmView.Text = Title
                     If ShowAsDialog Then
                         frmView.ShowDialog()
-                        frmView.CleanUp_Report()
                         frmView.Dispose()
                     Else
                         frmView.Show()
