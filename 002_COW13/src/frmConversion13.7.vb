@@ -74,7 +74,7 @@ Partial Public Class frmConversion13
 			If IsDBNull(Table1.Fields("Service Type").Value) Then Table1.Fields("Service Type").Value = 0
 			
 			SQL = SQL & "," & Table1.Fields("Service Type").Value
-			SQL = SQL & "," & IIf(IsDBNull(Table1.Fields("Bull Used").Value), "Null", Table1.Fields("Bull Used").Value)
+			SQL = SQL & "," & If(IsDBNull(Table1.Fields("Bull Used").Value), "Null", Table1.Fields("Bull Used").Value)
 			' Adding "" turns a null into an empty string. Doubling the apostrophes keeps a quote
 			' inside the value from ending the SQL string literal.
 			SQL = SQL & ",'" & Replace(Table1.Fields("Inseminator Used").Value & "", "'", "''") & "'"
@@ -97,7 +97,7 @@ Partial Public Class frmConversion13
 			SQL = SQL & ",#" & Format_Date(Table1.Fields("Date Out").Value) & "#"
 			SQL = SQL & ",#" & Format_Date(Table1.Fields("PD Date").Value) & "#"
 			
-			SQL = SQL & "," & IIf(IsDBNull(Table1.Fields("PD Result").Value), "Null", Table1.Fields("PD Result").Value)
+			SQL = SQL & "," & If(IsDBNull(Table1.Fields("PD Result").Value), "Null", Table1.Fields("PD Result").Value)
 			SQL = SQL & ",'" & Check_String(Table1.Fields("Comment").Value & "") & "')"
 			
 			cn.Execute(SQL)

@@ -1782,7 +1782,7 @@ Public Class frmConversion6
             X = X & "," & Get_AnimalNumber(Table1.Fields("Bull Used").Value)
             X = X & ",'" & LSet(Table1.Fields("Inseminator Used").Value, 6) & "',#01/01/1980#"
             X = X & ",#" & Format_Date(Table1.Fields("PD Date").Value) & "#"
-            X = X & "," & IIf(IsDBNull(Table1.Fields("PD Result").Value), "Null", Table1.Fields("PD Result").Value)
+            X = X & "," & If(IsDBNull(Table1.Fields("PD Result").Value), "Null", Table1.Fields("PD Result").Value)
             X = X & ",'" & Check_String(Table1.Fields("Comment").Value & "") & "')"
             cn.Execute(X)
             Update_ProgressBar()

@@ -364,7 +364,7 @@ Partial Public Class frmConversion
             If Version_Number < 10 Then
                 strSql = strSql & "," & Get_AnimalNumber("Bull Used")
             Else
-                strSql = strSql & "," & IIf(IsDBNull(Table1.Fields("Bull Used").Value), "Null", Table1.Fields("Bull Used").Value)
+                strSql = strSql & "," & If(IsDBNull(Table1.Fields("Bull Used").Value), "Null", Table1.Fields("Bull Used").Value)
             End If
             strSql = strSql & ",'" & Check_String("" & Table1.Fields("Inseminator Used").Value) & "'"
             If Has_Embryo_Ref_No Then
@@ -379,7 +379,7 @@ Partial Public Class frmConversion
             End If
             strSql = strSql & ",#" & Format_Date(Table1.Fields("Date Out").Value) & "#"
             strSql = strSql & ",#" & Format_Date(Table1.Fields("PD Date").Value) & "#"
-            strSql = strSql & "," & IIf(IsDBNull(Table1.Fields("PD Result").Value), "Null", Table1.Fields("PD Result").Value)
+            strSql = strSql & "," & If(IsDBNull(Table1.Fields("PD Result").Value), "Null", Table1.Fields("PD Result").Value)
             strSql = strSql & ",'" & Check_String(Table1.Fields("Comment").Value & "") & "')"
             cn.Execute(strSql)
             Update_ProgressBar()
