@@ -37,6 +37,7 @@ Partial Public Class frmConversion13
             ' that Jet reads as a date.
             SQLstring = SQLstring & ",#" & Format_Date(Table1.Fields("Start Date").Value) & "#"
             SQLstring = SQLstring & ",#" & Format_Date(Table1.Fields("End Date").Value) & "#"
+            If IsDBNull(Table1.Fields("Omit from Occurrences").Value) Then Table1.Fields("Omit from Occurrences").Value = 0
             SQLstring = SQLstring & "," & Table1.Fields("Omit from Occurrences").Value & ")"
             cn.Execute(SQLstring)
 

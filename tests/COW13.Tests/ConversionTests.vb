@@ -105,6 +105,13 @@ Public Class ConversionTests
         AddRow("Groups", "[Animal Number]=1", "[Haulier]='HAUL'", "[Vehicle Number]='AB12 CDE'")
         AddRow("Anilog History", "[Group]=2")
         AddRow("Anilog New Tags", "[Date of Birth]=#04/03/2015#", "[Sex]='F'", "[Breed]='HF'", "[Group]=4")
+        ' Empty (null) fields: text is copied as empty and numbers as 0.
+        AddRow("Movements", "[Animal Number]=1", "[Comment]=NULL")
+        AddRow("Pharmacy", "[Batch Number]=NULL", "[Supplier]=NULL")
+        Run("UPDATE [Business Parameters] SET [Address 4] = NULL, [Fax Number] = NULL, [Email Address] = NULL")
+        AddRow("Monthly Yields", "[Quantity 1]=NULL", "[Value 2]=NULL")
+        AddRow("Other Statistics", "[Value 3]=NULL")
+        AddRow("Health Plan", "[Omit from Occurrences]=NULL")
 
         Convert()
 
@@ -130,6 +137,13 @@ Public Class ConversionTests
         ' The code tables new in version 13 are seeded from CATCODE.DAT.
         Assert.Equal(3, Read("SELECT * FROM [Disposal Reasons]", ""))
         Assert.Equal(2, Read("SELECT * FROM [Disposal Reasons] WHERE [Code] = '" & LSet("SL", 6) & "'", "BES Ref No"))
+        Assert.Equal("", Read("SELECT * FROM [Movements]", "Comment"))
+        Assert.Equal({"", ""}, {Read("SELECT * FROM [Pharmacy]", "Batch Number"), Read("SELECT * FROM [Pharmacy]", "Supplier")})
+        Assert.Equal({"", "", ""}, {"Address 4", "Fax Number", "Email Address"}.Select(Function(F) Read("SELECT * FROM [Business Parameters]", F)))
+        Assert.Equal(0, Read("SELECT * FROM [Monthly Yields]", "Quantity 1"))
+        Assert.Equal(0.0F, Read("SELECT * FROM [Monthly Yields]", "Value 2"))
+        Assert.Equal(0.0F, Read("SELECT * FROM [Other Statistics]", "Value 3"))
+        Assert.Equal(0, Read("SELECT * FROM [Health Plan]", "Omit from Occurrences"))
     End Sub
 
     <Fact>
