@@ -237,6 +237,7 @@ Partial Public Class frmConversion11
                 Sql &= "," & Table1.Fields("Bulls").Value
                 Sql &= ",#" & Format_Date(Table1.Fields("Start Date").Value) & "#"
                 Sql &= ",#" & Format_Date(Table1.Fields("End Date").Value) & "#"
+                If IsDBNull(Table1.Fields("Omit from Occurrences").Value) Then Table1.Fields("Omit from Occurrences").Value = 0
                 Sql &= "," & Table1.Fields("Omit from Occurrences").Value & ")"
                 cn.Execute(Sql)
                 Update_ProgressBar()

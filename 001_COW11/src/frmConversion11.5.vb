@@ -21,6 +21,8 @@ Partial Public Class frmConversion11
             ' The values must follow the same 24 Quantity/Value order as the column list built
             ' above.
             For I = 1 To 24
+                If IsDBNull(Table1.Fields("Quantity" & Str(I)).Value) Then Table1.Fields("Quantity" & Str(I)).Value = 0
+                If IsDBNull(Table1.Fields("Value" & Str(I)).Value) Then Table1.Fields("Value" & Str(I)).Value = 0
                 Temp += "," & Table1.Fields("Quantity" & Str(I)).Value & "," & Table1.Fields("Value" & Str(I)).Value
             Next
             Temp += "," & Table1.Fields("Total Dry").Value & "," & Table1.Fields("Total Culled").Value
@@ -50,7 +52,7 @@ Partial Public Class frmConversion11
             ' 6 and 15 spaces.
             Temp += ",'" & Space(6) & "','" & Space(15) & "'"
             Temp += "," & Table1.Fields("Registered").Value
-            Temp += ",'" & Check_String(Table1.Fields("Comment").Value) & "')"
+            Temp += ",'" & Check_String(Table1.Fields("Comment").Value & "") & "')"
             cn.Execute(Temp)
             Update_ProgressBar()
             Table1.MoveNext()
@@ -73,6 +75,7 @@ Partial Public Class frmConversion11
             ' and its text value closes the row.
             Temp += ",[Dummy]) VALUES ('" & Escape_Quotes(Table1.Fields("Group Code").Value) & "'"
             For I = 1 To 30
+                If IsDBNull(Table1.Fields("Value" & Str(I)).Value) Then Table1.Fields("Value" & Str(I)).Value = 0
                 Temp += "," & Table1.Fields("Value" & Str(I)).Value
             Next
             Temp += ",'" & Escape_Quotes(Table1.Fields("Dummy").Value) & "')"
@@ -93,12 +96,12 @@ Partial Public Class frmConversion11
         If Not Table1.EOF Then
             Dim Temp As String = "UPDATE [Business Parameters] SET [Business Name] = '" & Check_String(Table1.Fields("Business Name").Value) & "'"
             For I = 1 To 4
-                Temp += ",[Address" & Str(I) & "] = '" & Check_String(Table1.Fields("Address" & Str(I)).Value) & "'"
+                Temp += ",[Address" & Str(I) & "] = '" & Check_String(Table1.Fields("Address" & Str(I)).Value & "") & "'"
             Next
             Temp += ",[Post Code] = '" & Check_String(Table1.Fields("Post Code").Value) & "'"
             Temp += ",[Tel Number] = '" & Check_String(Table1.Fields("Tel Number").Value) & "'"
-            Temp += ",[Fax Number] = '" & Check_String(Table1.Fields("Fax Number").Value) & "'"
-            Temp += ",[Email Address] = '" & Check_String(Table1.Fields("Email Address").Value) & "'"
+            Temp += ",[Fax Number] = '" & Check_String(Table1.Fields("Fax Number").Value & "") & "'"
+            Temp += ",[Email Address] = '" & Check_String(Table1.Fields("Email Address").Value & "") & "'"
             Temp += ",[Holding Number] = '" & Escape_Quotes(Table1.Fields("Holding Number").Value) & "'"
             Temp += ",[CTSSIS Number] = '" & Escape_Quotes(Table1.Fields("CTSSIS Number").Value) & "'"
             ' The # delimiters mark a date literal in the Jet/Access SQL dialect.
@@ -152,12 +155,12 @@ Partial Public Class frmConversion11
             Temp += "," & Table1.Fields("Quantity Purchased").Value
             Temp += "," & Table1.Fields("Current Stock").Value
             Temp += "," & Table1.Fields("Cost").Value
-            Temp += ",'" & Check_String(Table1.Fields("Batch Number").Value) & "'"
+            Temp += ",'" & Check_String(Table1.Fields("Batch Number").Value & "") & "'"
             Temp += ",#" & Format_Date(Table1.Fields("Expiry").Value) & "#"
             Temp += "," & Table1.Fields("Beef Withdrawal").Value
             Temp += "," & Table1.Fields("Milk Withdrawal").Value
             Temp += "," & Table1.Fields("Expired").Value
-            Temp += ",'" & Check_String(Table1.Fields("Supplier").Value) & "')"
+            Temp += ",'" & Check_String(Table1.Fields("Supplier").Value & "") & "')"
             cn.Execute(Temp)
             Update_ProgressBar()
             Table1.MoveNext()

@@ -44,7 +44,7 @@ Public Class ConversionTests
                "[Date of Birth] = #" & Format(born, "MM/dd/yyyy") & "#")
     End Sub
 
-    ''' <summary>Adds a row with its columns filled as the program fills them (spaces, 01/01/1980, 0), then sets the given "[Column]=value" pairs on it.</summary>
+    ''' <summary>Adds a row with its columns filled as the program fills them (spaces, 01/01/1980, 0), then sets the given "[Column]=value" pairs on it (on every row of a table with no Animal Number).</summary>
     Private Sub AddRow(db As String, table As String, ParamArray settings() As String)
         Dim columns = Query(db, "SELECT * FROM [" & table & "]")
         Dim names = "", values = ""
@@ -53,7 +53,7 @@ Public Class ConversionTests
             values &= "," & If(col.DataType Is GetType(String), "' '", If(col.DataType Is GetType(Date), "#01/01/1980#", "0"))
         Next
         Execute(db, "INSERT INTO [" & table & "] (" & Mid(names, 2) & ") VALUES (" & Mid(values, 2) & ")",
-                "UPDATE [" & table & "] SET " & String.Join(",", settings) & " WHERE [Animal Number] = 0")
+                "UPDATE [" & table & "] SET " & String.Join(",", settings) & If(columns.Columns.Contains("Animal Number"), " WHERE [Animal Number] = 0", ""))
     End Sub
 
     ''' <summary>Starts the program's form on the data folder, presses Start and closes the closing message.</summary>
@@ -132,7 +132,14 @@ Public Class ConversionTests
     Public Sub Start_CopiesANullTextFieldAsEmptyWhereTheCodeAddsEmptyText()
         Dim bus1 = MakeBusiness(1, 10)
         Execute(bus1, "INSERT INTO [Anilog New Tags] ([Electronic Tag],[Official Tag],[Ear Number]) VALUES ('982 000000000001','UK123456700001','A''1')",
-                "INSERT INTO [ReTaggings] ([Animal Number],[Date],[Sequence]) VALUES (1,#02/01/2019#,1)")
+                "INSERT INTO [ReTaggings] ([Animal Number],[Date],[Sequence]) VALUES (1,#02/01/2019#,1)",
+                "UPDATE [Business Parameters] SET [Address 4] = Null, [Fax Number] = Null, [Email Address] = Null")
+        AddRow(bus1, "Movements", "[Animal Number]=1", "[Comment]=Null")
+        AddRow(bus1, "Pharmacy", "[Batch Number]=Null", "[Supplier]=Null")
+        ' A null number in these tables goes in as 0.
+        AddRow(bus1, "Monthly Yields", "[Quantity 1]=Null", "[Value 2]=Null")
+        AddRow(bus1, "Other Statistics", "[Value 3]=Null")
+        AddRow(bus1, "Health Plan", "[Omit from Occurrences]=Null")
 
         RunConversion(1)
 
@@ -143,6 +150,15 @@ Public Class ConversionTests
         Dim retaggings = Query(bus1, "SELECT * FROM [ReTaggings]")
         Assert.Equal("", retaggings.Rows(0)("Previous Tag"))
         Assert.Equal("", retaggings.Rows(0)("Comment"))
+        Assert.Equal("", Query(bus1, "SELECT * FROM [Movements]").Rows(0)("Comment"))
+        Dim batch = Query(bus1, "SELECT * FROM [Pharmacy]").Rows(0)
+        Assert.Equal({"", ""}, {batch("Batch Number"), batch("Supplier")})
+        Dim business = Query(bus1, "SELECT * FROM [Business Parameters]").Rows(0)
+        Assert.Equal({"", "", ""}, {business("Address 4"), business("Fax Number"), business("Email Address")})
+        Dim yields = Query(bus1, "SELECT * FROM [Monthly Yields]").Rows(0)
+        Assert.Equal({0, 0}, {CInt(yields("Quantity 1")), CInt(yields("Value 2"))})
+        Assert.Equal(0, CInt(Query(bus1, "SELECT * FROM [Other Statistics]").Rows(0)("Value 3")))
+        Assert.Equal(0, Query(bus1, "SELECT * FROM [Health Plan]").Rows(0)("Omit from Occurrences"))
     End Sub
 
     <Fact>
