@@ -576,7 +576,7 @@ Public Class frmConversion6
                     X = X & "," & Table1.Fields("Total Wastes").Value
                     X = X & "," & Table1.Fields("Total PD Positives").Value
                     X = X & "," & Table1.Fields("Total PD Negatives").Value
-                    X = X & ",'" & Table1.Fields("Comment").Value & "'"
+                    X = X & ",'" & Check_String(Table1.Fields("Comment").Value & "") & "'"
                 Case 4
                     For I = 1 To 4
                         X = X & ",'" & Check_String(Table1.Fields("Address" & Str(I)).Value) & "'"
@@ -1203,6 +1203,8 @@ Public Class frmConversion6
             X = X & " VALUES (" & Table1.Fields("Year").Value & "," & Table1.Fields("Month").Value
             X = X & "," & Table1.Fields("Sequence").Value
             For I = 1 To 24
+                If IsDBNull(Table1.Fields("Quantity" & Str(I)).Value) Then Table1.Fields("Quantity" & Str(I)).Value = 0
+                If IsDBNull(Table1.Fields("Value" & Str(I)).Value) Then Table1.Fields("Value" & Str(I)).Value = 0
                 X = X & "," & Table1.Fields("Quantity" & Str(I)).Value
                 X = X & "," & Table1.Fields("Value" & Str(I)).Value
             Next I
@@ -1247,7 +1249,7 @@ Public Class frmConversion6
             X = X & ",'" & LSet(Table1.Fields("Moved From").Value, 6) & "','"
             X = X & LSet(Table1.Fields("Moved To").Value, 6) & "'"
             X = X & "," & Table1.Fields("Registered").Value
-            X = X & ",'" & Check_String(Table1.Fields("Comment").Value) & "')"
+            X = X & ",'" & Check_String(Table1.Fields("Comment").Value & "") & "')"
             cn.Execute(X)
             Update_ProgressBar()
             Table1.MoveNext()
@@ -1272,6 +1274,7 @@ Public Class frmConversion6
             Next I
             X = X & ",[Dummy]) VALUES ('" & Table1.Fields("Group Code").Value & "'"
             For I = 1 To 30
+                If IsDBNull(Table1.Fields("Value" & Str(I)).Value) Then Table1.Fields("Value" & Str(I)).Value = 0
                 X = X & "," & Table1.Fields("Value" & Str(I)).Value
             Next I
             X = X & ",'" & Table1.Fields("Dummy").Value & "')"
@@ -1294,10 +1297,10 @@ Public Class frmConversion6
         If Not Table1.EOF Then
             Dim X As String = "UPDATE [Business Parameters] SET [Business Name] = '" & Check_String(Table1.Fields("Business Name").Value) & "'"
             For I = 1 To 4
-                X = X & ",[Address" & Str(I) & "] = '" & Check_String(Table1.Fields("Address" & Str(I)).Value) & "'"
+                X = X & ",[Address" & Str(I) & "] = '" & Check_String(Table1.Fields("Address" & Str(I)).Value & "") & "'"
             Next I
             X = X & ",[Tel Number] = '" & Check_String(Table1.Fields("Tel Number").Value) & "'"
-            X = X & ",[Fax Number] = '" & Check_String(Table1.Fields("Fax Number").Value) & "'"
+            X = X & ",[Fax Number] = '" & Check_String(Table1.Fields("Fax Number").Value & "") & "'"
             X = X & ",[Holding Number] = ' " & Table1.Fields("CPH Number").Value & "'"
             X = X & ",[Password] = '" & Table1.Fields("Password").Value & "'"
             X = X & ",[Anilog Version] = " & Table1.Fields("Anilog Version").Value
@@ -1943,7 +1946,7 @@ Public Class frmConversion6
             Dim X As String = "INSERT INTO [Yield Breakdown Sets] ([Set Number],[Desc]"
             X = X & ",[Omit from Occurrences])"
             X = X & " VALUES ('" & LSet(Table1.Fields("Set Number").Value, 6) & "','"
-            X = X & Table1.Fields("Desc").Value & "',0)"
+            X = X & Check_String(Table1.Fields("Desc").Value & "") & "',0)"
             cn.Execute(X)
             Update_ProgressBar()
             Table1.MoveNext()

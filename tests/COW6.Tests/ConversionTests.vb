@@ -23,14 +23,14 @@ Public Class Converted
         Version5.Create(Data & "BUS1/DAIRY.MDB")
         Dim Db As New ADODB.Connection
         Db.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Data & "BUS1/DAIRY.MDB")
-        Db.Execute("UPDATE [Business Parameters] SET [CTSSIS Number] = 'SIS123'")
+        Db.Execute("UPDATE [Business Parameters] SET [CTSSIS Number] = 'SIS123', [Address 4] = Null, [Fax Number] = Null")
         Add(Db, "Bull Records", "Metal Tag", Bull, "Ear Number", "B2")
         Add(Db, "Cow Records", "Metal Tag", Cow, "Ear Number", "C1", "Bull Used", Bull, "Date Grouped", DBNull.Value, "Date Replaced", #4/3/2005#)
         Add(Db, "Health", "Metal Tag", Cow, "Date", #3/10/2005#, "Drug Code", "PEN", "Batch Number", "B1", "Withdrawal 1", 7)
         Add(Db, "Health", "Metal Tag", Cow, "Date", #3/12/2005#, "Drug Code", "PEN", "Batch Number", "B1", "Withdrawal 1", 7)
         Add(Db, "Services", "Metal Tag", Cow, "Bull Used", Bull, "Service Type", DBNull.Value)
         Add(Db, "Calvings", "Metal Tag", Cow, "Bull Used", Bull, "Lactation Number", 2, "Calf 1 ID", DBNull.Value)
-        Add(Db, "Movements", "Metal Tag", Cow, "Date", #2/1/2005#, "Movement Type", "M")
+        Add(Db, "Movements", "Metal Tag", Cow, "Date", #2/1/2005#, "Movement Type", "M", "Comment", DBNull.Value)
         Add(Db, "Movements", "Metal Tag", Cow, "Date", #2/2/2005#, "Movement Type", "G")
         Add(Db, "Movements", "Metal Tag", Cow, "Date", #2/3/2005#, "Movement Type", DBNull.Value)
         Add(Db, "Weighings", "Metal Tag", Bull, "Weight", 800)
@@ -39,6 +39,10 @@ Public Class Converted
         Add(Db, "Drug Details", "Code", "PEN", "Batch Number", "B1", "Withdrawal 1", 28, "Withdrawal 2", 4, "Comment", "Vet Supplies")
         Add(Db, "Rations", "Code", "R1", "Desc", "Cow's mix", "Ration Type", "C", "Omit from Occurrences", DBNull.Value)
         Add(Db, "Ration Analysis", "Code", "R1", "Analysis Code", 1, "Value", 12.5)
+        Add(Db, "Monthly Yields", "Quantity 1", DBNull.Value, "Value 2", DBNull.Value)
+        Add(Db, "Other Statistics", "Value 3", DBNull.Value)
+        Add(Db, "Yield Breakdown Sets", "Set Number", "S1", "Desc", "Cow's set")
+        Add(Db, "Inseminator Records", "Code", "AI", "Desc", "AI", "Comment", "Jim's")
         Db.Close()
 
         Directory.CreateDirectory(Data & "BUS2")
@@ -111,6 +115,18 @@ Public Class ConversionTests
         Assert.Equal({"R1    ", "Cows mix", "C"}, {Feed("Code"), Feed("Desc"), Feed("Feed Type")})
         Assert.Equal(0, Feed("Omit from Occurrences"))
         Assert.Equal(12.5, One("SELECT * FROM [Feed Analysis]")("Value"))
+    End Sub
+
+    <Fact>
+    Public Sub CopiesAnEmptyFieldAsBlankOrZeroAndAnApostropheAsABackquote()
+        Dim Business = One("SELECT * FROM [Business Parameters]")
+        Assert.Equal({"", ""}, {Business("Address 4"), Business("Fax Number")})
+        Assert.Equal("", Rows(Db, "SELECT * FROM [Movements] ORDER BY [Date]")(0)("Comment"))
+        Dim Yields = One("SELECT * FROM [Monthly Yields]")
+        Assert.Equal({0, 0}, {CInt(Yields("Quantity 1")), CInt(Yields("Value 2"))})
+        Assert.Equal(0, CInt(One("SELECT * FROM [Other Statistics]")("Value 3")))
+        Assert.Equal("Cow`s set", One("SELECT * FROM [Yield Breakdown Sets]")("Desc"))
+        Assert.Equal("Jim`s", RTrim(One("SELECT * FROM [Inseminator Records]")("Comment")))
     End Sub
 
     <Fact>
