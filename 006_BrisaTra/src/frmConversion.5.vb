@@ -208,6 +208,7 @@ Partial Public Class frmConversion
             SQLstring = SQLstring & "," & Table1.Fields("Bulls").Value
             SQLstring = SQLstring & ",#" & Format_Date(Table1.Fields("Start Date").Value) & "#"
             SQLstring = SQLstring & ",#" & Format_Date(Table1.Fields("End Date").Value) & "#"
+            If IsDBNull(Table1.Fields("Omit from Occurrences").Value) Then Table1.Fields("Omit from Occurrences").Value = 0
             SQLstring = SQLstring & "," & Table1.Fields("Omit from Occurrences").Value & ")"
             cn.Execute(SQLstring)
 

@@ -38,6 +38,8 @@ Partial Public Class frmConversion
 				sSQL = sSQL & " VALUES (" & Table1.Fields("Year").Value & "," & Table1.Fields("Month").Value
 				sSQL = sSQL & "," & Table1.Fields("Sequence").Value
 				For I = 1 To 24
+					If IsDBNull(Table1.Fields("Quantity" & Str(I)).Value) Then Table1.Fields("Quantity" & Str(I)).Value = 0
+					If IsDBNull(Table1.Fields("Value" & Str(I)).Value) Then Table1.Fields("Value" & Str(I)).Value = 0
 					sSQL = sSQL & "," & Table1.Fields("Quantity" & Str(I)).Value & "," & Table1.Fields("Value" & Str(I)).Value
 				Next
 				sSQL = sSQL & "," & Table1.Fields("Total Dry").Value & "," & Table1.Fields("Total Culled").Value
@@ -100,7 +102,7 @@ Partial Public Class frmConversion
 				sSQL = sSQL & ",'" & Space(6) & "','" & Space(15) & "'"
 			End If
 			sSQL = sSQL & "," & Table1.Fields("Registered").Value
-			sSQL = sSQL & ",'" & Check_String(Table1.Fields("Comment").Value) & "')"
+			sSQL = sSQL & ",'" & Check_String(Table1.Fields("Comment").Value & "") & "')"
 			cn.Execute(sSQL)
 			Update_ProgressBar()
 			Table1.MoveNext()
@@ -148,6 +150,7 @@ Partial Public Class frmConversion
 				Next
 				sSQL = sSQL & ",[Dummy]) VALUES ('" & Check_String(LSet(Table1.Fields("Group Code").Value, 6)) & "'"
 				For I = 1 To 30
+					If IsDBNull(Table1.Fields("Value" & Str(I)).Value) Then Table1.Fields("Value" & Str(I)).Value = 0
 					sSQL = sSQL & "," & Table1.Fields("Value" & Str(I)).Value
 				Next
 				sSQL = sSQL & ",'" & Check_String(Table1.Fields("Dummy").Value) & "')"
@@ -169,16 +172,16 @@ Partial Public Class frmConversion
 			Dim I As Short
 			Dim sSQL As String = "UPDATE [Business Parameters] SET [Business Name] = '" & Check_String(Table1.Fields("Business Name").Value) & "'"
 			For I = 1 To 4
-				sSQL = sSQL & ",[Address" & Str(I) & "] = '" & Check_String(Table1.Fields("Address" & Str(I)).Value) & "'"
+				sSQL = sSQL & ",[Address" & Str(I) & "] = '" & Check_String(Table1.Fields("Address" & Str(I)).Value & "") & "'"
 			Next
 			If Version_Number > 9 Then sSQL = sSQL & ",[Post Code] = '" & Check_String(Table1.Fields("Post Code").Value) & "'"
 			sSQL = sSQL & ",[Tel Number] = '" & Check_String(Table1.Fields("Tel Number").Value) & "'"
-			sSQL = sSQL & ",[Fax Number] = '" & Check_String(Table1.Fields("Fax Number").Value) & "'"
+			sSQL = sSQL & ",[Fax Number] = '" & Check_String(Table1.Fields("Fax Number").Value & "") & "'"
 			If Version_Number > 9 Then
 				' Mobile Number, VAT Reg Number and Anilog Feature are optional. They are copied
 				' only when the source table has the column.
 				If IsColumn_Present("Business Parameters", "Mobile Number", TEMP_FILE) = True Then sSQL = sSQL & ",[Mobile Number] = '" & Check_String(Table1.Fields("Mobile Number").Value) & "'"
-				sSQL = sSQL & ",[Email Address] = '" & Check_String(Table1.Fields("Email Address").Value) & "'"
+				sSQL = sSQL & ",[Email Address] = '" & Check_String(Table1.Fields("Email Address").Value & "") & "'"
 				If IsColumn_Present("Business Parameters", "VAT Reg Number", TEMP_FILE) = True Then sSQL = sSQL & ",[VAT Reg Number] = '" & Check_String(Table1.Fields("VAT Reg Number").Value) & "'"
 				sSQL = sSQL & ",[Holding Number] = '" & Check_String(Table1.Fields("Holding Number").Value) & "'"
 			Else

@@ -34,7 +34,7 @@ Partial Public Class StartTests
     <Fact>
     Public Sub Version13File_IsConvertedAtStart_KeepingItsRows()
         Dim db = MakeVersion13()
-        Execute(db, "UPDATE [Business Parameters] SET [Business Name] = 'O''Neil Farm'",
+        Execute(db, "UPDATE [Business Parameters] SET [Business Name] = 'O''Neil Farm', [Address 4] = Null, [Fax Number] = Null, [Email Address] = Null",
                 "UPDATE [BES Parameters] SET [ScotEID Username] = 'scot1'",
                 "INSERT INTO [Breed Codes] ([Code],[Desc],[Omit from Occurrences]) VALUES ('XX    ','Cross',0)")
         AddRow(db, "Bull Records", "[Animal Number]=1", "[Ear Number]='B1'")
@@ -43,6 +43,11 @@ Partial Public Class StartTests
         AddRow(db, "Services", "[Animal Number]=2", "[Date]=#04/25/2020#", "[Bull Used]=1")
         AddRow(db, "Health", "[Animal Number]=2", "[Date]=#12/25/2019#", "[Health Code]='MAST'", "[Comment]='Left fore'")
         AddRow(db, "Feed Prices", "[Feed Code]='HAY'", "[Date]=#06/01/2020#", "[Price]=120.5")
+        ' Empty (null) fields: text is copied as empty and numbers as 0.
+        AddRow(db, "Movements", "[Animal Number]=2", "[Comment]=Null")
+        AddRow(db, "Monthly Yields", "[Quantity 1]=Null", "[Value 2]=Null")
+        AddRow(db, "Other Statistics", "[Value 3]=Null")
+        AddRow(db, "Health Plan", "[Omit from Occurrences]=Null")
 
         Dim seen = Run("convert")
 
@@ -65,6 +70,12 @@ Partial Public Class StartTests
         Assert.Equal({"2", "MAST", "Left fore", "25/12/2019"}, {CStr(health("Animal Number")), Trim(health("Health Code")), Trim(health("Comment")), Format(health("Date"), "dd/MM/yyyy")})
         Dim price = Query(db, "SELECT * FROM [Feed Prices]").Rows(0)
         Assert.Equal({"HAY", "01/06/2020", "120.5"}, {Trim(price("Feed Code")), Format(price("Date"), "dd/MM/yyyy"), CStr(price("Price"))})
+        Assert.Equal({"", "", ""}, {params("Address 4"), params("Fax Number"), params("Email Address")}.Select(Function(v) Trim(v)))
+        Assert.Equal("", Trim(Query(db, "SELECT * FROM [Movements]").Rows(0)("Comment")))
+        Dim yields = Query(db, "SELECT * FROM [Monthly Yields]").Rows(0)
+        Assert.Equal({0, 0}, {CInt(yields("Quantity 1")), CInt(yields("Value 2"))})
+        Assert.Equal(0, CInt(Query(db, "SELECT * FROM [Other Statistics]").Rows(0)("Value 3")))
+        Assert.Equal(0, CInt(Query(db, "SELECT * FROM [Health Plan]").Rows(0)("Omit from Occurrences")))
     End Sub
 
     ''' <summary>Before version 12 pregnancy diagnoses sit on the Services rows: they become PDs rows and the cow's Last PD.</summary>
