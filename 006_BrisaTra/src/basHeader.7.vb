@@ -70,10 +70,11 @@ Partial Module basHeader
                     End If
                     iX += 1
                 Next
-                ' temp is reset for each property so a primary-key flag does not carry over to the
-                ' next property.
+                ' temp and the scale are reset for each property so a primary-key flag or a scale
+                ' does not carry over to the next property.
                 TbType = ""
                 temp = TbType
+                prec_f = 0
                 For Each s As String In attArgs
                     Dim n() As String = Split(s, "=")
                     Select Case Trim(n(0))
@@ -331,9 +332,9 @@ Partial Module basHeader
                                     ' this instance.
                                     If isAdmin = True Then
                                         MyService.Start()
-                                        ' WaitForStatus has no timeout here, so it waits until the
-                                        ' service reports Running.
-                                        MyService.WaitForStatus(ServiceProcess.ServiceControllerStatus.Running)
+                                        ' Waits up to 30 seconds for the service to report Running;
+                                        ' after that the timeout goes to the Catch below.
+                                        MyService.WaitForStatus(ServiceProcess.ServiceControllerStatus.Running, TimeSpan.FromSeconds(30))
                                         System.Threading.Thread.Sleep(1000)
                                     Else
                                         ' Restart program and run as admin

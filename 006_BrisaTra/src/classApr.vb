@@ -313,7 +313,7 @@ ErrorHandler:
         aprActioncodesSend = -1
 
     End Function
-    Public Function aprAssignmentsCountRequest(ByVal numRecords As Integer) As Short
+    Public Function aprAssignmentsCountRequest(ByRef numRecords As Integer) As Short
         Dim sMsgBytes As String
         Dim sMsg As String
         Dim iStatus As Short
