@@ -93,6 +93,8 @@ namespace P3EDriver
         private byte[] sendMsg = new byte[0];
         private byte[] sendMsgConfirmed = new byte[0];
         private bool sendMsgAcked = false;
+        // True while the message in flight (sendMsg) is the confirmed one, so only its ACK settles it.
+        private bool sendMsgIsConfirmed = false;
         static int RECEIVE_MSG_QUEUE_SIZE = 10;
         static int SEND_MSG_QUEUE_SIZE = 3;
         /// <summary>
@@ -405,8 +407,11 @@ namespace P3EDriver
             DataReceived = tmpDataReceived;
             // send events to re-establish the presence of the node, but only if the 
             // connection is really established
-            NotifyNodePresent(ConnStatus.Lost);
-            NotifyNodePresent(ConnStatus.Connected);
+            if (connStatus.Equals(ConnStatus.Connected))
+            {
+                NotifyNodePresent(ConnStatus.Lost);
+                NotifyNodePresent(ConnStatus.Connected);
+            }
         }
 
 
@@ -487,8 +492,8 @@ namespace P3EDriver
             }
             else
             {
-                // Closes whatever writer Console currently holds before restoring the saved one.
-                Console.Out.Close();
+                // Closes the log file writer, if Console holds one, before restoring the saved one.
+                if (Console.Out != defaultTextWriter) Console.Out.Close();
                 Console.SetOut(defaultTextWriter);
                 System.IO.Stream stdout = Console.OpenStandardOutput();
             }
@@ -672,6 +677,7 @@ namespace P3EDriver
                     if (msgInstance != null)
                     {
                         sendMsg = msgInstance;
+                        sendMsgIsConfirmed = true;
                         sendMsgTime = DateTime.Now.Ticks;
                         sendStatus = SendStatus.MessageSend;
                         SendData(sendMsg);
@@ -697,6 +703,7 @@ namespace P3EDriver
                             lock (this)
                             {
                                 sendMsg = msgInstance;
+                                sendMsgIsConfirmed = false;
                                 sendMsgTime = DateTime.Now.Ticks;
                                 sendStatus = SendStatus.MessageSend;
                                 SendData(sendMsg);
@@ -1006,15 +1013,15 @@ namespace P3EDriver
                             msgReceivedIndex = 0;
                             Log(LogMsgType.Incoming, "A  ");
                             // An ACK only settles the outstanding message after a message was
-                            // sent. Clearing sendMsgConfirmed here is what lets SendConfirmed
-                            // return true.
+                            // sent. Clearing sendMsgConfirmed here, when the message acknowledged
+                            // is the confirmed one, is what lets SendConfirmed return true.
                             if (sendStatus == SendStatus.MessageSend)
                             {
                                 // Need to sync access to sendMsgConfirmed
                                 lock (this)
                                 {
                                     sendMsg = new byte[0];
-                                    if (sendMsgConfirmed.Length > 0)
+                                    if (sendMsgIsConfirmed && sendMsgConfirmed.Length > 0)
                                     {
                                         sendMsgConfirmed = new byte[0]; 
                                         sendMsgAcked = true;

@@ -1,3 +1,6 @@
+using System;
+using System.Collections.Generic;
+using System.IO;
 using System.Threading;
 using P3EDriver;
 using VScanComm.Tests;
@@ -10,12 +13,29 @@ namespace P3EDriver.Tests
         [Fact]
         public void OpeningAPortThatDoesNotExistFailsAndLeavesTheDriverClosed()
         {
-            var driver = new P3ESerialDriver();
+            TextWriter console = Console.Out;
+            StringWriter output = new StringWriter();
+            Console.SetOut(output);
+            try
+            {
+                var driver = new P3ESerialDriver();
+                // The driver, logging nothing, leaves the program's console output open.
+                Console.Write("still open");
+                Assert.Equal("still open", output.ToString());
 
-            Assert.False(driver.IsComportAvailable("/dev/ttyNOSUCHPORT"));
-            Assert.False(driver.OpenComport("/dev/ttyNOSUCHPORT", 115200));
-            Assert.False(driver.IsOpen());
-            Assert.False(driver.IsNodePresent());
+                Assert.False(driver.IsComportAvailable("/dev/ttyNOSUCHPORT"));
+                Assert.False(driver.OpenComport("/dev/ttyNOSUCHPORT", 115200));
+                Assert.False(driver.IsOpen());
+                Assert.False(driver.IsNodePresent());
+                // A freeze (as for a firmware load) does not make the absent node present.
+                driver.FreezeConnection();
+                driver.UnFreezeConnection();
+                Assert.False(driver.IsNodePresent());
+            }
+            finally
+            {
+                Console.SetOut(console);
+            }
         }
 
         [Fact]
@@ -37,6 +57,35 @@ namespace P3EDriver.Tests
 
                 driver.CloseComport();
                 Assert.False(driver.IsOpen());
+            }
+        }
+
+        [Fact]
+        public void AConfirmedMessageSentWhileAQueuedOneIsInFlightIsSentAfterIt()
+        {
+            using (StandInReader reader = new StandInReader())
+            {
+                var driver = new P3ESerialDriver();
+                Assert.True(driver.OpenComport(reader.Port, 115200));
+                for (int i = 0; i < 150 && !driver.IsNodePresent(); i++) Thread.Sleep(20);
+                driver.EnableQueue();
+
+                // The reader refuses the queued message ten times, so it is still in flight when the
+                // confirmed one is given; only the queued message's ACK follows.
+                reader.Command("nack 10");
+                Thread.Sleep(200);
+                Assert.True(driver.Send(new byte[] { 0x00, 0x42 }));
+                Thread.Sleep(200);
+                Assert.True(driver.SendConfirmed(new byte[] { 0x00, 0x45 }));
+
+                List<byte> answered = new List<byte>();
+                for (int i = 0; i < 150 && !answered.Contains(0x85); i++)
+                {
+                    byte[] answer = driver.Receive();
+                    if (answer != null) answered.Add(answer[1]); else Thread.Sleep(20);
+                }
+                Assert.Equal(new byte[] { 0x82, 0x85 }, answered);
+                driver.CloseComport();
             }
         }
     }
