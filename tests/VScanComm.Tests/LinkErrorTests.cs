@@ -64,6 +64,7 @@ namespace VScanComm.Tests
             {
                 DlRecordsError error;
                 VScanTable table = reader.Download(false, out error);
+                ApplFirmwareObject application = reader.Get<ApplFirmwareObject>();
                 reader.Command("silent");
                 // The stand-in takes the command from its input, while the link still counts it present.
                 Thread.Sleep(300);
@@ -81,6 +82,11 @@ namespace VScanComm.Tests
                 database.UploadRecords(table);
                 Assert.True(done.WaitOne(20000));
                 Assert.Equal(ProgressStatus.ERROR, ended);
+
+                // The load state, asked of the silent reader, is given up on as 0xFF.
+                Task<byte> state = Task.Run(() => application.LoadState);
+                Assert.True(state.Wait(30000));
+                Assert.Equal(0xFF, state.Result);
             }
         }
 

@@ -31,18 +31,20 @@ public class ApplFirmwareObject : GallatecObject
   {}
 
   /// <summary>
-  /// The getter retries until it gets a three-byte reply, without limit; byte 2 holds the state.
+  /// The getter tries up to 3 times to get a three-byte reply; byte 2 holds the state. With no
+  /// such reply it gives 0xFF, which matches no LS_ value, as TagReaderObject's does.
   /// </summary>
   public byte   LoadState
   {
     get
     {
       byte[] buf;
+      int tries = 3;
       do
       {
         buf = GetProperty(PROP_LOADSTATE);
-      }while (buf == null || buf.Length!=3);
-      return buf[2];
+      }while ((buf == null || buf.Length!=3) && --tries > 0);
+      return (buf == null || buf.Length!=3) ? (byte)0xFF : buf[2];
     }
     set
     {
