@@ -588,9 +588,8 @@ namespace VScanComm.Database
             }
             catch (Exception e)
             {
-                /* excel exception occurred */
+                /* excel exception occurred; the workbook is still closed below */
                 FireOnXlsToRecordsError("Error occurred during opening file as Excel-format, row=" + currentrow + " column=" + currentcolumn + "\r\nReason: " + e);
-                return;
             }
             try
             {
@@ -620,6 +619,7 @@ namespace VScanComm.Database
         {
             CultureInfo origculture = Thread.CurrentThread.CurrentCulture;
             Thread.CurrentThread.CurrentCulture = new CultureInfo("en-US");
+            ExcelFileIO excel = null;
             try
             {
                 int totalrecords = m_newtable.Count;
@@ -632,7 +632,6 @@ namespace VScanComm.Database
                 FireOnRecordsToXlsProgress(ProgressStatus.STARTING, 0, 0);
 
                 /* Create the interface to Excel */
-                ExcelFileIO excel;
                 if (isExcelInteropCompatible)
                 {
                     excel = new ExcelFileIOInterop();
@@ -874,6 +873,9 @@ namespace VScanComm.Database
             catch (Exception e)
             {
                 FireOnRecordsToXlsError("Failed to convert data to Excel: " + e);
+                // The workbook is closed, so that Excel does not stay running.
+                try { if (excel != null) excel.Close(); }
+                catch (Exception) { }
                 // The pause gives the error listener time to react before the thread ends.
                 Thread.Sleep(1000);
             }
