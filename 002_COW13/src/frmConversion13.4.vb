@@ -139,7 +139,7 @@ Partial Public Class frmConversion13
 			SQLstring = SQLstring & "," & Quote_Text(Table1.Fields("Haulier").Value)
 			SQLstring = SQLstring & "," & Quote_Text(Table1.Fields("Vehicle Number").Value)
             SQLstring = SQLstring & "," & Table1.Fields("Registered").Value
-			SQLstring = SQLstring & ",'" & Check_String(CStr(Table1.Fields("Comment").Value & "")) & "')"
+			SQLstring = SQLstring & ",'" & Check_String(Table1.Fields("Comment").Value & "") & "')"
 			
 			Call cn.Execute(SQLstring) ' Update record in table
 			
@@ -260,12 +260,12 @@ Partial Public Class frmConversion13
 			' first source row. If the target has no rows, nothing changes.
 			SQLstring = "UPDATE [Business Parameters] SET [Business Name] = '" & Check_String(CStr(Table1.Fields("Business Name").Value)) & "'"
 			For Item = 1 To 4
-				SQLstring = SQLstring & ",[Address" & Str(Item) & "] = '" & Check_String(CStr(Table1.Fields("Address" & Str(Item)).Value & "")) & "'"
+				SQLstring = SQLstring & ",[Address" & Str(Item) & "] = '" & Check_String(Table1.Fields("Address" & Str(Item)).Value & "") & "'"
 			Next Item
 			SQLstring = SQLstring & ",[Post Code] = '" & Check_String(CStr(Table1.Fields("Post Code").Value)) & "'"
 			SQLstring = SQLstring & ",[Tel Number] = '" & Check_String(CStr(Table1.Fields("Tel Number").Value)) & "'"
-			SQLstring = SQLstring & ",[Fax Number] = '" & Check_String(CStr(Table1.Fields("Fax Number").Value & "")) & "'"
-			SQLstring = SQLstring & ",[Email Address] = '" & Check_String(CStr(Table1.Fields("Email Address").Value & "")) & "'"
+			SQLstring = SQLstring & ",[Fax Number] = '" & Check_String(Table1.Fields("Fax Number").Value & "") & "'"
+			SQLstring = SQLstring & ",[Email Address] = '" & Check_String(Table1.Fields("Email Address").Value & "") & "'"
 			SQLstring = SQLstring & ",[Holding Number] = " & Quote_Text(Table1.Fields("Holding Number").Value)
 			SQLstring = SQLstring & ",[CTSSIS Number] = " & Quote_Text(Table1.Fields("CTSSIS Number").Value)
 			SQLstring = SQLstring & ",[Last CTSSIS Date] = #" & Format_Date(Table1.Fields("Last CTSSIS Date").Value) & "#"
@@ -390,12 +390,12 @@ Partial Public Class frmConversion13
 			SQLstring = SQLstring & "," & Table1.Fields("Quantity Purchased").Value
 			SQLstring = SQLstring & "," & Table1.Fields("Current Stock").Value
 			SQLstring = SQLstring & "," & Table1.Fields("Cost").Value
-			SQLstring = SQLstring & ",'" & Check_String(CStr(Table1.Fields("Batch Number").Value & "")) & "'"
+			SQLstring = SQLstring & ",'" & Check_String(Table1.Fields("Batch Number").Value & "") & "'"
 			SQLstring = SQLstring & ",#" & Format_Date(Table1.Fields("Expiry").Value) & "#"
 			SQLstring = SQLstring & "," & Table1.Fields("Beef Withdrawal").Value
 			SQLstring = SQLstring & "," & Table1.Fields("Milk Withdrawal").Value
 			SQLstring = SQLstring & "," & Table1.Fields("Expired").Value
-			SQLstring = SQLstring & ",'" & Check_String(CStr(Table1.Fields("Supplier").Value & "")) & "'"
+			SQLstring = SQLstring & ",'" & Check_String(Table1.Fields("Supplier").Value & "") & "'"
 			' The comment is not copied. Every row gets 30 spaces instead.
 			SQLstring = SQLstring & ",'" & Space(30) & "')"
 			
