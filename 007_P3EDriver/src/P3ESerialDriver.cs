@@ -885,7 +885,8 @@ namespace P3EDriver
             {
                 // Length byte plus one gives the payload size, matching how CreateMsg encodes it.
                 int len = buffer[2] + 1;
-                for (int i = 0; i < (buffer.Length); i++)
+                // The scan stops at the frame's end, so bytes read after it are left out.
+                for (int i = 0; i < (buffer.Length) && receivedIndex < len + 2; i++)
                 {
                     //For byte index 0 and 1 we do not perform any validation
                     if (i >= 2)

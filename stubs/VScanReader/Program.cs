@@ -8,7 +8,8 @@
 //   mono VScanReader.exe <link path> [--silent]
 //
 // It prints "ready <link path>" once the link exists. Commands on standard input: "nack N" (refuse the
-// next N messages), "silent" (stop answering), "talk" (answer again), "quit"; end of input also quits.
+// next N messages), "trail N" (follow the next N message frames with a stray byte), "silent" (stop
+// answering), "talk" (answer again), "quit"; end of input also quits.
 using System;
 using System.Collections.Generic;
 using System.IO;
@@ -43,6 +44,7 @@ namespace VScanReader
                 if (words[0] == "silent") reader.Silent = true;
                 if (words[0] == "talk") reader.Silent = false;
                 if (words[0] == "nack" && words.Length > 1) reader.NacksToSend = int.Parse(words[1]);
+                if (words[0] == "trail" && words.Length > 1) reader.TrailsToSend = int.Parse(words[1]);
             }
             pty.Dispose();
             return 0;
@@ -63,6 +65,7 @@ namespace VScanReader
 
         public volatile bool Silent;
         public volatile int NacksToSend;
+        public volatile int TrailsToSend;
 
         public Reader(Pty pty) { m_pty = pty; }
 
@@ -131,6 +134,11 @@ namespace VScanReader
 
         private void Reply(byte[] data)
         {
+            if (data[1] == S_MSG && TrailsToSend > 0)
+            {
+                TrailsToSend--;
+                data = data.Concat(new byte[] { 0x00 }).ToArray();
+            }
             if (!Silent) m_pty.Write(data);
         }
 

@@ -55,6 +55,14 @@ namespace P3EDriver.Tests
                 for (int i = 0; i < 100 && answer == null; i++) { answer = driver.Receive(); Thread.Sleep(20); }
                 Assert.Equal(new byte[] { 0x00, 0x85, 0x20, 0x20, 0x20, 0x20, 0x56, 0x50, 0x35, 0x30, 0x30, 0x32 }, answer);
 
+                // A stray byte read with the answer's frame is dropped, and the frame is still taken.
+                reader.Command("trail 1");
+                Thread.Sleep(200);
+                Assert.True(driver.SendConfirmed(new byte[] { 0x00, 0x45 }));
+                answer = null;
+                for (int i = 0; i < 100 && answer == null; i++) { answer = driver.Receive(); Thread.Sleep(20); }
+                Assert.Equal((byte)0x85, answer?[1]);
+
                 driver.CloseComport();
                 Assert.False(driver.IsOpen());
             }
