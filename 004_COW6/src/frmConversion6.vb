@@ -910,9 +910,9 @@ Public Class frmConversion6
         If Not Table1.EOF Then
             Dim X As String = "UPDATE [Headings] SET "
             For I = 1 To 5
-                X = X & "[Heading" & Str(I) & "] = '" & Table1.Fields("Heading" & Str(I)).Value & "',"
+                X = X & "[Heading" & Str(I) & "] = '" & Check_String(Table1.Fields("Heading" & Str(I)).Value & "") & "',"
             Next I
-            X = X & "[Copyright] = '" & Table1.Fields("Copyright").Value & "'"
+            X = X & "[Copyright] = '" & Check_String(Table1.Fields("Copyright").Value & "") & "'"
             cn.Execute(X)
         End If
 

@@ -24,6 +24,7 @@ Public Class Converted
         Dim Db As New ADODB.Connection
         Db.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Data & "BUS1/DAIRY.MDB")
         Db.Execute("UPDATE [Business Parameters] SET [CTSSIS Number] = 'SIS123', [Address 4] = Null, [Fax Number] = Null")
+        Db.Execute("UPDATE [Headings] SET [Heading 1] = 'Bob''s Herd', [Copyright] = 'O''Neil'")
         Add(Db, "Bull Records", "Metal Tag", Bull, "Ear Number", "B2")
         Add(Db, "Cow Records", "Metal Tag", Cow, "Ear Number", "C1", "Bull Used", Bull, "Date Grouped", DBNull.Value, "Date Replaced", #4/3/2005#)
         Add(Db, "Health", "Metal Tag", Cow, "Date", #3/10/2005#, "Drug Code", "PEN", "Batch Number", "B1", "Withdrawal 1", 7)
@@ -127,6 +128,8 @@ Public Class ConversionTests
         Assert.Equal(0, CInt(One("SELECT * FROM [Other Statistics]")("Value 3")))
         Assert.Equal("Cow`s set", One("SELECT * FROM [Yield Breakdown Sets]")("Desc"))
         Assert.Equal("Jim`s", RTrim(One("SELECT * FROM [Inseminator Records]")("Comment")))
+        Dim Headings = One("SELECT * FROM [Headings]")
+        Assert.Equal({"Bob`s Herd", "O`Neil"}, {RTrim(Headings("Heading 1")), RTrim(Headings("Copyright"))})
     End Sub
 
     <Fact>
