@@ -48,6 +48,7 @@ Partial Public Class frmConversion11
             ' Convert.ToString turns a null into an empty string. Doubling single quotes keeps the
             ' Jet literal intact, so it's becomes it''s.
             SQL = SQL & ",'" & Replace(Convert.ToString(Table1.Fields("Inseminator Used").Value), "'", "''") & "'"
+            If IsDBNull(Table1.Fields("Date Out").Value) Then Table1.Fields("Date Out").Value = "01/01/1980"
             SQL = SQL & ",#" & Format_Date(Table1.Fields("Date Out").Value) & "#"
             SQL = SQL & ",#" & Format_Date(Table1.Fields("PD Date").Value) & "#"
             SQL = SQL & "," & IIf(IsDBNull(Table1.Fields("PD Result").Value), "Null", Table1.Fields("PD Result").Value)

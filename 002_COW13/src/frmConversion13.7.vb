@@ -94,6 +94,7 @@ Partial Public Class frmConversion13
 				SQL = SQL & ",'" & Space(20) & "'"
 			End If
 			
+			If IsDBNull(Table1.Fields("Date Out").Value) Then Table1.Fields("Date Out").Value = "01/01/1980"
 			SQL = SQL & ",#" & Format_Date(Table1.Fields("Date Out").Value) & "#"
 			SQL = SQL & ",#" & Format_Date(Table1.Fields("PD Date").Value) & "#"
 			

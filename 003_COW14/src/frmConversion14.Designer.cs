@@ -76,6 +76,8 @@ namespace COW14
                 strSql = strSql + ",'" + Check_String(Conversions.ToString(Operators.ConcatenateObject("", Table1.Fields["Inseminator Used"].Value))) + "'";
                 strSql = strSql + ",'" + Check_String(Conversions.ToString(Operators.ConcatenateObject("", Table1.Fields["Embryo Ref No"].Value))) + "'";
                 strSql = strSql + ",'" + Check_String(Conversions.ToString(Operators.ConcatenateObject("", Table1.Fields["Donor Cow"].Value))) + "'";
+                if (Information.IsDBNull(Table1.Fields["Date Out"].Value))
+                    Table1.Fields["Date Out"].Value = "01/01/1980";
                 strSql = strSql + ",#" + basHeader14.Format_Date(Conversions.ToDate(Table1.Fields["Date Out"].Value)) + "#";
                 strSql = strSql + ",#" + basHeader14.Format_Date(Conversions.ToDate(Table1.Fields["PD Date"].Value)) + "#";
                 strSql = Conversions.ToString(Operators.ConcatenateObject(strSql + ",", Table1.Fields["PD Result"].Value));

@@ -377,6 +377,7 @@ Partial Public Class frmConversion
             Else
                 strSql = strSql & ",'" & Space(20) & "'"
             End If
+            If IsDBNull(Table1.Fields("Date Out").Value) Then Table1.Fields("Date Out").Value = "01/01/1980"
             strSql = strSql & ",#" & Format_Date(Table1.Fields("Date Out").Value) & "#"
             strSql = strSql & ",#" & Format_Date(Table1.Fields("PD Date").Value) & "#"
             strSql = strSql & "," & If(IsDBNull(Table1.Fields("PD Result").Value), "Null", Table1.Fields("PD Result").Value)

@@ -40,7 +40,7 @@ Partial Public Class StartTests
         AddRow(db, "Bull Records", "[Animal Number]=1", "[Ear Number]='B1'")
         AddRow(db, "Cow Records", "[Animal Number]=2", "[Ear Number]='C2'", "[Name]='Daisy'", "[Date of Birth]=#03/04/2015#", "[Date Replaced]=#03/05/2018#")
         AddRow(db, "Calvings", "[Animal Number]=2", "[Date]=#02/01/2020#", "[Bull Used]=1", "[Calf 1 Tag]='UK3'")
-        AddRow(db, "Services", "[Animal Number]=2", "[Date]=#04/25/2020#", "[Bull Used]=1")
+        AddRow(db, "Services", "[Animal Number]=2", "[Date]=#04/25/2020#", "[Bull Used]=1", "[Date Out]=Null")
         AddRow(db, "Health", "[Animal Number]=2", "[Date]=#12/25/2019#", "[Health Code]='MAST'", "[Comment]='Left fore'")
         AddRow(db, "Feed Prices", "[Feed Code]='HAY'", "[Date]=#06/01/2020#", "[Price]=120.5")
         ' Empty (null) fields: text is copied as empty and numbers as 0.
@@ -65,7 +65,7 @@ Partial Public Class StartTests
         Dim calving = Query(db, "SELECT * FROM [Calvings]").Rows(0)
         Assert.Equal({"2", "1", "UK3", "01/02/2020"}, {CStr(calving("Animal Number")), CStr(calving("Bull Used")), Trim(calving("Calf 1 Tag")), Format(calving("Date"), "dd/MM/yyyy")})
         Dim service = Query(db, "SELECT * FROM [Services]").Rows(0)
-        Assert.Equal({"2", "1", "25/04/2020"}, {CStr(service("Animal Number")), CStr(service("Bull Used")), Format(service("Date"), "dd/MM/yyyy")})
+        Assert.Equal({"2", "1", "25/04/2020", "01/01/1980"}, {CStr(service("Animal Number")), CStr(service("Bull Used")), Format(service("Date"), "dd/MM/yyyy"), Format(service("Date Out"), "dd/MM/yyyy")})
         Dim health = Query(db, "SELECT * FROM [Health]").Rows(0)
         Assert.Equal({"2", "MAST", "Left fore", "25/12/2019"}, {CStr(health("Animal Number")), Trim(health("Health Code")), Trim(health("Comment")), Format(health("Date"), "dd/MM/yyyy")})
         Dim price = Query(db, "SELECT * FROM [Feed Prices]").Rows(0)

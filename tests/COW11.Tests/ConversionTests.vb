@@ -166,7 +166,7 @@ Public Class ConversionTests
         Dim bus1 = MakeBusiness(1, 10)
         AddRow(bus1, "Calvings", "[Animal Number]=1", "[Sequence]=1", "[No of Calves]=1", "[Calf 1 Sex]=2",
                "[Calf 2 Sex]=Null", "[Calf 2 Status]=Null", "[Calf 3 Sex]=Null", "[Calf 3 Status]=Null")
-        AddRow(bus1, "Services", "[Animal Number]=1", "[Sequence]=1", "[Bull Used]=Null", "[PD Result]=Null")
+        AddRow(bus1, "Services", "[Animal Number]=1", "[Sequence]=1", "[Bull Used]=Null", "[PD Result]=Null", "[Date Out]=Null")
         Execute(bus1, "UPDATE [Headings] SET [Heading 1] = 'O''Neil''s herd'")
 
         RunConversion(1)
@@ -176,6 +176,7 @@ Public Class ConversionTests
         Assert.Equal({DBNull.Value, DBNull.Value}, {calving("Calf 2 Sex"), calving("Calf 3 Status")})
         Dim service = Query(bus1, "SELECT * FROM [Services]").Rows(0)
         Assert.Equal({DBNull.Value, DBNull.Value}, {service("Bull Used"), service("PD Result")})
+        Assert.Equal(#1/1/1980#, service("Date Out"))
         Assert.Equal("O'Neil's herd", Query(bus1, "SELECT * FROM [Headings]").Rows(0)("Heading 1"))
     End Sub
 End Class

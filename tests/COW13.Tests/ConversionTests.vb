@@ -112,6 +112,7 @@ Public Class ConversionTests
         AddRow("Monthly Yields", "[Quantity 1]=NULL", "[Value 2]=NULL")
         AddRow("Other Statistics", "[Value 3]=NULL")
         AddRow("Health Plan", "[Omit from Occurrences]=NULL")
+        AddRow("Services", "[Animal Number]=1", "[Date Out]=NULL")
 
         Convert()
 
@@ -144,6 +145,7 @@ Public Class ConversionTests
         Assert.Equal(0.0F, Read("SELECT * FROM [Monthly Yields]", "Value 2"))
         Assert.Equal(0.0F, Read("SELECT * FROM [Other Statistics]", "Value 3"))
         Assert.Equal(0, Read("SELECT * FROM [Health Plan]", "Omit from Occurrences"))
+        Assert.Equal(#1/1/1980#, Read("SELECT * FROM [Services]", "Date Out"))
     End Sub
 
     <Fact>
