@@ -640,7 +640,8 @@ Module basScotEIDSubmission
             ' Whitespace nodes are kept, which means element text is read exactly as written.
             Document.validateOnParse = False
             Document.preserveWhiteSpace = True
-            Document.load(FileName)
+            ' load answers False, not an exception, for a missing or malformed file.
+            If Not Document.load(FileName) Then Throw New IO.InvalidDataException(FileName)
 
         Catch ex As Exception
             MessageBox.Show("There was a error loading this Submission.", "ScotEID Submissions", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)

@@ -165,6 +165,14 @@ Partial Public Class StartTests
 
             Assert.Equal(2, service.Received("SMCreateCattleMovements").Length)
             Assert.Equal({"6 5 1", "7 5 1"}, Notified(db).Select(Function(n) n.Substring(0, 5)))
+
+            ' A file that is not well-formed is refused with a message, and nothing is sent.
+            IO.File.WriteAllText(file, "<soapenv:Envelope")
+            Using answers As New Answers({New Answer("MessageBoxForm", "OK")})
+                CreateSMCattleMovements(file)
+                Assert.Equal({"There was a error loading this Submission."}, answers.Seen)
+            End Using
+            Assert.Equal(2, service.Received("SMCreateCattleMovements").Length)
         End Using
     End Sub
 
