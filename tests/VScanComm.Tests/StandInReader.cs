@@ -32,7 +32,7 @@ namespace VScanComm.Tests
             if (line == null || !line.StartsWith("ready")) throw new InvalidOperationException("stand-in reader did not start: " + line);
         }
 
-        /// <summary>nack N, silent, talk.</summary>
+        /// <summary>nack N, trail N, silent, talk.</summary>
         public void Command(string command)
         {
             m_process.StandardInput.WriteLine(command);
